@@ -1,0 +1,4 @@
+Partial Class XfrmBudgetAnnuali
+    Inherits DevExpress.XtraEditors.XtraForm
+
+End Class
