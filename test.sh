@@ -1,0 +1,25 @@
+#!/usr/bin/env bash
+# Builds the solution and runs every test project (tests/*.Tests) with xunit.runner.console under Mono and Xvfb.
+# Last line: "N passed, N failed". Exit code is non-zero when the build or a test fails.
+set -u
+cd "$(dirname "$0")"
+export MONO_IOMAP=all LANG=it_IT.UTF-8 LC_ALL=it_IT.UTF-8
+dotnet build GesLab.sln -c Release -nologo -v q -clp:ErrorsOnly -m:4 || { echo "0 passed, 1 failed"; exit 1; }
+runner=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net452/xunit.console.exe)
+passed=0; failed=0; rc=0
+mkdir -p TestResults
+for dll in tests/*.Tests/bin/Release/net48/*.Tests.dll; do
+  [ -f "$dll" ] || continue
+  name=$(basename "$dll" .dll)
+  echo "== $name"
+  timeout 1500 xvfb-run -a -s "-screen 0 1600x1000x24" mono "$runner" "$dll" -noshadow -xml "TestResults/$name.xml" || rc=1
+  if [ -f "TestResults/$name.xml" ]; then
+    p=$(grep -o '<assembly [^>]*' "TestResults/$name.xml" | grep -o ' passed="[0-9]*"' | grep -o '[0-9]*' | paste -sd+ | bc)
+    f=$(grep -o '<assembly [^>]*' "TestResults/$name.xml" | grep -o ' failed="[0-9]*"' | grep -o '[0-9]*' | paste -sd+ | bc)
+    passed=$((passed + ${p:-0})); failed=$((failed + ${f:-0}))
+  else
+    failed=$((failed + 1))
+  fi
+done
+echo "$passed passed, $failed failed"
+[ "$failed" -eq 0 ] && [ "$rc" -eq 0 ]
