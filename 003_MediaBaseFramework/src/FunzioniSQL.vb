@@ -15,6 +15,8 @@ Public Class FunzioniSQL
     Ora = 3
     Booleano = 4
     DataLeggi = 5
+    Testo = Stringa
+    Numerico = Numero
   End Enum
 #End Region
 
@@ -118,7 +120,7 @@ Public Class FunzioniSQL
     Return "(" & ValQ(data, Tipo_Campo.DataLeggi) & " BETWEEN CONVERT(CHAR(8)," & fieldDal & ",112) AND CONVERT(CHAR(8)," & fieldAl & ",112))"
   End Function
 
-  Public Shared Function ValQ(ByVal value As Object, ByVal Tipo As Tipo_Campo) As String
+  Public Shared Function ValQ(ByVal value As Object, Optional ByVal Tipo As Tipo_Campo = Tipo_Campo.Stringa) As String
     Select Case Tipo
       Case Tipo_Campo.Numero
         If IsCampoNullo(value) OrElse value.ToString() = String.Empty Then Return "'0'"

@@ -61,4 +61,16 @@ Public Class MediaBaseFrameworkTests
     Assert.Equal("testo segreto", Crittografia.Decrypt64(enc, "chiave"))
   End Sub
 
+  <Fact>
+  Public Sub CodiceFiscale_ControlloEDataDiNascita()
+    Dim cf As New CodiceFiscale("VRDLGU80A41H501U")
+    Assert.True(cf.Check("rssmra85t10a562s"))
+    Assert.False(cf.Check("RSSMRA85T10A562T"))
+    Assert.Equal(80, cf.EstraiAnnoNascita2())
+    Assert.Equal(1, cf.EstraiMeseNascita())
+    Assert.Equal(1, cf.EstraiGiornoNascita())
+    Assert.True(cf.Verifica_PartitaIva("01234567897"))
+    Assert.False(cf.Verifica_PartitaIva("01234567890"))
+  End Sub
+
 End Class
