@@ -183,7 +183,8 @@ namespace RALNELIA.B2B.Library.InvoicingBaseTypes
 	public enum SendMode_Type
     {
         Single = 0,
-        Archive = 1
+        Archive = 1,
+        INNERSENDING = 2
     }
 
 	#endregion

@@ -13,7 +13,7 @@ namespace RALNELIA.B2B.Library.InvoicingBaseTypes
 
         public ResponseAPIErr_Type Error { get; set; }
 
-        public T Data { get; set; }
+        public T Data;
     }
 
     /// <summary>
