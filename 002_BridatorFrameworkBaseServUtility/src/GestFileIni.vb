@@ -21,7 +21,13 @@ Public Class GestFileIni
         Dim strReadVal As String
         strBuffer = New String(ControlChars.NullChar, intSize) 'strBuffer è il valore ritornato
         strReadVal = ""
-        lngLenght = mdlDeclareApi.GetPrivateProfileString(strSezione, strId, strReadVal, strBuffer, intSize, strFileIni)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            ' Sotto Mono le API dei profili di kernel32 mancano: il file viene letto con IniManagerOnStr.
+            If IniManagerOnStr(_TestoIni(strFileIni), strSezione, strId, strReadVal) Then strBuffer = Microsoft.VisualBasic.Left(strReadVal, intSize - 1)
+            lngLenght = If(strReadVal = "", 0, strBuffer.Length)
+        Else
+            lngLenght = mdlDeclareApi.GetPrivateProfileString(strSezione, strId, strReadVal, strBuffer, intSize, strFileIni)
+        End If
         If lngLenght > 0 Then
             strBuffer = Microsoft.VisualBasic.Left(strBuffer, lngLenght)
         Else
@@ -32,11 +38,25 @@ Public Class GestFileIni
 
     Public Shared Function PutFileINI(ByVal strSezione As String, ByVal strId As String, ByVal strFileIni As String, ByVal strValore As String) As Boolean
         ' The API reports failure with 0; any other result counts as success.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Dim strNewIni As String = ""
+            If Not IniManagerOnStr(_TestoIni(strFileIni), strSezione, strId, strValore, OpIniManage.Write, strNewIni) Then Return False
+            File.WriteAllText(strFileIni, strNewIni, System.Text.Encoding.Default)
+            Return True
+        End If
         If mdlDeclareApi.WritePrivateProfileString(strSezione, strId, strValore, strFileIni) = 0 Then
             PutFileINI = False
         Else
             PutFileINI = True
         End If
+    End Function
+
+    ''' <summary>
+    ''' Testo del file INI con righe terminate da CRLF, come lo tratta IniManagerOnStr; vuoto se il file manca.
+    ''' </summary>
+    Private Shared Function _TestoIni(ByVal strFileIni As String) As String
+        If Not File.Exists(strFileIni) Then Return ""
+        Return File.ReadAllText(strFileIni, System.Text.Encoding.Default).Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
     End Function
 
     Public Shared Function IniManagerOnStr( _

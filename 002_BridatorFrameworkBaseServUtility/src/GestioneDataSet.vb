@@ -1937,12 +1937,10 @@ Public Class GestioneDataSet
         objSWrite.AutoFlush = True
         Dim dfc As DbConfig = DbConfig.ReadDbSetting
 
-        ' Oracle scripts get no USE line, and GO is a batch separator only for SQL Server.
-        If dfc.TipoSql <> DbConfig.enSupportedSql.Oracle1 Then
-            objSWrite.WriteLine("USE " + DataSetBase.TrattaNomeDb(strNomeDB))
-            If dfc.TipoSql = DbConfig.enSupportedSql.SQL Then
-                objSWrite.WriteLine("GO")
-            End If
+        ' GO is a batch separator only for SQL Server.
+        objSWrite.WriteLine("USE " + DataSetBase.TrattaNomeDb(strNomeDB))
+        If dfc.TipoSql = DbConfig.enSupportedSql.SqlServer Then
+            objSWrite.WriteLine("GO")
         End If
 
         ' intConta is passed ByRef and counts statements across all tables, so the 500-statement
@@ -1954,7 +1952,7 @@ Public Class GestioneDataSet
         Next
 
         ' After a reset at 500 the count is 0, so no second GO follows the one just written.
-        If intConta > 0 AndAlso dfc.TipoSql = DbConfig.enSupportedSql.SQL Then
+        If intConta > 0 AndAlso dfc.TipoSql = DbConfig.enSupportedSql.SqlServer Then
             objSWrite.WriteLine("GO")
 
         End If
@@ -2037,7 +2035,7 @@ Public Class GestioneDataSet
 
             ' Only non-SQL Server statements end with ";". The readers above rely on this layout,
             ' with the whole INSERT on one line and no space before VALUES.
-            objSWrite.WriteLine(String.Format("INSERT INTO {0}({1})VALUES({2})", objdtTabella.TableName, strInsCampi.ToString, strInsValori.ToString) + IIf(dfc.TipoSql = DbConfig.enSupportedSql.SQL, "", ";").ToString)
+            objSWrite.WriteLine(String.Format("INSERT INTO {0}({1})VALUES({2})", objdtTabella.TableName, strInsCampi.ToString, strInsValori.ToString) + IIf(dfc.TipoSql = DbConfig.enSupportedSql.SqlServer, "", ";").ToString)
 
             intNumRiga += 1
             If intNumRiga = 500 Then
@@ -2100,34 +2098,23 @@ Public Class GestioneDataSet
 
             Case "SYSTEM.DATETIME"
                 Select Case DbConfig.ReadDbSetting.TipoSql
-                    Case DbConfig.enSupportedSql.SQL
-                        ' For SQL Server the time of day is dropped. MySQL and Oracle keep it to
+                    Case DbConfig.enSupportedSql.SqlServer
+                        ' For SQL Server the time of day is dropped. MySQL keeps it to
                         ' the second.
                         strRetValue = String.Format("CONVERT(datetime,'{0}',105)", CDate(objParam).ToShortDateString())
                     Case DbConfig.enSupportedSql.MYSQL
                         strRetValue = String.Format("STR_TO_DATE('{0}','%d/%m/%Y %H:%i:%s')", _
-                           CDate(objParam).ToString("dd/MM/yyyy HH:mm:ss"))
-                    Case DbConfig.enSupportedSql.Oracle1
-                        strRetValue = String.Format("to_date('{0}', 'DD/MM/YYYY HH24:MI:SS')", _
                            CDate(objParam).ToString("dd/MM/yyyy HH:mm:ss"))
                 End Select
 
             Case "SYSTEM.BOOLEAN"
                 Dim objDbConfig As DbConfig = DbConfig.ReadDbSetting
                 Dim valore As Boolean = CBool(objParam)
-                ' Oracle receives True or False, and the other servers receive 1 or 0.
-                If objDbConfig.TipoSql = DbConfig.enSupportedSql.Oracle1 Then
-                    If valore Then
-                        strRetValue = "True"
-                    Else
-                        strRetValue = "False"
-                    End If
+                ' The servers receive 1 or 0.
+                If valore Then
+                    strRetValue = "1"
                 Else
-                    If valore Then
-                        strRetValue = "1"
-                    Else
-                        strRetValue = "0"
-                    End If
+                    strRetValue = "0"
                 End If
             Case "SYSTEM.DECIMAL"
                 ' A comma decimal separator from the current culture is written as ".", which SQL

@@ -47,9 +47,9 @@ Public Class Impostazioni
                     ' Each collation value keeps a trailing space. An unknown engine gives an
                     ' empty string.
                     Return "latin1_general_ci "
-                Case DbConfig.enSupportedSql.SqlPostgres
+                Case DbConfig.enSupportedSql.Postgree
                     Return "Italian_Italy.1252 "
-                Case DbConfig.enSupportedSql.MsSql
+                Case DbConfig.enSupportedSql.SqlServer
                     Return "Latin1_General_CI_AS "
             End Select
             Return ""
@@ -73,9 +73,9 @@ Public Class Impostazioni
     Public Shared Function SystemDbName() As String
         Dim objdb As DbConfig = DbConfig.ReadDbSetting
         Select Case objdb.TipoSql
-            Case DbConfig.enSupportedSql.MsSql
+            Case DbConfig.enSupportedSql.SqlServer
                 Return "master"
-            Case DbConfig.enSupportedSql.SqlPostgres
+            Case DbConfig.enSupportedSql.Postgree
                 Return "postgres"
             Case DbConfig.enSupportedSql.MySql
                 Return "mysql"

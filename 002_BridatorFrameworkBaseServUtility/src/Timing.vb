@@ -10,7 +10,10 @@ Public Class Timing
     Public Shared colDebugOutputFile As New System.Collections.Hashtable()
     Public Shared intIndenta As Integer = -1
 
-    Private Declare Function TimeGetTime Lib "winmm.dll" Alias "timeGetTime" () As Integer
+    ' Millisecondi dall'avvio del sistema, come timeGetTime di winmm.dll (assente sotto Mono).
+    Private Shared Function TimeGetTime() As Integer
+        Return Environment.TickCount
+    End Function
 
     Public Enum TimingOutput
         None = 0
