@@ -55,7 +55,7 @@ namespace RALNELIAB2BLibrary.Tests
         {
             FileValidator validator = new FileValidator();
 
-            Assert.True(validator.Validate(Bytes(Testo(nome)), @"C:\in\" + nome), string.Join("\n", validator.Errors));
+            Assert.True(validator.Validate(Bytes(Testo(nome)), nome), string.Join("\n", validator.Errors));
             Assert.True(validator.ValidateOnlySchema(Bytes(Testo(nome)), nome, true), string.Join("\n", validator.Errors));
             Assert.Empty(validator.Errors);
         }
@@ -78,7 +78,7 @@ namespace RALNELIAB2BLibrary.Tests
         {
             FileValidator validator = new FileValidator();
 
-            Assert.False(validator.Validate(new byte[4818593], @"C:\in\grande.xml"));
+            Assert.False(validator.Validate(new byte[4818593], "grande.xml"));
             Assert.Equal(new[] { " ", "File grande.xml", "Codice errore 00003: Le dimensioni del file superano quelle ammesse" }, validator.Errors);
         }
 
@@ -94,6 +94,12 @@ namespace RALNELIAB2BLibrary.Tests
             // senza controllo della firma il blocco ds:Signature è valido per lo schema xmldsig importato
             FileValidator senzaFirma = new FileValidator();
             Assert.True(senzaFirma.ValidateOnlySchema(firmato, ORDINARIA, false), string.Join("\n", senzaFirma.Errors));
+
+            // una busta CAdES (.p7m) non è XML: respinta già al controllo della firma
+            FileValidator p7m = new FileValidator();
+            Assert.False(p7m.Validate(new byte[] { 0x30, 0x80, 0x06, 0x09 }.Concat(Bytes(Testo(ORDINARIA))).ToArray(), ORDINARIA + ".p7m"));
+            Assert.Equal("File " + ORDINARIA + ".p7m", p7m.Errors[1]);
+            Assert.StartsWith("Codice errore 00200: File non conforme al formato", p7m.Errors[2]);
         }
 
         [Theory]
