@@ -149,7 +149,7 @@ Public Class BNWebBrowser
 		File.Copy(strFileNameXml, strPathFileTmp, True)
 
 		' Costruisco i path
-		_strFileXml_0 = _Xml_CreateXslStyle(strPathFileTmp, 0, StyleSheet_Type.Sheet_Type.Standard)
+		_strFileXml_0 = _Xml_CreateXslStyle(strPathFileTmp, 0, StyleSheet_Type.Sheet_Type.Ministeriale)
 		' A simplified invoice gets only the first style. The second button is disabled and
 		' _strFileXml_1 stays empty.
 		If objXmlStd Is Nothing Then
@@ -183,7 +183,7 @@ Public Class BNWebBrowser
 			' The browser loads the XML carrying the stylesheet instruction. Resetting
 			' _bolHtmlForced lets DocumentCompleted fall back to the in-memory HTML again for the
 			' new load.
-			Case StyleSheet_Type.Sheet_Type.Standard : webXml.Url = New Uri(_strFileXml_0)
+			Case StyleSheet_Type.Sheet_Type.Ministeriale : webXml.Url = New Uri(_strFileXml_0)
 			Case StyleSheet_Type.Sheet_Type.Assosoftware : webXml.Url = New Uri(_strFileXml_1)
 		End Select
 
@@ -245,7 +245,7 @@ Public Class BNWebBrowser
 		Select Case _objStyle
 			' Every ".xml" in the lower-cased path is replaced, e.g. "...\0it01.xml" gives
 			' "...\0it01.csv" and then "...\0it01.xlsx".
-			Case StyleSheet_Type.Sheet_Type.Standard : strFileXml = Replace(_strFileXml_0.ToLower, ".xml", ".csv")
+			Case StyleSheet_Type.Sheet_Type.Ministeriale : strFileXml = Replace(_strFileXml_0.ToLower, ".xml", ".csv")
 			Case StyleSheet_Type.Sheet_Type.Assosoftware : strFileXml = Replace(_strFileXml_1.ToLower, ".xml", ".csv")
 		End Select
 
@@ -580,7 +580,7 @@ Public Class BNWebBrowser
 		' Only when the result is NoError are nodes added. Otherwise the attachment stays a plain
 		' leaf.
 		Dim enResult As Serv_Utility.GestZip.enExtractResult = objZ.DecomprimiZip(strFileName, True, True, strDir, Directory.GetDirectoryRoot(strDir), objColZip, objExcZip)
-		If (enResult = Serv_Utility.GestZip.enExtractResult.NoError) Then
+		If (enResult = Serv_Utility.GestZip.enExtractResult.Extracted) Then
 			Dim strFileInArchive As String
 
 			trwAttachments.ShowLines = True
@@ -787,7 +787,7 @@ Public Class BNWebBrowser
 			Case _strKey_DiminuisciZoom
 				Call _Toolbar_Zoom(ZoomType.Less, 0)
 			Case _strKEY_STYLE_0
-				Call _XML_Load(StyleSheet_Type.Sheet_Type.Standard)
+				Call _XML_Load(StyleSheet_Type.Sheet_Type.Ministeriale)
 			Case _strKEY_STYLE_1
 				Call _XML_Load(StyleSheet_Type.Sheet_Type.Assosoftware)
 			Case _strKEY_ExportExcel
@@ -949,7 +949,7 @@ Public Class BNWebBrowser
 
 					Dim objStreamWriter As StreamWriter = New StreamWriter(strFileHtml, False)
 					Select Case _objStyle
-						Case StyleSheet_Type.Sheet_Type.Standard
+						Case StyleSheet_Type.Sheet_Type.Ministeriale
 							If Not _strFileHtml_0 = "" Then objStreamWriter.Write(_strFileHtml_0)
 						Case StyleSheet_Type.Sheet_Type.Assosoftware
 							If Not _strFileHtml_1 = "" Then objStreamWriter.Write(_strFileHtml_1)
@@ -1327,7 +1327,7 @@ Public Class BNWebBrowser
 						Me._bolHtmlForced = True
 
 						Select Case Me._objStyle
-							Case StyleSheet_Type.Sheet_Type.Standard
+							Case StyleSheet_Type.Sheet_Type.Ministeriale
 								If Not _strFileHtml_0 = "" Then objWebBrowser.DocumentText = _strFileHtml_0
 							Case StyleSheet_Type.Sheet_Type.Assosoftware
 								If Not _strFileHtml_1 = "" Then objWebBrowser.DocumentText = _strFileHtml_1

@@ -396,12 +396,12 @@ Public Class ServiziB2B
     End If
 
     ' An empty format leaves sending allowed; it means the file could not be unpacked or read, or
-    ' had no FormatoTrasmissione. Otherwise SDI10 files are checked against StatoPA and every
+    ' had no FormatoTrasmissione. Otherwise FPA12 files are checked against StatoPA and every
     ' other format against StatoB2B, and only the value 2 lets the request through.
     Dim bolCanSend As Boolean = True
     Dim strFileFormat As String = _GetFileFormat(objRequest)
     If strFileFormat.Length > 0 Then
-      If strFileFormat = FormatoTrasmissioneType.SDI10.ToString Then
+      If strFileFormat = FormatoTrasmissioneType.FPA12.ToString Then
         bolCanSend = (_objStatiPDS.StatoPA = 2)
       Else
         bolCanSend = (_objStatiPDS.StatoB2B = 2)
@@ -448,7 +448,7 @@ Public Class ServiziB2B
     Dim bolCanSend As Boolean = True
     Dim strFileFormat As String = _GetFileFormat(objRequest)
     If strFileFormat.Length > 0 Then
-      If strFileFormat = FormatoTrasmissioneType.SDI10.ToString Then
+      If strFileFormat = FormatoTrasmissioneType.FPA12.ToString Then
         bolCanSend = (_objStatiPDS.StatoPA = 2)
       Else
         bolCanSend = (_objStatiPDS.StatoB2B = 2)
@@ -1190,7 +1190,7 @@ Public Class ServiziB2B
       ' there, and only the first extracted file is inspected. Any failure, including a missing
       ' FormatoTrasmissione node, is swallowed and leaves the format empty.
       File.WriteAllBytes(strTempFile, objRequest.file)
-      If New Serv_Utility.GestZip().DecomprimiZip(strTempFile, True, True, strTempPath, Directory.GetDirectoryRoot(strTempPath), arrList, ex) = Serv_Utility.GestZip.enExtractResult.OK Then
+      If New Serv_Utility.GestZip().DecomprimiZip(strTempFile, True, True, strTempPath, Directory.GetDirectoryRoot(strTempPath), arrList, ex) = Serv_Utility.GestZip.enExtractResult.Extracted Then
         If Not arrList Is Nothing AndAlso arrList.Count > 0 Then
           strTempFile = arrList.Item(0).ToString
           Dim objXmlDoc As New Xml.XmlDocument
@@ -1229,7 +1229,7 @@ Public Class ServiziB2B
       ' Same detection as the SendFile overload, reading the Filename and File members of the
       ' import request.
       File.WriteAllBytes(strTempFile, objRequest.File)
-      If New Serv_Utility.GestZip().DecomprimiZip(strTempFile, True, True, strTempPath, Directory.GetDirectoryRoot(strTempPath), arrList, ex) = Serv_Utility.GestZip.enExtractResult.OK Then
+      If New Serv_Utility.GestZip().DecomprimiZip(strTempFile, True, True, strTempPath, Directory.GetDirectoryRoot(strTempPath), arrList, ex) = Serv_Utility.GestZip.enExtractResult.Extracted Then
         If Not arrList Is Nothing AndAlso arrList.Count > 0 Then
           strTempFile = arrList.Item(0).ToString
           Dim objXmlDoc As New Xml.XmlDocument
