@@ -1,0 +1,341 @@
+// Stand-in for DevExpress.XtraBars (bar items, bar manager, popup menus, tab pane, alerts; DevExpress WinForms is not
+// served by any registry). A BarItem is a component that shows as a ToolStrip item wherever it is linked (ribbon
+// groups, popup menus) and raises ItemClick when clicked; Caption, Enabled, Visibility and images follow the item.
+using System;
+using System.Collections.Generic;
+using System.Collections.ObjectModel;
+using System.ComponentModel;
+using System.Drawing;
+using System.Linq;
+using System.Windows.Forms;
+using DevExpress.Utils;
+using DevExpress.XtraEditors;
+using DevExpress.XtraBars.Ribbon;
+
+namespace DevExpress.XtraBars
+{
+  public enum BarItemPaintStyle { Standard, Caption, CaptionInMenu, CaptionGlyph }
+  public enum BarItemVisibility { Always, Never, OnlyInCustomizing, OnlyInRuntime }
+  public enum BarLinkUserDefines { None, Caption, Glyph, PaintStyle, Width, KeyTip, UserPaintStyle }
+
+  public class BarItemImageOptions : BaseImageOptions
+  {
+    Image large;
+    public bool AllowGlyphSkinning { get; set; }
+    public int ImageIndex { get; set; } = -1;
+    public Image LargeImage { get { return large; } set { large = value; OnChanged(); } }
+    public int LargeImageIndex { get; set; } = -1;
+    public DevExpress.Utils.Svg.SvgImage SvgImage { get; set; }
+  }
+
+  public delegate void ItemClickEventHandler(object sender, ItemClickEventArgs e);
+  public class ItemClickEventArgs : EventArgs
+  {
+    public ItemClickEventArgs(BarItem item, BarItemLink link) { Item = item; Link = link; }
+    public BarItem Item { get; }
+    public BarItemLink Link { get; }
+  }
+
+  /// <summary>A command shown on ribbons and menus.</summary>
+  public class BarItem : Component
+  {
+    string caption;
+    bool enabled = true;
+    BarItemVisibility visibility;
+    readonly List<ToolStripItem> shown = new List<ToolStripItem>();
+
+    public BarItem() { ImageOptions.Changed += (s, e) => Refresh(); }
+
+    public int Id { get; set; }
+    public string Name { get; set; }
+    public string Caption { get { return caption; } set { caption = value; Refresh(); } }
+    public bool Enabled { get { return enabled; } set { enabled = value; Refresh(); } }
+    public BarItemVisibility Visibility { get { return visibility; } set { visibility = value; Refresh(); } }
+    public string Description { get; set; }
+    public string Hint { get; set; }
+    public Guid CategoryGuid { get; set; }
+    public SuperToolTip SuperTip { get; set; }
+    public RibbonItemStyles RibbonStyle { get; set; }
+    public BarItemPaintStyle PaintStyle { get; set; }
+    public BarItemImageOptions ImageOptions { get; } = new BarItemImageOptions();
+
+    public event ItemClickEventHandler ItemClick;
+
+    /// <summary>Raises ItemClick as a click on the item does.</summary>
+    public void PerformClick() { OnItemClick(null); }
+    protected virtual void OnItemClick(BarItemLink link) { ItemClick?.Invoke(this, new ItemClickEventArgs(this, link)); }
+
+    /// <summary>Makes the ToolStrip item that shows this item in a ribbon group or menu.</summary>
+    internal virtual ToolStripItem CreateToolStripItem(BarItemLink link, bool large)
+    {
+      var b = new ToolStripButton();
+      b.Click += (s, e) => OnItemClick(link);
+      return Track(b, large);
+    }
+
+    protected ToolStripItem Track(ToolStripItem t, bool large)
+    {
+      t.Tag = large;
+      shown.Add(t);
+      t.Disposed += (s, e) => shown.Remove(t);
+      Apply(t);
+      return t;
+    }
+
+    void Refresh() { foreach (var t in shown.ToArray()) Apply(t); }
+
+    void Apply(ToolStripItem t)
+    {
+      bool large = t.Tag is bool l && l;
+      t.Text = caption ?? "";
+      t.Enabled = enabled;
+      t.Visible = visibility != BarItemVisibility.Never && visibility != BarItemVisibility.OnlyInCustomizing;
+      t.Image = large ? ImageOptions.LargeImage ?? ImageOptions.Image : ImageOptions.Image ?? ImageOptions.LargeImage;
+      t.ToolTipText = SuperTip?.ToString() is string tip && tip.Length > 0 ? tip : Hint ?? caption;
+      if (t.Image == null) t.DisplayStyle = ToolStripItemDisplayStyle.Text;
+      else
+      {
+        t.DisplayStyle = PaintStyle == BarItemPaintStyle.Caption ? ToolStripItemDisplayStyle.Text : ToolStripItemDisplayStyle.ImageAndText;
+        t.ImageScaling = ToolStripItemImageScaling.None;
+        t.TextImageRelation = large ? TextImageRelation.ImageAboveText : TextImageRelation.ImageBeforeText;
+      }
+    }
+  }
+
+  public class BarButtonItem : BarItem { }
+
+  /// <summary>A caption shown as a label.</summary>
+  public class BarStaticItem : BarItem
+  {
+    internal override ToolStripItem CreateToolStripItem(BarItemLink link, bool large) { return Track(new ToolStripLabel(), large); }
+  }
+
+  /// <summary>A drop-down holding its own links.</summary>
+  public class BarSubItem : BarItem
+  {
+    public BarItemLinkCollection ItemLinks { get; } = new BarItemLinkCollection();
+    internal override ToolStripItem CreateToolStripItem(BarItemLink link, bool large)
+    {
+      var d = new ToolStripDropDownButton();
+      foreach (var l in ItemLinks) d.DropDownItems.Add(l.Item.CreateToolStripItem(l, false));
+      d.Click += (s, e) => OnItemClick(link);
+      return Track(d, large);
+    }
+  }
+
+  /// <summary>An editor (RepositoryItem) placed on a bar; shown as a text box.</summary>
+  public class BarEditItem : BarItem
+  {
+    public DevExpress.XtraEditors.Repository.RepositoryItem Edit { get; set; }
+    public int EditWidth { get; set; }
+    public object EditValue { get; set; }
+    internal override ToolStripItem CreateToolStripItem(BarItemLink link, bool large)
+    {
+      var t = new ToolStripTextBox { Width = EditWidth > 0 ? EditWidth : 100, Text = Convert.ToString(EditValue) };
+      t.TextChanged += (s, e) => EditValue = t.Text;
+      return t;
+    }
+  }
+
+  /// <summary>The skin gallery: the stand-in has one look, so it shows as a plain item.</summary>
+  public class SkinRibbonGalleryBarItem : BarItem
+  {
+    public RibbonGallery Gallery { get; } = new RibbonGallery();
+  }
+
+  public class RibbonGallery
+  {
+    public bool AllowHoverImages { get; set; }
+    public int ColumnCount { get; set; }
+    public bool FixedHoverImageSize { get; set; }
+    public Size ImageSize { get; set; }
+    public DevExpress.XtraBars.Ribbon.Gallery.ItemCheckMode ItemCheckMode { get; set; }
+    public DevExpress.Utils.Drawing.ImageLayoutMode ItemImageLayout { get; set; }
+    public Locations ItemImageLocation { get; set; }
+    public DevExpress.Skins.SkinPaddingEdges ItemImagePadding { get; set; }
+  }
+
+  /// <summary>An item placed in a group, menu or toolbar.</summary>
+  public class BarItemLink
+  {
+    public BarItemLink(BarItem item) { Item = item; }
+    public BarItem Item { get; }
+    public bool BeginGroup { get; set; }
+  }
+
+  public class BarItemLinkCollection : Collection<BarItemLink>
+  {
+    internal event EventHandler Changed;
+    public BarItemLink Add(BarItem item) { var l = new BarItemLink(item); Add(l); return l; }
+    protected override void InsertItem(int index, BarItemLink item) { base.InsertItem(index, item); Changed?.Invoke(this, EventArgs.Empty); }
+    protected override void RemoveItem(int index) { base.RemoveItem(index); Changed?.Invoke(this, EventArgs.Empty); }
+    protected override void ClearItems() { base.ClearItems(); Changed?.Invoke(this, EventArgs.Empty); }
+  }
+
+  public class BarItems : Collection<BarItem>
+  {
+    public void AddRange(params BarItem[] items) { foreach (var i in items) Add(i); }
+  }
+
+  public class BarDockControl : Control
+  {
+    public BarManager Manager { get; set; }
+  }
+
+  public class BarDockControls : Collection<BarDockControl> { }
+
+  /// <summary>Holds bar items for a form; the project's forms use it only to own their popup menus' items.</summary>
+  public class BarManager : Component, ISupportInitialize
+  {
+    public BarManager() { }
+    public BarManager(IContainer container) { container?.Add(this); }
+    void ISupportInitialize.BeginInit() { }
+    void ISupportInitialize.EndInit() { }
+    public BarDockControls DockControls { get; } = new BarDockControls();
+    public Control Form { get; set; }
+    public BarItems Items { get; } = new BarItems();
+    public int MaxItemId { get; set; }
+  }
+
+  public class LinkPersistInfo
+  {
+    public LinkPersistInfo(BarItem item) { Item = item; }
+    public LinkPersistInfo(BarLinkUserDefines userDefines, BarItem item, BarItemPaintStyle paintStyle) { Item = item; PaintStyle = paintStyle; }
+    public BarItem Item { get; }
+    public BarItemPaintStyle PaintStyle { get; }
+  }
+
+  public class LinksInfo : Collection<LinkPersistInfo>
+  {
+    public void AddRange(params LinkPersistInfo[] items) { foreach (var i in items) Add(i); }
+  }
+
+  /// <summary>A context menu of bar items (LinksPersistInfo), shown as a ContextMenuStrip.</summary>
+  public class PopupMenu : Component, ISupportInitialize, IDXDropDownControl
+  {
+    public PopupMenu() { }
+    public PopupMenu(IContainer container) { container?.Add(this); }
+    void ISupportInitialize.BeginInit() { }
+    void ISupportInitialize.EndInit() { }
+    public LinksInfo LinksPersistInfo { get; } = new LinksInfo();
+    public BarManager Manager { get; set; }
+    public string Name { get; set; }
+
+    public void ShowPopup(Control owner, Point location)
+    {
+      var m = new ContextMenuStrip();
+      foreach (var l in LinksPersistInfo) if (l.Item != null) m.Items.Add(l.Item.CreateToolStripItem(new BarItemLink(l.Item), false));
+      m.Closed += (s, e) => owner.BeginInvoke((Action)m.Dispose);
+      m.Show(owner, location);
+    }
+
+    public void ShowPopup(Point screenPoint)
+    {
+      var f = Form.ActiveForm;
+      if (f != null) ShowPopup(f, f.PointToClient(screenPoint));
+    }
+  }
+
+  /// <summary>A panel a menu may show; kept hidden.</summary>
+  public class PopupControlContainer : Panel, ISupportInitialize
+  {
+    public PopupControlContainer() { Visible = false; }
+    public PopupControlContainer(IContainer container) : this() { }
+    void ISupportInitialize.BeginInit() { }
+    void ISupportInitialize.EndInit() { }
+    public AppearanceObject Appearance { get; } = new AppearanceObject();
+    public new DevExpress.XtraEditors.Controls.BorderStyles BorderStyle { get; set; }
+    public RibbonControl Ribbon { get; set; }
+  }
+}
+
+namespace DevExpress.XtraBars.Alerter
+{
+  public enum AlertFormControlBoxPosition { Top, Right }
+  public enum AlertFormShowingEffect { FadeIn, SlideHorizontal, SlideVertical, MoveHorizontal, MoveVertical }
+
+  public class AlertButton
+  {
+    public string Hint { get; set; }
+    public BaseImageOptions ImageOptions { get; } = new BaseImageOptions();
+    public string Name { get; set; }
+  }
+
+  public class AlertButtonCollection : Collection<AlertButton> { }
+
+  /// <summary>Shows a small toast (caption and text) at the bottom right of the screen for AutoFormDelay ms.</summary>
+  public class AlertControl : Component
+  {
+    public AlertControl() { }
+    public AlertControl(IContainer container) { container?.Add(this); }
+    public bool AllowHotTrack { get; set; }
+    public AppearanceObject AppearanceCaption { get; } = new AppearanceObject();
+    public AppearanceObject AppearanceText { get; } = new AppearanceObject();
+    public int AutoFormDelay { get; set; } = 7000;
+    public AlertButtonCollection Buttons { get; } = new AlertButtonCollection();
+    public AlertFormControlBoxPosition ControlBoxPosition { get; set; }
+    public AlertFormShowingEffect FormShowingEffect { get; set; }
+    public bool ShowPinButton { get; set; }
+    public bool ShowToolTips { get; set; }
+
+    public void Show(Form owner, string caption, string text)
+    {
+      var f = new Form { FormBorderStyle = FormBorderStyle.FixedToolWindow, ShowInTaskbar = false, TopMost = true, StartPosition = FormStartPosition.Manual, Size = new Size(300, 110), Text = caption ?? "" };
+      var l = new Label { Dock = DockStyle.Fill, Text = text ?? "", Padding = new Padding(8) };
+      AppearanceText.ApplyTo(l);
+      f.Controls.Add(l);
+      var wa = Screen.PrimaryScreen.WorkingArea;
+      f.Location = new Point(wa.Right - f.Width - 8, wa.Bottom - f.Height - 8);
+      var t = new Timer { Interval = Math.Max(1000, AutoFormDelay) };
+      t.Tick += (s, e) => { t.Dispose(); f.Close(); };
+      f.FormClosed += (s, e) => { t.Dispose(); f.Dispose(); };
+      if (owner != null) f.Show(owner); else f.Show();
+      t.Start();
+    }
+  }
+}
+
+namespace DevExpress.XtraBars.Navigation
+{
+  public enum ItemShowMode { Default, Image, Text, ImageAndText, ImageOrText }
+
+  public class NavigationPageProperties
+  {
+    public ItemShowMode ShowMode { get; set; }
+  }
+
+  public class NavigationPageBase : TabPage
+  {
+    public NavigationPageProperties Properties { get; } = new NavigationPageProperties();
+  }
+
+  /// <summary>A tab page whose Caption is the tab text.</summary>
+  public class TabNavigationPage : NavigationPageBase
+  {
+    public string Caption { get { return Text; } set { Text = value; } }
+    public BaseImageOptions ImageOptions { get; } = new BaseImageOptions();
+    public ItemShowMode ItemShowMode { get; set; }
+  }
+
+  public class NavigationPageCollection
+  {
+    readonly TabPane pane;
+    public NavigationPageCollection(TabPane pane) { this.pane = pane; }
+    public void AddRange(params NavigationPageBase[] pages) { pane.TabPages.AddRange(pages); }
+    public int Count { get { return pane.TabPages.Count; } }
+    public NavigationPageBase this[int index] { get { return (NavigationPageBase)pane.TabPages[index]; } }
+  }
+
+  public class TabPane : TabControl, ISupportInitialize
+  {
+    public TabPane() { Pages = new NavigationPageCollection(this); }
+    void ISupportInitialize.BeginInit() { }
+    void ISupportInitialize.EndInit() { }
+    public NavigationPageProperties PageProperties { get; } = new NavigationPageProperties();
+    public NavigationPageCollection Pages { get; }
+    public Size RegularSize { get; set; }
+    public NavigationPageBase SelectedPage { get { return (NavigationPageBase)SelectedTab; } set { SelectedTab = value; } }
+    public int SelectedPageIndex { get { return SelectedIndex; } set { SelectedIndex = value; } }
+    public DevExpress.Utils.Animation.Transitions TransitionType { get; set; }
+  }
+}
