@@ -123,16 +123,81 @@ namespace DevExpress.XtraBars
     }
   }
 
-  /// <summary>An editor (RepositoryItem) placed on a bar; shown as a text box.</summary>
+  /// <summary>An editor (RepositoryItem) placed on a bar: a combo box for a lookup (DataSource, DisplayMember,
+  /// ValueMember), else a text box. EditValue is the chosen value; EditValueChanged tells of a change.</summary>
   public class BarEditItem : BarItem
   {
+    object editValue;
+    readonly List<ToolStripItem> editors = new List<ToolStripItem>();
+    bool syncing;
+
     public DevExpress.XtraEditors.Repository.RepositoryItem Edit { get; set; }
     public int EditWidth { get; set; }
-    public object EditValue { get; set; }
+    public event EventHandler EditValueChanged;
+
+    public object EditValue
+    {
+      get { return editValue; }
+      set
+      {
+        if (value == DBNull.Value) value = null;
+        if (Equals(editValue, value)) return;
+        editValue = value;
+        Sync();
+        EditValueChanged?.Invoke(this, EventArgs.Empty);
+      }
+    }
+
+    void Sync()
+    {
+      syncing = true;
+      try
+      {
+        foreach (var t in editors)
+        {
+          if (t is ToolStripComboBox cb)
+          {
+            if (editValue == null) cb.ComboBox.SelectedIndex = -1;
+            else if (!string.IsNullOrEmpty(cb.ComboBox.ValueMember)) cb.ComboBox.SelectedValue = editValue;
+            else cb.Text = Convert.ToString(editValue);
+          }
+          else t.Text = Convert.ToString(editValue);
+        }
+      }
+      finally { syncing = false; }
+    }
+
     internal override ToolStripItem CreateToolStripItem(BarItemLink link, bool large)
     {
-      var t = new ToolStripTextBox { Width = EditWidth > 0 ? EditWidth : 100, Text = Convert.ToString(EditValue) };
-      t.TextChanged += (s, e) => EditValue = t.Text;
+      int w = EditWidth > 0 ? EditWidth : 100;
+      ToolStripItem t;
+      var lookup = Edit as DevExpress.XtraEditors.Repository.RepositoryItemLookUpEdit;
+      if (lookup != null)
+      {
+        var cb = new ToolStripComboBox { DropDownStyle = ComboBoxStyle.DropDownList, AutoSize = false, Width = w };
+        cb.ComboBox.BindingContext = new BindingContext();
+        cb.ComboBox.DisplayMember = lookup.DisplayMember ?? "";
+        cb.ComboBox.ValueMember = lookup.ValueMember ?? "";
+        cb.ComboBox.DataSource = lookup.DataSource;
+        cb.ComboBox.SelectedIndex = -1;
+        cb.ComboBox.SelectedIndexChanged += (s, e) =>
+        {
+          if (syncing) return;
+          var c = cb.ComboBox;
+          EditValue = c.SelectedIndex < 0 ? null : string.IsNullOrEmpty(c.ValueMember) ? c.SelectedItem : c.SelectedValue;
+        };
+        t = cb;
+      }
+      else
+      {
+        var tb = new ToolStripTextBox { Width = w };
+        tb.TextChanged += (s, e) => { if (!syncing) EditValue = tb.Text; };
+        t = tb;
+      }
+      t.ToolTipText = Caption;
+      editors.Add(t);
+      t.Disposed += (s, e) => editors.Remove(t);
+      Sync();
       return t;
     }
   }
