@@ -21,7 +21,7 @@ Imports Bridator.Framework.Base.Pres_GestioneFormApplicativo
 Public Class GestioneChm
 
 #Region " Declaration "
-    Private Shared _dsChm As dsChm
+    Private Shared _dsChm As dsS540Chm
 
     ''' <summary>
     ''' IstrMinisteriali opens the manual at bookmark 2. The other values use bookmark 1.
@@ -199,16 +199,16 @@ Public Class GestioneChm
     Private Shared Function _HtmlPage(ByVal objForm As Form, ByVal objTipoHtm As TipoHtm, ByVal strPathProcedura As String, Optional ByVal strIdRichiamo As String = "") As String
         Dim blnModSetUp As Boolean = _IsUserForSetUpChm()
         If blnModSetUp Then
-            _dsChm = New dsChm
+            _dsChm = New dsS540Chm
             _dsChm.EnforceConstraints = False
             _dsChm.ReadXml(_FileRichiami(strPathProcedura))
         ElseIf _dsChm Is Nothing Then
-            _dsChm = New dsChm
+            _dsChm = New dsS540Chm
             _dsChm.EnforceConstraints = False
             _dsChm.ReadXml(_FileRichiami(strPathProcedura))
         End If
         Dim strPagHtm As String = String.Empty
-        Dim drwS540 As dsChm.S540ChmRow = Nothing
+        Dim drwS540 As dsS540Chm.S540ChmRow = Nothing
         ' An explicit pointer id takes precedence over the form. Zoom and MessageList keys
         ' need a non-null Owner, and Zoom also needs a non-null Tag.
         If Not String.IsNullOrEmpty(strIdRichiamo) Then
@@ -257,7 +257,7 @@ Public Class GestioneChm
            strFileChm = strFileChm & Path.DirectorySeparatorChar
         strFileChm = strFileChm & "CHMSetUp.Xml"
         If Not File.Exists(strFileChm) Then Return False
-        Dim dsChm As New dsChm
+        Dim dsChm As New dsS540Chm
         dsChm.ReadXml(strFileChm)
         Dim strUser As String = String.Empty
         Try
@@ -267,7 +267,7 @@ Public Class GestioneChm
 
         End Try
 
-        Dim drwS540 As dsChm.S540ChmRow = dsChm.S540Chm.FindByKey(strUser)
+        Dim drwS540 As dsS540Chm.S540ChmRow = dsChm.S540Chm.FindByKey(strUser)
         If drwS540 Is Nothing Then Return False
         Return True
     End Function
@@ -276,17 +276,17 @@ Public Class GestioneChm
     ''' The designer assembly path is read from the "Designer" row's S540_Title. The constructor
     ''' argument order must match the designer's constructor, which receives the shared _dsChm.
     ''' </summary>
-    Private Shared Sub _CreateIstanceManualeDesigner(ByVal objForm As Form, ByVal objTipoHtm As TipoHtm, ByVal drwS540 As dsChm.S540ChmRow, ByVal strPathProcedura As String)
+    Private Shared Sub _CreateIstanceManualeDesigner(ByVal objForm As Form, ByVal objTipoHtm As TipoHtm, ByVal drwS540 As dsS540Chm.S540ChmRow, ByVal strPathProcedura As String)
         Dim strFilePuntatori As String = _FileRichiami(strPathProcedura)
         If String.IsNullOrEmpty(strFilePuntatori) Then Exit Sub
         Dim strPathMan As String = _PathManuale(strPathProcedura)
         If String.IsNullOrEmpty(strPathMan) Then Exit Sub
         Dim strPathBase As String = AppDomain.CurrentDomain.BaseDirectory
         If Not strPathBase.EndsWith("\") Then strPathBase = strPathBase & "\"
-        Dim dsChm As New dsChm
+        Dim dsChm As New dsS540Chm
         dsChm.ReadXml(strPathBase & "CHMSetUp.Xml")
 
-        Dim drwS540ChmDes As dsChm.S540ChmRow = dsChm.S540Chm.FindByKey("Designer")
+        Dim drwS540ChmDes As dsS540Chm.S540ChmRow = dsChm.S540Chm.FindByKey("Designer")
         If drwS540ChmDes Is Nothing Then Exit Sub
         Dim objAssembly As Assembly = Assembly.LoadFrom(drwS540ChmDes.S540_Title)
 

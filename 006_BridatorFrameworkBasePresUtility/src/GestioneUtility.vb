@@ -74,7 +74,7 @@ Public Class GestioneUtility
         ' Available constants is viewed in file searchable word COLOR_CONSTANT, which you may find in SDK 
         ' LOGPIXELSX and LOGPIXELSY are constants of information mode  with return information about pixels       
         '   
-        nVitColors = CDec(Math.Pow(2, WinApi.GetDeviceCaps(hWndDeviceContext, WinApi.GET_INFORMATION_MODE_CONSTANTS.PLANES) * WinApi.GetDeviceCaps(hWndDeviceContext, WinApi.GET_INFORMATION_MODE_CONSTANTS.BITSPIXEL)))
+        nVitColors = CDec(Math.Pow(2, WinApi.GetDeviceCaps(hWndDeviceContext, WinApi.PLANES) * WinApi.GetDeviceCaps(hWndDeviceContext, WinApi.BITSPIXEL)))
         ' The device context is released with the window it was taken from, after both reads.
         WinApi.ReleaseDC(hWndDesktop, hWndDeviceContext)
 
