@@ -39,13 +39,13 @@ Partial Class frmExplorer
         Me.pnlExplorer = New System.Windows.Forms.Panel()
         Me.pnlRemote = New System.Windows.Forms.Panel()
         Me.Splitter3 = New System.Windows.Forms.Splitter()
-        Me.lvwExplorerRemote = New Bridator.Framework.Base.Pres_Utility.MyDialogListView()
-        Me.tvwFoldersRemote = New Bridator.Framework.Base.Pres_Utility.MyDialogTreeView()
+        Me.lvwExplorerRemote = New Bridator.Framework.Base.Pres_FileDialog.MyDialogListView()
+        Me.tvwFoldersRemote = New Bridator.Framework.Base.Pres_FileDialog.MyDialogTreeView()
         Me.Splitter1 = New System.Windows.Forms.Splitter()
         Me.pnlSaas = New System.Windows.Forms.Panel()
         Me.Splitter2 = New System.Windows.Forms.Splitter()
-        Me.lvwExplorerSaas = New Bridator.Framework.Base.Pres_Utility.MyDialogListView()
-        Me.tvwFoldersSaas = New Bridator.Framework.Base.Pres_Utility.MyDialogTreeView()
+        Me.lvwExplorerSaas = New Bridator.Framework.Base.Pres_FileDialog.MyDialogListView()
+        Me.tvwFoldersSaas = New Bridator.Framework.Base.Pres_FileDialog.MyDialogTreeView()
         Me.ilFoldersRemote = New System.Windows.Forms.ImageList(Me.components)
         Me.tlsMain.SuspendLayout()
         Me.pnlExplorer.SuspendLayout()
@@ -299,12 +299,12 @@ Partial Class frmExplorer
     Friend WithEvents pnlExplorer As System.Windows.Forms.Panel
     Friend WithEvents Splitter1 As System.Windows.Forms.Splitter
     Friend WithEvents pnlSaas As System.Windows.Forms.Panel
-    Friend WithEvents lvwExplorerSaas As Bridator.Framework.Base.Pres_Utility.MyDialogListView
-    Friend WithEvents tvwFoldersSaas As Bridator.Framework.Base.Pres_Utility.MyDialogTreeView
+    Friend WithEvents lvwExplorerSaas As Bridator.Framework.Base.Pres_FileDialog.MyDialogListView
+    Friend WithEvents tvwFoldersSaas As Bridator.Framework.Base.Pres_FileDialog.MyDialogTreeView
     Friend WithEvents pnlRemote As System.Windows.Forms.Panel
     Friend WithEvents Splitter3 As System.Windows.Forms.Splitter
-    Friend WithEvents lvwExplorerRemote As Bridator.Framework.Base.Pres_Utility.MyDialogListView
-    Friend WithEvents tvwFoldersRemote As Bridator.Framework.Base.Pres_Utility.MyDialogTreeView
+    Friend WithEvents lvwExplorerRemote As Bridator.Framework.Base.Pres_FileDialog.MyDialogListView
+    Friend WithEvents tvwFoldersRemote As Bridator.Framework.Base.Pres_FileDialog.MyDialogTreeView
     Friend WithEvents Splitter2 As System.Windows.Forms.Splitter
     Friend WithEvents ilFoldersRemote As System.Windows.Forms.ImageList
 

@@ -1,6 +1,8 @@
 Imports System.Runtime.InteropServices
 Imports System.IO
 Imports Bridator.Framework.Base.Pres_Utility
+Imports Bridator.Framework.Base.Pres_FileDialog.GestSystem
+Imports Bridator.Framework.Base.Pres_FileDialog.GestDirAndFiles
 
 Public Class frmExplorer
 

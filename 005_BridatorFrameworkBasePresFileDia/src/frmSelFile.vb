@@ -1008,7 +1008,7 @@ Public Class frmSelFile
 
         '--- Select path ---
         If strInitialDirectory <> String.Empty Then
-            Dim strSelect As String = GestDirAndFiles.SelectedPath(Me.tvwFolders, Me._strDrive, strInitialDirectory, Me.Text)
+            GestDirAndFiles.SelectedPath(Me.tvwFolders, Me._strDrive, strInitialDirectory, Me.Text)
         End If
 
         '-- Set value to FileName TextBox and search in listview ----
