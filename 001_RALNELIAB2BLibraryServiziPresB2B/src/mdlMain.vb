@@ -51,7 +51,7 @@ Friend Module mdlMain
     ''' is where bridator XML is saved.
     ''' </summary>
     Private Structure B2BInteropFileIdentifier_Type
-        Public ArchiveId As [String]
+        Public ArchiveId As Guid
         Public [FileName] As [String]
         Public FullFileNameOut As String
     End Structure
@@ -61,13 +61,14 @@ Friend Module mdlMain
     End Structure
 
     ''' <summary>
-    ''' Request of ViewFile; the four strings are passed unchanged to ServiziB2B.ViewFile.
+    ''' Request of ViewFile; the four values are passed unchanged to ServiziB2B.ViewFile (Style by
+    ''' name, Size and Location as text such as "800, 600").
     ''' </summary>
     Private Structure B2BInteropViewFile_Type
-        Public Style As String
+        Public Style As RALNELIA.B2B.Library.InvoicingBaseTypes.StyleSheet_Type.Sheet_Type
         Public FullFileName As String
-        Public Size As String
-        Public Location As String
+        Public Size As System.Drawing.Size
+        Public Location As System.Drawing.Point
     End Structure
 
 #End Region

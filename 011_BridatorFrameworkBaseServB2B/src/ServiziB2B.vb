@@ -121,7 +121,7 @@ Public Class ServiziB2B
       If objNode IsNot Nothing Then
         ' Only a value equal to "false", ignoring case, disables keep-alive; a missing key or any
         ' other value keeps it on. ExportBook and ExportDownload turn it off regardless.
-        _boolKeepAliveConnection = IIf(objNode.Attributes.Item("value").Value.ToLower() = "false", False, True)
+        _boolKeepAliveConnection = IIf(objNode.Attributes.ItemOf("value").Value.ToLower() = "false", False, True)
       End If
 
       'Prepara l'assembly contenente lo strumento Newtonsoft.Json per convertire automaticamente le strutture dati
@@ -145,14 +145,14 @@ Public Class ServiziB2B
 
         Dim objFound As dsInfoLogin.InfoLoginRow = SHRData.Find(strUsername, strPassword)
         If objFound Is Nothing Then
-          Dim strLoginTicketUrl As String = objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='API_GetTicket']").Attributes.Item("value").Value
+          Dim strLoginTicketUrl As String = objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='API_GetTicket']").Attributes.ItemOf("value").Value
           'Richiesta di autenticazione che restituisce un ticket
-          Dim strPostLoginData As String = String.Format("grant_type=password&username={0}&password={1}&service={2}/", strUsername, Web.HttpUtility.HtmlEncode(strPassword), objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='API_LoginService']").Attributes.Item("value").Value)
+          Dim strPostLoginData As String = String.Format("grant_type=password&username={0}&password={1}&service={2}/", strUsername, Web.HttpUtility.HtmlEncode(strPassword), objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='API_LoginService']").Attributes.ItemOf("value").Value)
           ' The ticket returned here becomes the whole body of the validation request.
           Dim strTicket As String = _GetRequest(Of String)(strPostLoginData, strLoginTicketUrl, True)
 
           'Validazione ticket
-          Dim strLoginTicketValidationUrl As String = objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='API_TicketValidate']").Attributes.Item("value").Value
+          Dim strLoginTicketValidationUrl As String = objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='API_TicketValidate']").Attributes.ItemOf("value").Value
           strPostLoginData = String.Format("ticket={0}", strTicket)
           strJsonLoginResponse = _GetRequest(Of String)(strPostLoginData, strLoginTicketValidationUrl, True)
 
@@ -263,61 +263,61 @@ Public Class ServiziB2B
         ' NullReferenceException, is reported by name below. If login failed, strUrlBase is empty
         ' and each URL is just the configured value.
         strKey = "API_BookFileName"
-        _strUrl_BookFileName = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_BookFileName = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_SendFile"
-        _strUrl_SendFile = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_SendFile = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_ImportFile"
-        _strUrl_ImportFile = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_ImportFile = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_MarkDocumentAsRegistered"
-        _strUrl_MarkDocumentAsRegistered = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_MarkDocumentAsRegistered = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_MarkDocumentAsRegisteredV3"
-        _strUrl_MarkDocumentAsRegisteredV3 = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_MarkDocumentAsRegisteredV3 = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_MarkDocumentAsRegisteredV4"
-        _strUrl_MarkDocumentAsRegisteredV4 = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_MarkDocumentAsRegisteredV4 = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_ListDocuments"
-        _strUrl_ListDocument = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_ListDocument = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_ListDocumentsV2_1"
-        _strUrl_ListDocumentV2_1 = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_ListDocumentV2_1 = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_ListDocumentsV3"
-        _strUrl_ListDocumentV3 = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_ListDocumentV3 = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_GetDocument"
-        _strUrl_GetDocument = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_GetDocument = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_GetDocumentV2"
-        _strUrl_GetDocumentV2 = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_GetDocumentV2 = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_GetDocumentV3"
-        _strUrl_GetDocumentV3 = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_GetDocumentV3 = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_GetXmlFileSendingState"
-        _strUrl_GetXmlFileSendingState = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_GetXmlFileSendingState = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_GetXmlFileArchiveState"
-        _strUrl_GetXmlFileArchiveState = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_GetXmlFileArchiveState = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_GetReceipt"
-        _strUrl_GetReceipt = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_GetReceipt = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_GetReceipts"
-        _strUrl_GetReceipts = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_GetReceipts = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_ExportBook"
-        _strUrl_ExportBook = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_ExportBook = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_ExportBookDownload"
-        _strUrl_ExportBookDownload = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_ExportBookDownload = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
         strKey = "API_ListErrors"
-        _strUrl_ListErrors = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.Item("value").Value
+        _strUrl_ListErrors = strUrlBase & objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='" & strKey & "']").Attributes.ItemOf("value").Value
 
       Catch nullEx As NullReferenceException
         Throw New Exception("Chiave '" & strKey & "' non presente all'interno del file di configurazione")
@@ -1170,7 +1170,7 @@ Public Class ServiziB2B
     'Recupera l'url tramite file config
     Dim objConfigD As New Xml.XmlDocument()
     objConfigD.Load(strConfigFileName)
-    Dim strWebUrl As String = objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='WEB_Url']").Attributes.Item("value").Value
+    Dim strWebUrl As String = objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='WEB_Url']").Attributes.ItemOf("value").Value
     Dim strURL As String = strWebUrl & "#/silent?user=" & strUser1 & "&password=" & strPsw1 & "&page=home"
     Dim objProc As New Pres_Utility.CreateProcess(strURL, Nothing, "", ProcessWindowStyle.Normal, False)
   End Sub
