@@ -57,7 +57,7 @@ namespace DevExpress.Utils
     {
       if (c == null) return;
       if (font != null) c.Font = font;
-      if (!back.IsEmpty) c.BackColor = back;
+      if (!back.IsEmpty) try { c.BackColor = back; } catch (ArgumentException) { } // a transparent colour where the control takes none
       if (!fore.IsEmpty) c.ForeColor = fore;
     }
 
