@@ -228,7 +228,9 @@ public class B2BHub : IService
     private static string SubjectId(XDocument x, string party)
     {
         var id = x.Descendants().FirstOrDefault(e => e.Name.LocalName == party)?.Descendants().FirstOrDefault(e => e.Name.LocalName == "IdFiscaleIVA");
-        return id == null ? "" : (Child(id, "IdPaese") + Child(id, "IdCodice")).ToUpperInvariant();
+        if (id != null) return (Child(id, "IdPaese") + Child(id, "IdCodice")).ToUpperInvariant();
+        var cf = x.Descendants().FirstOrDefault(e => e.Name.LocalName == party)?.Descendants().FirstOrDefault(e => e.Name.LocalName == "CodiceFiscale");
+        return cf == null ? "" : ("IT" + cf.Value).ToUpperInvariant();
     }
 
     private static string Receipt(string kind, int sdiId, string fileName, DateTime now, JsonObject meta)
@@ -403,5 +405,5 @@ public class B2BHub : IService
     private static JsonObject Ok(JsonNode data) => new JsonObject { ["success"] = true, ["Error"] = null, ["Data"] = data };
 
     public static JsonObject Err(string code, string description) =>
-        new JsonObject { ["success"] = false, ["Error"] = new JsonObject { ["error"] = code, ["error_description"] = description }, ["Data"] = null };
+        new JsonObject { ["success"] = false, ["Error"] = new JsonObject { ["error"] = code, ["error_description"] = description } };
 }

@@ -19,7 +19,7 @@ public static class Program
 {
     public static readonly List<IService> Services = new()
     {
-        new B2BHub(), new BulkImportService(), new SicurezzaService(), new LicensingService(),
+        new BulkImportService(), new B2BHub(), new SicurezzaService(), new LicensingService(),
         new DelegaAdEService(), new ContributoFondoPerdutoService(), new ComunicazioneAmbientiSanificazioneService(),
     };
 
