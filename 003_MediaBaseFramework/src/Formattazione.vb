@@ -14,6 +14,7 @@ Public Class Formattazione
     CampoDouble
     CampoDecimal
     CampoText
+    Generico_2D
   End Enum
 #End Region
 
@@ -61,7 +62,7 @@ Public Class Formattazione
         If (simbolo.Length > 0) Then valore = simbolo & " " & valore
         Return valore
 
-      Case TipoFor.CampoDecimal
+      Case TipoFor.CampoDecimal, TipoFor.Generico_2D
         valore = EliminaSimboloValuta(valore, simbolo)
         If (decimali > 0) Then
           valore = Decimal.Parse(valore).ToString("#,##0." & Stringhe.DuplicaCarattere(decimali, "0"c))

@@ -16,7 +16,7 @@ Partial Public Class XfrmGestioneRicetta
         ''' Bound by name to the JSON key, so renaming breaks deserialization; a missing key leaves
         ''' Nothing.
         ''' </summary>
-        Property _messages As List(Of Message)
+        Property _messages As List(Of frmProvavb.Message)
     End Class
 
 #End Region

@@ -1,5 +1,7 @@
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraEditors.Controls
+Imports System.Data.SqlClient
+Imports Media.Base.Framework
 
 Public Class XfrmNewPassword
 
@@ -32,5 +34,19 @@ Public Class XfrmNewPassword
             txtNewPwd2.Properties.PasswordChar = vbNullChar
             CType(txtNewPwd2.Properties.Buttons(0).ImageOptions, SimpleButtonImageOptions).ImageIndex = 1
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Salva la nuova password dell'utente collegato (ripetuta uguale); toglie la scadenza e la
+    ''' richiesta di cambio al prossimo accesso. Con password diverse o vuote la finestra resta aperta.
+    ''' </summary>
+    Private Sub btnSalva_Click(sender As Object, e As EventArgs) Handles btnSalva.Click
+        If txtNewPwd.Text = "" OrElse txtNewPwd.Text <> txtNewPwd2.Text Then
+            Messaggi.Avviso("Le due password non coincidono.", "Attenzione...")
+            Me.DialogResult = DialogResult.None
+            Exit Sub
+        End If
+        SqlHelper.ExecCommand(GetConnectionString, "Update Utenti Set Password=@Password, DataScadenzaPassword=Null, CambioPasswordProssimoAccesso=0 Where IdUtente=@IdUtente", CommandType.Text,
+                              {New SqlParameter("@Password", txtNewPwd.Text), New SqlParameter("@IdUtente", Utente.idUtente)})
     End Sub
 End Class

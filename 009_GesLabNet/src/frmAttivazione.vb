@@ -86,7 +86,7 @@ Public Class frmAttivazione
             Messaggi.Critico("Codice sblocco non valido.Riprovare con altro codice.", "Attenzione...")
             Exit Sub
         End If
-        Crittografia.SerializeConnString(txtAzienda.Text, txtPiva.Text, Tastii, txtCodX.Text)
+        Crittografia.SerializeConnString(txtAzienda.Text, txtPiva.Text, Tastii, txtCodX.Text, "", "")
         Me.Close()
 
     End Sub

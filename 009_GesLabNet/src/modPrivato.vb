@@ -318,7 +318,7 @@ Module modPrivato
         Dim Bollo As Double
     End Structure
 
-    Public Sub AddColumnsGridRicerca(ByVal nIndiceColonna As Integer, ByVal strNomeColonna As String, strFieldColonna As String, ByVal nLarghezzaColonna As Integer, ByVal nTipoFormattazione As DevExpress.Utils.FormatType, ByVal strFormattazione As String, ByVal nTipoOrdinamento As DevExpress.XtraGrid.ColumnSortMode, ByVal bColonnaVisibile As Boolean, bColonnaSomma As Boolean, nDecimali As Integer, Optional ByVal cFiltro As Boolean = False, Optional ByVal sValoreFiltro As Object = "")
+    Public Sub AddColumnsGridRicerca(ByVal nIndiceColonna As Integer, ByVal strNomeColonna As String, strFieldColonna As String, ByVal nLarghezzaColonna As Integer, Optional ByVal nTipoFormattazione As DevExpress.Utils.FormatType = DevExpress.Utils.FormatType.None, Optional ByVal strFormattazione As String = "", Optional ByVal nTipoOrdinamento As DevExpress.XtraGrid.ColumnSortMode = DevExpress.XtraGrid.ColumnSortMode.Default, Optional ByVal bColonnaVisibile As Boolean = True, Optional bColonnaSomma As Boolean = False, Optional nDecimali As Integer = 0, Optional ByVal cFiltro As Boolean = False, Optional ByVal sValoreFiltro As Object = "")
         If nIndiceColonna = 0 Then frmGriglia.grdVista.Columns.Clear()
         frmGriglia.grdVista.Columns.AddVisible(strFieldColonna, strNomeColonna)
         nIndiceColonna = frmGriglia.grdVista.Columns.Count - 1
@@ -635,7 +635,7 @@ Module modPrivato
     End Sub
 
     Function ScriviTesto(ByVal strTesto As String) As String
-        If strTesto Is DBNull.Value Then
+        If strTesto Is System.DBNull.Value Then
             ScriviTesto = "''"
         ElseIf strTesto Is Nothing Then
             ScriviTesto = "''"
@@ -646,7 +646,7 @@ Module modPrivato
         End If
     End Function
     Function ScriviNumero(ByVal strTesto As String) As Long
-        If strTesto Is DBNull.Value Then
+        If strTesto Is System.DBNull.Value Then
             ScriviNumero = 0
         ElseIf strTesto.ToString.Trim = "" Then
             ScriviNumero = 0
@@ -656,7 +656,7 @@ Module modPrivato
     End Function
 
     Function ScriviDecimale(ByVal strTesto As String)
-        If strTesto Is DBNull.Value Then
+        If strTesto Is System.DBNull.Value Then
             ScriviDecimale = 0
         ElseIf strTesto.ToString.Trim = "" Then
             ScriviDecimale = 0
@@ -666,7 +666,7 @@ Module modPrivato
     End Function
 
     Function CercaTesto(ByVal strTesto As String) As String
-        If strTesto Is DBNull.Value Then
+        If strTesto Is System.DBNull.Value Then
             CercaTesto = ""
         ElseIf strTesto Is Nothing Then
             CercaTesto = ""

@@ -6,7 +6,7 @@ Namespace GesLabToXml
 ''' </summary>
 Public Class B2BResponse(Of T)
     Property Success As Boolean
-    Property [Error] As ErrorResponse
+    Property [Error] As ResponseAPIErr_Type
     Property Data As T
 End Class
 End Namespace

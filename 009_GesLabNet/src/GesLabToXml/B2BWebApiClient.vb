@@ -87,7 +87,7 @@ Public Class B2BWebApiClient
             'Se non è presente un token, sgancio un eccezione
             If CURRENT_TOKEN.access_token Is Nothing Then
                 ' When no token came back, the same reply text is read again as an error payload.
-                Dim Err = JsonConvert.DeserializeObject(Of ErrorResponse)(Ris)
+                Dim Err = JsonConvert.DeserializeObject(Of ResponseAPIErr_Type)(Ris)
                 Throw New ResponseException(Err)
             End If
             Return True
@@ -230,7 +230,7 @@ Public Class B2BWebApiClient
         Catch wex As WebException
 
             'gestione di eccezioni non serializzate correttamente sollevate dall'API B2B ('Not Found')
-            Dim errr As ErrorResponse = Nothing
+            Dim errr As ResponseAPIErr_Type = Nothing
             Dim jsonMessage As String = String.Empty
             If wex.Response IsNot Nothing Then
                 Dim memoryStream As MemoryStream = TryCast(wex.Response.GetResponseStream(), MemoryStream)
@@ -249,7 +249,7 @@ Public Class B2BWebApiClient
                 ' Only a body that parses as JSON becomes a ResponseException. Anything else keeps
                 ' the original WebException.
                 If IsValidJson(jsonMessage) Then
-                    errr = Newtonsoft.Json.JsonConvert.DeserializeObject(Of ErrorResponse)(jsonMessage)
+                    errr = Newtonsoft.Json.JsonConvert.DeserializeObject(Of ResponseAPIErr_Type)(jsonMessage)
                     Throw New ResponseException(errr)
                 End If
             End If
