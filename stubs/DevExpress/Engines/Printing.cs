@@ -87,7 +87,6 @@ namespace DevExpress.XtraPrinting
             if (PageHeaderFooter is PageHeaderFooter hf)
             {
                 doc.Header = hf.Header.Content.ToArray();
-                doc.HeaderAlignment = hf.Header.LineAlignment;
             }
             PrintingSystem.Document = doc;
         }

@@ -1,6 +1,6 @@
 // Stand-in helper for the DevExpress printing engine (XtraPrinting): a plain table document (header line,
 // column captions, rows of text) laid out on A4 pages, drawn through System.Drawing.Printing (print and
-// print preview) or written as a PDF file of our own (Helvetica text and rules). It replaces the
+// a preview window of pages drawn as images) or written as a PDF file of our own (Helvetica text and rules). It replaces the
 // product's report rendering only as far as grids and data tables are printed; no layout is reproduced.
 using System;
 using System.Collections;
@@ -26,7 +26,6 @@ namespace DevExpress.XtraPrinting
         public List<bool> RightAlign = new List<bool>();
         public List<string[]> Rows = new List<string[]>();
         public bool Landscape;
-        public BrickAlignment HeaderAlignment = BrickAlignment.Near;
         public bool TextOnly;                          // running text: no caption row, no rules, lines wrapped
 
         /// <summary>A text document: the lines wrapped to the page width.</summary>
@@ -81,7 +80,7 @@ namespace DevExpress.XtraPrinting
             while (first || row < Rows.Count)
             {
                 var ops = new List<Op>();
-                float y = Margin + RowH;
+                float y = Margin + RowH + (Header.Any(h => !string.IsNullOrEmpty(h)) ? RowH : 0);
                 if (first)
                 {
                     foreach (var n in Notes) { ops.Add(new Op { X = Margin, Y = y, W = usable, Text = Fit(n, usable, true), Bold = true }); y += RowH; }
@@ -126,7 +125,7 @@ namespace DevExpress.XtraPrinting
                          .Replace("[Pages #]", pages.Count.ToString()).Replace("[Date Printed]", DateTime.Now.ToShortDateString())
                          .Replace("[Time Printed]", DateTime.Now.ToShortTimeString());
                     if (Header.Length == 1) i = 1; // a single part is centred
-                    pages[p].Insert(0, new Op { X = Margin, Y = Margin - 4 + (HeaderAlignment == BrickAlignment.Far ? 8 : 0), W = usable, Text = Fit(t, usable / 3, false), Center = i == 1, Right = i == 2 });
+                    pages[p].Insert(0, new Op { X = Margin, Y = Margin, W = usable, Text = Fit(t, usable / 3, false), Center = i == 1, Right = i == 2 });
                 }
             }
             return pages;
@@ -143,29 +142,69 @@ namespace DevExpress.XtraPrinting
             doc.BeginPrint += (s, e) => { pages = Layout(); index = 0; };
             doc.PrintPage += (s, e) =>
             {
-                var g = e.Graphics;
-                g.PageUnit = GraphicsUnit.Point;
-                using (var f = new Font("Arial", FontSize))
-                using (var fb = new Font("Arial", FontSize, FontStyle.Bold))
-                using (var pen = new Pen(Color.Black, 0.5f))
-                {
-                    foreach (var op in pages[index])
-                    {
-                        if (op.Line) { g.DrawLine(pen, op.X, op.Y, op.X2, op.Y2); continue; }
-                        var sf = new StringFormat { Alignment = op.Right ? StringAlignment.Far : op.Center ? StringAlignment.Center : StringAlignment.Near, Trimming = StringTrimming.None, FormatFlags = StringFormatFlags.NoWrap };
-                        g.DrawString(op.Text, op.Bold ? fb : f, Brushes.Black, new RectangleF(op.X, op.Y - FontSize - 1, op.W, RowH), sf);
-                    }
-                }
+                DrawPage(e.Graphics, pages[index], 100f / 72);
                 index++;
                 e.HasMorePages = index < pages.Count;
             };
             return doc;
         }
 
+        /// <summary>Draws a page; scale is device units per point (coordinates are scaled here: Mono's text
+        /// drawing does not follow Graphics.PageUnit).</summary>
+        static void DrawPage(Graphics g, List<Op> ops, float scale)
+        {
+            using (var f = new Font("Arial", FontSize))
+            using (var fb = new Font("Arial", FontSize, FontStyle.Bold))
+            using (var pen = new Pen(Color.Black, 0.5f * scale))
+            {
+                foreach (var op in ops)
+                {
+                    if (op.Line) { g.DrawLine(pen, op.X * scale, op.Y * scale, op.X2 * scale, op.Y2 * scale); continue; }
+                    var font = op.Bold ? fb : f;
+                    float w = op.Right || op.Center ? g.MeasureString(op.Text, font).Width : 0;
+                    float x = op.Right ? op.X * scale + op.W * scale - w : op.Center ? (op.X + op.W / 2) * scale - w / 2 : op.X * scale;
+                    g.DrawString(op.Text, font, Brushes.Black, x, (op.Y - FontSize * 0.8f) * scale);
+                }
+            }
+        }
+
+        /// <summary>A preview window of its own (the WinForms print preview needs an installed printer): the pages
+        /// drawn as images, with Print and PDF export.</summary>
         public void ShowPreview(string title, bool modal)
         {
-            var dlg = new PrintPreviewDialog { Document = CreatePrintDocument(), Text = title, Width = 900, Height = 700 };
-            if (modal) dlg.ShowDialog(); else dlg.Show();
+            var f = new Form { Text = title, Width = 900, Height = 750, StartPosition = FormStartPosition.CenterScreen };
+            var pagesPanel = new FlowLayoutPanel { Dock = DockStyle.Fill, AutoScroll = true, FlowDirection = FlowDirection.TopDown, WrapContents = false, BackColor = Color.Gray };
+            var pages = Layout();
+            foreach (var ops in pages)
+            {
+                var bmp = new Bitmap((int)(PageW * 96 / 72), (int)(PageH * 96 / 72));
+                bmp.SetResolution(96, 96);
+                using (var g = Graphics.FromImage(bmp)) { g.Clear(Color.White); DrawPage(g, ops, 96f / 72); }
+                pagesPanel.Controls.Add(new PictureBox { Image = bmp, SizeMode = PictureBoxSizeMode.AutoSize, Margin = new Padding(10) });
+            }
+            var bar = new FlowLayoutPanel { Dock = DockStyle.Top, Height = 34 };
+            var print = new Button { Text = "Stampa...", Width = 90 };
+            print.Click += (s, e) =>
+            {
+                try
+                {
+                    var doc = CreatePrintDocument();
+                    using (var d = new PrintDialog { Document = doc }) if (d.ShowDialog(f) == DialogResult.OK) doc.Print();
+                }
+                catch (Exception ex) { MessageBox.Show(f, ex.Message, title); }
+            };
+            var pdf = new Button { Text = "Esporta PDF...", Width = 110 };
+            pdf.Click += (s, e) =>
+            {
+                using (var d = new SaveFileDialog { Filter = "PDF (*.pdf)|*.pdf" })
+                    if (d.ShowDialog(f) == DialogResult.OK) ExportToPdf(d.FileName);
+            };
+            var close = new Button { Text = "Chiudi", Width = 90 };
+            close.Click += (s, e) => f.Close();
+            bar.Controls.AddRange(new Control[] { print, pdf, close, new Label { Text = pages.Count + (pages.Count == 1 ? " pagina" : " pagine"), AutoSize = true, Padding = new Padding(8, 8, 0, 0) } });
+            f.Controls.Add(pagesPanel);
+            f.Controls.Add(bar);
+            if (modal) { f.ShowDialog(); f.Dispose(); } else f.Show();
         }
 
         // ----- PDF -----
@@ -248,7 +287,8 @@ namespace DevExpress.XtraPrinting
                 {
                     t.Captions.Add(c.HeaderText);
                     t.Widths.Add(Math.Max(10, c.Width));
-                    t.RightAlign.Add(c.DefaultCellStyle.Alignment.ToString().EndsWith("Right") || c.InheritedStyle.Alignment.ToString().EndsWith("Right"));
+                    var vt = Nullable.GetUnderlyingType(c.ValueType ?? typeof(string)) ?? c.ValueType ?? typeof(string);
+                    t.RightAlign.Add(c.InheritedStyle.Alignment.ToString().EndsWith("Right") || vt.IsPrimitive && vt != typeof(bool) || vt == typeof(decimal));
                 }
                 foreach (DataGridViewRow r in grid.Rows)
                 {
