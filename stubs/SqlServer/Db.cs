@@ -43,10 +43,10 @@ public static class Db
 
     public static SqliteConnection Open(string db, Session s)
     {
-        var cn = new SqliteConnection($"Data Source={PathOf(db)};Mode=ReadWrite;Pooling=False;Default Timeout=30");
+        var cn = new SqliteConnection($"Data Source={PathOf(db)};Mode=ReadWrite;Pooling=False;Default Timeout=10");
         cn.Open();
         Exec(cn, "PRAGMA synchronous = OFF");
-        Exec(cn, "PRAGMA busy_timeout = 30000");
+        Exec(cn, "PRAGMA busy_timeout = 10000");
         SqlFunctions.Register(cn, s);
         string masterFile = Path.Combine(DataDir, "master.mdf").Replace("'", "''");
         Exec(cn, $@"

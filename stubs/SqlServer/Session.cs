@@ -454,6 +454,11 @@ public sealed class Session
                     _ => SqlType.Int
                 };
             }
+            if ((t.IsText || t.Name == "varbinary") && t.Length > 0)
+            {   // a computed column whose values are longer than the inferred length
+                int longest = rows.Select(row => row[i] is string s ? s.Length : row[i] is byte[] b ? b.Length : 0).DefaultIfEmpty(0).Max();
+                if (longest > t.Length) t = t.IsText ? (longest > 4000 ? SqlType.NVarCharMax : SqlType.Text(4000)) : SqlType.VarBinaryMax;
+            }
             types[i] = t;
         }
         w.ColMetadata(names, types);

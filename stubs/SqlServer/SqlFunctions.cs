@@ -22,6 +22,7 @@ public static class SqlFunctions
         cn.CreateFunction("ms_now", () => DateTime.Now.ToString(Canonical, Inv), isDeterministic: false);
         cn.CreateFunction("ms_dt", (object v) => ToDateText(v, s.DateFormat));
         cn.CreateFunction("ms_bit", (object v) => v == null ? null : (object)(ToBit(v) ? 1L : 0L));
+        cn.CreateFunction("ms_num", (object v) => v is string t ? ToNumber(t) : v);
         cn.CreateFunction("ms_len", (object v) => v == null ? null : (object)(long)ToText(v).TrimEnd(' ').Length);
         cn.CreateFunction("ms_year", (object v) => v == null ? null : (object)(long)ParseDate(v, s.DateFormat).Year);
         cn.CreateFunction("ms_month", (object v) => v == null ? null : (object)(long)ParseDate(v, s.DateFormat).Month);
@@ -40,6 +41,16 @@ public static class SqlFunctions
         cn.CreateFunction("ms_datepart", (string part, object d) => d == null ? null : (object)DatePart(part, ParseDate(d, s.DateFormat)));
         cn.CreateFunction("ms_concat", (object[] args) => string.Concat(args.Select(a => a == null ? "" : ToText(a))));
         cn.CreateFunction("ms_newid", () => Guid.NewGuid().ToString().ToUpperInvariant(), isDeterministic: false);
+    }
+
+    /// <summary>Implicit conversion of a string to a number column ('' is 0, '12.5' is 12.5).</summary>
+    static object ToNumber(string t)
+    {
+        t = t.Trim();
+        if (t.Length == 0) return 0L;
+        if (long.TryParse(t, NumberStyles.AllowLeadingSign, Inv, out var l)) return l;
+        if (double.TryParse(t, NumberStyles.Float, Inv, out var d)) return d;
+        throw new SqliteException($"MSERR:8114:Error converting data type varchar to numeric.", 1);
     }
 
     public static string ToText(object v) => v switch
@@ -203,7 +214,7 @@ public static class SqlFunctions
             case "int": case "bigint": case "smallint": case "tinyint":
                 return v switch
                 {
-                    long l => l, double d => (long)d, byte[] => 0L,
+                    long l => l, double d => (long)d, byte[] => 0L, string e when e.Trim().Length == 0 => 0L,
                     _ => long.TryParse(ToText(v).Trim(), NumberStyles.AllowLeadingSign, Inv, out var p) ? p
                         : throw new StubException(245, $"Conversion failed when converting the nvarchar value '{v}' to data type {t.Name}.")
                 };

@@ -154,6 +154,12 @@ public sealed class Translator : TSqlFragmentVisitor
             if (e is SelectStarExpression) { ResultHints = ResultHints.Take(i).ToList(); return; }
             if (e is SelectScalarExpression se)
             {
+                if (se.ColumnName != null && se.ColumnName.FirstTokenIndex < se.Expression.FirstTokenIndex)
+                {   // 'Alias' = expression
+                    string alias = se.ColumnName.Value;
+                    Blank(se.FirstTokenIndex, se.Expression.FirstTokenIndex - 1);
+                    After(se.LastTokenIndex, " AS " + Quote("[" + alias.Replace("]", "]]") + "]"));
+                }
                 ResultHints.Add(se.Expression is ColumnReferenceExpression ? null : TypeOf(se.Expression));
                 if (se.ColumnName == null && se.Expression is ColumnReferenceExpression cr && cr.MultiPartIdentifier != null)
                     After(se.LastTokenIndex, " AS " + Quote("[" + cr.MultiPartIdentifier.Identifiers.Last().Value.Replace("]", "]]") + "]"));
@@ -199,6 +205,7 @@ public sealed class Translator : TSqlFragmentVisitor
         if (col == null || value is NullLiteral || value is DefaultLiteral) return;
         if (col.Type.IsDate && !IsDateColumn(value)) Wrap(value, "ms_dt");
         else if (col.Type.Name == "bit" && !(value is IntegerLiteral)) Wrap(value, "ms_bit");
+        else if (col.Type.IsNumber && IsTextValue(value)) Wrap(value, "ms_num");
     }
 
     public override void Visit(UpdateSpecification u)
@@ -252,6 +259,9 @@ public sealed class Translator : TSqlFragmentVisitor
 
     public override void Visit(DeleteSpecification d)
     {
+        int k = d.FirstTokenIndex + 1;
+        while (toks[k].TokenType == TSqlTokenType.WhiteSpace) k++;
+        if (toks[k].TokenType != TSqlTokenType.From) Before(k, "FROM ");
         if (d.FromClause != null) throw NotSupported("DELETE ... FROM ... JOIN");
         if (d.TopRowFilter != null) throw NotSupported("DELETE TOP");
     }
@@ -265,6 +275,8 @@ public sealed class Translator : TSqlFragmentVisitor
         else if (IsDateColumn(r) && !IsDateColumn(l)) Wrap(l, "ms_dt");
         else if (IsNumericCall(l) && IsTextValue(r)) Wrap(r, "0+");
         else if (IsNumericCall(r) && IsTextValue(l)) Wrap(l, "0+");
+        else if (!(l is ColumnReferenceExpression) && !(r is ColumnReferenceExpression) && (IsStringy(l) || IsStringy(r)))
+            After(r.LastTokenIndex, " COLLATE CI");
     }
 
     public override void Visit(BooleanTernaryExpression b)
