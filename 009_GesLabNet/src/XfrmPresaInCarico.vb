@@ -805,7 +805,7 @@ Public Class XfrmPresaInCarico
     ''' This sends operation 3 for the NRE and tax code on screen. On code 0000 the local rows are
     ''' deleted and the screen is cleared. On 9999 the first error text is shown.
     ''' </summary>
-    Private Sub RilascioRicettaInCarico()
+    Friend Sub RilascioRicettaInCarico()
         System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Tls12
         Dim delegatetValidateCertificate As System.Net.Security.RemoteCertificateValidationCallback 'declare variable
         If delegatetValidateCertificate Is Nothing Then 'assign value only when it has no value
