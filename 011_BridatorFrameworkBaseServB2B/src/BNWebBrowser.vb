@@ -188,7 +188,23 @@ Public Class BNWebBrowser
 		End Select
 
 		_objStyle = objStyle
+		_ShowHtmlAsText(objStyle)
 
+	End Sub
+
+	''' <summary>
+	''' Where the browser control has no engine (Mono), the invoice's HTML is shown as text.
+	''' </summary>
+	Private _txtHtml As TextBox
+
+	Private Sub _ShowHtmlAsText(ByVal objStyle As StyleSheet_Type.Sheet_Type)
+		If Type.GetType("Mono.Runtime") Is Nothing Then Return
+		If _txtHtml Is Nothing Then
+			_txtHtml = New TextBox With {.Name = "txtHtml", .Multiline = True, .ReadOnly = True, .WordWrap = False, .ScrollBars = ScrollBars.Both, .Dock = DockStyle.Fill}
+			TabPageDocXml.Controls.Add(_txtHtml)
+			_txtHtml.BringToFront()
+		End If
+		_txtHtml.Text = If(objStyle = StyleSheet_Type.Sheet_Type.Assosoftware, _strFileHtml_1, _strFileHtml_0)
 	End Sub
 
 	Private Function _Xml_CreateXslStyle(ByVal strFileXml As String, ByVal intNumStyle As Integer, ByVal objStyle As StyleSheet_Type.Sheet_Type) As String

@@ -241,7 +241,7 @@ namespace Infragistics.Win.UltraWinToolbars
             foreach (var toolbar in Toolbars)
             {
                 toolbar.Tools.SetManager(this);
-                var strip = new ToolStrip { Dock = DockStyle.Fill, GripStyle = ToolStripGripStyle.Hidden, Text = toolbar.Text };
+                var strip = new ToolStrip { Dock = DockStyle.Fill, GripStyle = ToolStripGripStyle.Hidden, Text = toolbar.Text, LayoutStyle = ToolStripLayoutStyle.Flow };
                 foreach (var tool in toolbar.Tools) strip.Items.Add(CreateItem(tool));
                 area.Controls.Add(strip);
             }
@@ -302,7 +302,7 @@ namespace Infragistics.Win.UltraWinToolbars
             item.ToolTipText = props.ToolTipText;
             item.Enabled = props.Enabled;
             item.Visible = props.Visible;
-            props.Changed += (s, e) => { item.Enabled = props.Enabled; item.Visible = props.Visible; if (props.Width > 0 && tool is LabelTool) { item.AutoSize = false; item.Width = props.Width; } };
+            props.Changed += (s, e) => { item.Enabled = props.Enabled; item.Visible = props.Visible; };
             tool.Item = item;
             var rootTool = Tools.Find(tool.Key);
             if (rootTool != null && rootTool.Item == null) rootTool.Item = item;
