@@ -795,7 +795,14 @@ Friend Class GestUteRidotta
 
         ' The default is empty, so a missing file, section or key returns 0 and this function
         ' returns String.Empty.
-        intRet = _ApiGetPrivateProfileString(strSezione, strId, strRis, strStr, intSize, strFileIni)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            ' Sotto Mono GetPrivateProfileString di kernel32 manca: il file viene letto con IniManagerOnStr.
+            DbConfig.IniManagerOnStr(IO.File.ReadAllText(strFileIni, System.Text.Encoding.Default).Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf), strSezione, strId, strRis)
+            strStr = Left(strRis, intSize - 1)
+            intRet = strStr.Length
+        Else
+            intRet = _ApiGetPrivateProfileString(strSezione, strId, strRis, strStr, intSize, strFileIni)
+        End If
 
         If intRet > 0 Then       'Se ha letto qualcosa
             ' The return value is the number of characters copied, excluding the terminator. Left

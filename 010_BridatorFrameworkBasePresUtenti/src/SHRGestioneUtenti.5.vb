@@ -89,7 +89,7 @@ Partial Public Class SHRGestioneUtenti
         ' The catalogue is read only when a message is shown. ErroreGrave is returned either way.
         If bolDisplayMsg Then
             Dim strMess As String = DbConfig.ReadDbSetting().TextMessaggioById(ServMessaggi.ErrChiamata, aParam) & ControlChars.NewLine
-            strMess = strMess & DbConfig.ReadDbSetting().TextMessaggioById(ServMessaggi.ChiudMnuPri, ProcedureNET.NameLanlatec)
+            strMess = strMess & DbConfig.ReadDbSetting().TextMessaggioById(ServMessaggi.ChiudMnuPri, ProcedureNET.NameItalmenu)
 
             _GestMessageBox(Nothing, strMess, bolDisplayMsg)
         End If

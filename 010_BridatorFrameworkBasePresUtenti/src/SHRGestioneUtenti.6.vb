@@ -264,7 +264,7 @@ Partial Public Class SHRGestioneUtenti
     End Function
 
     ''' <summary>
-    ''' For the program matching ProcedureNET.IdLantatraRev (compared case-insensitively), a DBNull
+    ''' For the program matching ProcedureNET.IdItalworkingRev (compared case-insensitively), a DBNull
     ''' attribute counts as authorized. For any other program the attribute is converted to Boolean
     ''' directly, so it must hold a value that converts to Boolean.
     ''' </summary>
@@ -277,7 +277,7 @@ Partial Public Class SHRGestioneUtenti
         Dim bolValore As Boolean
 
         'ritorna il risultato dell'autorizzazione ad un programma specifico
-        If strProgramKey.ToUpper = ProcedureNET.IdLantatraRev.ToUpper Then
+        If strProgramKey.ToUpper = ProcedureNET.IdItalworkingRev.ToUpper Then
 
             returnValue = Nothing
 

@@ -76,9 +76,9 @@ Partial Public Class SHRGestioneUtenti
         Dim objChiavi As New ChiaviDescrAutorizzazioni
 
         bolRet = True
-        ' Nessuna always grants access. strMessErrore is written only when authorisation is
+        ' NoAutorizzazione always grants access. strMessErrore is written only when authorisation is
         ' denied.
-        If enumTipoAutorizzazione = TipoAutorizzazione.Nessuna Then
+        If enumTipoAutorizzazione = TipoAutorizzazione.NoAutorizzazione Then
             Return bolRet
         Else
             bolRet = _objCurrentProgram.GetAttributeEx(objChiavi.GetChiaveAutorizzazione(enumTipoAutorizzazione))
