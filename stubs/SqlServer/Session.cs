@@ -206,7 +206,7 @@ public sealed class Session
         inRpc = rpc;
         Program.Trace(spid, (rpc ? "rpc " : "batch ") + "[" + Database + "] " + text +
             (pars.Count > 0 ? "  -- " + string.Join(", ", pars.Select(kv => kv.Key + "=" + Show(kv.Value))) : ""));
-        bool failed = false;
+        failed = false;
         try
         {
             var parser = new TSql160Parser(true);
@@ -215,7 +215,7 @@ public sealed class Session
                 throw new StubException(102, errors[0].Message + " (line " + errors[0].Line + ")", 15);
             foreach (var b in ((TSqlScript)script).Batches)
                 foreach (var st in b.Statements)
-                    Statement(st);
+                    Guarded(st);
         }
         catch (StubException ex)
         {
@@ -225,6 +225,23 @@ public sealed class Session
         }
         if (rpc) { w.ReturnStatus(failed ? -6 : 0); w.Done(0xFE, failed ? TdsWriter.DoneError : 0, 0xE0, 0); }
         else w.Done(0xFD, failed ? TdsWriter.DoneError : 0, 0, 0);
+    }
+
+    bool failed;
+
+    // errors that end only their statement on SQL Server; the others (syntax, names, conversions) end the batch
+    static readonly HashSet<int> StatementErrors = new() { 515, 547, 2601, 2627, 8152, 2705, 2714, 1913, 3701, 4902, 4901, 4924, 1752, 1781, 1801, 1088, 2812, 3902, 3903, 3201, 3241, 3102, 5011 };
+
+    void Guarded(TSqlStatement st)
+    {
+        try { Statement(st); }
+        catch (StubException ex) when (StatementErrors.Contains(ex.Number))
+        {
+            failed = true;
+            Program.Trace(spid, $"  -> error {ex.Number}: {ex.Message}");
+            w.Message(true, ex.Number, ex.Class, ex.Message);
+            w.Done(inRpc ? 0xFF : 0xFD, TdsWriter.DoneMore | TdsWriter.DoneError, 0, 0);
+        }
     }
 
     static string Show(object v) => v switch { null => "NULL", byte[] b => $"<{b.Length} bytes>", string s => "'" + (s.Length > 80 ? s.Substring(0, 80) + "..." : s) + "'", _ => v.ToString() };
@@ -279,11 +296,11 @@ public sealed class Session
                     throw new StubException(5011, $"User does not have permission to alter database '{ad.DatabaseName.Value}', the database does not exist, or the database is not in a state that allows access checks.", 14);
                 return;
             case IfStatement ifs:
-                if (Predicate(ifs.Predicate)) Statement(ifs.ThenStatement);
-                else if (ifs.ElseStatement != null) Statement(ifs.ElseStatement);
+                if (Predicate(ifs.Predicate)) Guarded(ifs.ThenStatement);
+                else if (ifs.ElseStatement != null) Guarded(ifs.ElseStatement);
                 return;
             case BeginEndBlockStatement be:
-                foreach (var s in be.StatementList.Statements) Statement(s);
+                foreach (var s in be.StatementList.Statements) Guarded(s);
                 return;
             case BeginTransactionStatement: BeginTran(); Done(0, null); return;
             case CommitTransactionStatement: CommitTran(); Done(0, null); return;
@@ -369,7 +386,7 @@ public sealed class Session
         Match x;
         if ((x = Regex.Match(m, @"MSERR:(\d+):(.*?)'?\.?$")).Success) return new StubException(int.Parse(x.Groups[1].Value), x.Groups[2].Value.TrimEnd('\'') );
         if ((x = Regex.Match(m, @"no such table: (?:main\.)?([^'\s]+)")).Success) return new StubException(208, $"Invalid object name '{x.Groups[1].Value}'.");
-        if ((x = Regex.Match(m, @"no such column: ([^'\s]+)")).Success) return new StubException(207, $"Invalid column name '{x.Groups[1].Value.Split('.').Last()}'.");
+        if ((x = Regex.Match(m, @"no such column: ([^'\s]+)")).Success) return new StubException(207, $"Invalid column name '{x.Groups[1].Value.Split('.').Last().Trim('"')}'.");
         if ((x = Regex.Match(m, @"(?:table|view) ""?([^""\s]+)""? already exists")).Success) return new StubException(2714, $"There is already an object named '{x.Groups[1].Value}' in the database.");
         if ((x = Regex.Match(m, @"index ""?([^""\s]+)""? already exists")).Success)
         {

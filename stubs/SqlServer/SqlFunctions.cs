@@ -21,6 +21,7 @@ public static class SqlFunctions
         cn.CreateCollation("CI", CompareCI);
         cn.CreateFunction("ms_now", () => DateTime.Now.ToString(Canonical, Inv), isDeterministic: false);
         cn.CreateFunction("ms_dt", (object v) => ToDateText(v, s.DateFormat));
+        cn.CreateFunction("ms_dtl", (object v) => ToDateText(v, s.DateFormat, legacy: true));
         cn.CreateFunction("ms_bit", (object v) => v == null ? null : (object)(ToBit(v) ? 1L : 0L));
         cn.CreateFunction("ms_num", (object v) => v is string t ? ToNumber(t) : v);
         cn.CreateFunction("ms_len", (object v) => v == null ? null : (object)(long)ToText(v).TrimEnd(' ').Length);
@@ -75,7 +76,7 @@ public static class SqlFunctions
         @"(?:[ T]+(?<H>\d{1,2}):(?<M>\d{1,2})(?::(?<S>\d{1,2})(?:[.,](?<F>\d{1,7}))?)?\s*(?<ampm>[AaPp][Mm])?)?\s*$");
 
     /// <summary>Reads a date the way SQL Server converts a string to datetime, with the session DATEFORMAT.</summary>
-    public static DateTime ParseDate(object v, string dateFormat)
+    public static DateTime ParseDate(object v, string dateFormat, bool legacy = false)
     {
         if (v is DateTime dt) return dt;
         if (v is long l) return new DateTime(1900, 1, 1).AddDays(l);
@@ -94,6 +95,7 @@ public static class SqlFunctions
                 if (dateFormat == "mdy") { mo = a; d = b; } else { d = a; mo = b; }
                 y = c;
             }
+            if (legacy && m.Groups["y"].Success && !char.IsDigit(s.TrimStart()[4]) && !s.Contains('T') && dateFormat == "dmy") (mo, d) = (d, mo);
             int H = m.Groups["H"].Success ? int.Parse(m.Groups["H"].Value) : 0;
             int M = m.Groups["M"].Success ? int.Parse(m.Groups["M"].Value) : 0;
             int S = m.Groups["S"].Success ? int.Parse(m.Groups["S"].Value) : 0;
@@ -107,8 +109,8 @@ public static class SqlFunctions
         throw new SqliteException("MSERR:241:Conversion failed when converting date and/or time from character string.", 1);
     }
 
-    public static object ToDateText(object v, string dateFormat) =>
-        v == null ? null : ParseDate(v, dateFormat).ToString(Canonical, Inv);
+    public static object ToDateText(object v, string dateFormat, bool legacy = false) =>
+        v == null ? null : ParseDate(v, dateFormat, legacy).ToString(Canonical, Inv);
 
     static object Format(object v, string f, string culture, Session s)
     {

@@ -203,7 +203,7 @@ public sealed class Translator : TSqlFragmentVisitor
     void Coerce(ColumnInfo col, ScalarExpression value)
     {
         if (col == null || value is NullLiteral || value is DefaultLiteral) return;
-        if (col.Type.IsDate && !IsDateColumn(value)) Wrap(value, "ms_dt");
+        if (col.Type.IsDate && !IsDateColumn(value)) WrapDate(col, value);
         else if (col.Type.Name == "bit" && !(value is IntegerLiteral)) Wrap(value, "ms_bit");
         else if (col.Type.IsNumber && IsTextValue(value)) Wrap(value, "ms_num");
     }
@@ -269,10 +269,21 @@ public sealed class Translator : TSqlFragmentVisitor
     // ---------------- predicates ----------------
     public override void Visit(BooleanComparisonExpression b) => CoercePair(b.FirstExpression, b.SecondExpression);
 
+    /// <summary>A string meeting a datetime column is read as SQL Server reads it: 'yyyy-MM-dd' is year-day-month
+    /// under DATEFORMAT dmy for datetime (not for datetime2/date); other values are already dates.</summary>
+    void WrapDate(ColumnInfo col, ScalarExpression value)
+    {
+        bool text = value is StringLiteral || (value is VariableReference v && s.Param(v.Name) is string);
+        Wrap(value, text && col != null && col.Type.Name == "datetime" ? "ms_dtl" : "ms_dt");
+    }
+
+    ColumnInfo DateColumn(ScalarExpression e) =>
+        e is ColumnReferenceExpression c && ResolveColumn(c) is ColumnInfo ci && ci.Type.IsDate ? ci : null;
+
     void CoercePair(ScalarExpression l, ScalarExpression r)
     {
-        if (IsDateColumn(l) && !IsDateColumn(r)) Wrap(r, "ms_dt");
-        else if (IsDateColumn(r) && !IsDateColumn(l)) Wrap(l, "ms_dt");
+        if (IsDateColumn(l) && !IsDateColumn(r)) WrapDate(DateColumn(l), r);
+        else if (IsDateColumn(r) && !IsDateColumn(l)) WrapDate(DateColumn(r), l);
         else if (IsNumericCall(l) && IsTextValue(r)) Wrap(r, "0+");
         else if (IsNumericCall(r) && IsTextValue(l)) Wrap(l, "0+");
         else if (!(l is ColumnReferenceExpression) && !(r is ColumnReferenceExpression) && (IsStringy(l) || IsStringy(r)))
@@ -281,17 +292,17 @@ public sealed class Translator : TSqlFragmentVisitor
 
     public override void Visit(BooleanTernaryExpression b)
     {
-        if (IsDateColumn(b.FirstExpression))
+        if (DateColumn(b.FirstExpression) is ColumnInfo dc)
         {
-            if (!IsDateColumn(b.SecondExpression)) Wrap(b.SecondExpression, "ms_dt");
-            if (!IsDateColumn(b.ThirdExpression)) Wrap(b.ThirdExpression, "ms_dt");
+            if (!IsDateColumn(b.SecondExpression)) WrapDate(dc, b.SecondExpression);
+            if (!IsDateColumn(b.ThirdExpression)) WrapDate(dc, b.ThirdExpression);
         }
     }
 
     public override void Visit(InPredicate p)
     {
-        if (p.Subquery == null && IsDateColumn(p.Expression))
-            foreach (var v in p.Values) if (!IsDateColumn(v)) Wrap(v, "ms_dt");
+        if (p.Subquery == null && DateColumn(p.Expression) is ColumnInfo dc)
+            foreach (var v in p.Values) if (!IsDateColumn(v)) WrapDate(dc, v);
     }
 
     bool IsNumericCall(ScalarExpression e) =>
