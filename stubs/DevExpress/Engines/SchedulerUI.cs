@@ -1,6 +1,7 @@
 // Stand-in for DevExpress XtraScheduler.UI: the scheduler's ribbon pages, page groups and command bar items and the
 // SchedulerBarController that binds them to a SchedulerControl. The command items are inert bar buttons (shown with
-// their captions; they run no scheduler command); the pages and groups are plain ribbon pages and groups.
+// their captions; they run no scheduler command); the pages and groups are plain ribbon pages and groups with a
+// default caption (the designer sets its own where it has one).
 using System.Collections.ObjectModel;
 using System.ComponentModel;
 using DevExpress.Utils;
@@ -57,22 +58,22 @@ namespace DevExpress.XtraScheduler.UI
         public SchedulerControl Control { get; set; }
     }
 
-    public class AppointmentRibbonPage : RibbonPage { }
-    public class FileRibbonPage : RibbonPage { }
-    public class HomeRibbonPage : RibbonPage { }
-    public class ViewRibbonPage : RibbonPage { }
+    public class AppointmentRibbonPage : RibbonPage { public AppointmentRibbonPage() { Text = "Appuntamento"; } }
+    public class FileRibbonPage : RibbonPage { public FileRibbonPage() { Text = "File"; } }
+    public class HomeRibbonPage : RibbonPage { public HomeRibbonPage() { Text = "Home"; } }
+    public class ViewRibbonPage : RibbonPage { public ViewRibbonPage() { Text = "Visualizza"; } }
 
-    public class ActionsRibbonPageGroup : RibbonPageGroup { }
-    public class OptionsRibbonPageGroup : RibbonPageGroup { }
-    public class CommonRibbonPageGroup : RibbonPageGroup { }
-    public class PrintRibbonPageGroup : RibbonPageGroup { }
-    public class AppointmentRibbonPageGroup : RibbonPageGroup { }
-    public class NavigatorRibbonPageGroup : RibbonPageGroup { }
-    public class ArrangeRibbonPageGroup : RibbonPageGroup { }
-    public class GroupByRibbonPageGroup : RibbonPageGroup { }
-    public class ActiveViewRibbonPageGroup : RibbonPageGroup { }
-    public class TimeScaleRibbonPageGroup : RibbonPageGroup { }
-    public class LayoutRibbonPageGroup : RibbonPageGroup { }
+    public class ActionsRibbonPageGroup : RibbonPageGroup { public ActionsRibbonPageGroup() { Text = "Azioni"; } }
+    public class OptionsRibbonPageGroup : RibbonPageGroup { public OptionsRibbonPageGroup() { Text = "Opzioni"; } }
+    public class CommonRibbonPageGroup : RibbonPageGroup { public CommonRibbonPageGroup() { Text = "Comune"; } }
+    public class PrintRibbonPageGroup : RibbonPageGroup { public PrintRibbonPageGroup() { Text = "Stampa"; } }
+    public class AppointmentRibbonPageGroup : RibbonPageGroup { public AppointmentRibbonPageGroup() { Text = "Appuntamento"; } }
+    public class NavigatorRibbonPageGroup : RibbonPageGroup { public NavigatorRibbonPageGroup() { Text = "Navigazione"; } }
+    public class ArrangeRibbonPageGroup : RibbonPageGroup { public ArrangeRibbonPageGroup() { Text = "Disposizione"; } }
+    public class GroupByRibbonPageGroup : RibbonPageGroup { public GroupByRibbonPageGroup() { Text = "Raggruppa per"; } }
+    public class ActiveViewRibbonPageGroup : RibbonPageGroup { public ActiveViewRibbonPageGroup() { Text = "Vista attiva"; } }
+    public class TimeScaleRibbonPageGroup : RibbonPageGroup { public TimeScaleRibbonPageGroup() { Text = "Scala temporale"; } }
+    public class LayoutRibbonPageGroup : RibbonPageGroup { public LayoutRibbonPageGroup() { Text = "Layout"; } }
 
     /// <summary>The duration editor of the ribbon (a combo box setting).</summary>
     public class RepositoryItemDuration : RepositoryItemComboBox
