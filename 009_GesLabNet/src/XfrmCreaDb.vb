@@ -981,8 +981,10 @@ Public Class XfrmCreaDb
         'inserimento versione
         strSql = " USE [dbGesLab];"
         ' The version is inserted in bridator own batch after the CREATE. If the table was not created,
-        ' this insert fails with bridator own message.
-        strSql = strSql + " INSERT [dbo].[Versione] ([VersionePrg]) VALUES ('2370');"
+        ' this insert fails with bridator own message. The tables above are those of version 2007
+        ' (plus the EC_ tables and Proprietari.CodBranca), so Adegua_Archivi then runs the blocks
+        ' from 2020 on, which create Referti, the FSE_ tables, ResponsabiliInvioReferto and EsamiEseguibili.
+        strSql = strSql + " INSERT [dbo].[Versione] ([VersionePrg]) VALUES ('2007');"
         CreaTabella(strSql, "Versione")
 
         'creazione tabella "Utenti"
