@@ -13,6 +13,7 @@ public sealed class SqlType
     public string Name;      // int, bigint, smallint, tinyint, bit, decimal, money, float, datetime, datetime2, date, nvarchar, varbinary, uniqueidentifier
     public int Length;       // characters (nvarchar) or bytes (varbinary); -1 = max
     public int Precision = 18, Scale;
+    public bool Ansi;        // char/varchar/text: sent as VARCHAR in code page 1252
 
     public static readonly SqlType Int = new() { Name = "int" };
     public static readonly SqlType BigInt = new() { Name = "bigint" };
@@ -50,8 +51,9 @@ public sealed class SqlType
             case "datetime2": case "datetimeoffset": return new SqlType { Name = "datetime2", Scale = Arg(0, 7) };
             case "date": return new SqlType { Name = "date" };
             case "char": case "varchar": case "nchar": case "nvarchar": case "sysname": case "time":
-                return new SqlType { Name = "nvarchar", Length = Arg(0, name == "sysname" ? 128 : name == "time" ? 16 : 1) };
-            case "text": case "ntext": case "xml": case "clob": return NVarCharMax;
+                return new SqlType { Name = "nvarchar", Length = Arg(0, name == "sysname" ? 128 : name == "time" ? 16 : 1), Ansi = name is "char" or "varchar" };
+            case "text": return new SqlType { Name = "nvarchar", Length = -1, Ansi = true };
+            case "ntext": case "xml": case "clob": return NVarCharMax;
             case "binary": case "varbinary": return new SqlType { Name = "varbinary", Length = Arg(0, 1) };
             case "image": case "blob": case "timestamp": case "rowversion": return VarBinaryMax;
             case "uniqueidentifier": return new SqlType { Name = "nvarchar", Length = 36 };
@@ -137,7 +139,9 @@ public sealed class TdsWriter
                 case "varbinary":
                     Byte(0xA5); UShort(t.Length < 0 || t.Length > 8000 ? 0xFFFF : t.Length); break;
                 default:
-                    Byte(0xE7); UShort(t.Length < 0 || t.Length > 4000 ? 0xFFFF : t.Length * 2); Bytes(Collation); break;
+                    if (t.Ansi) { Byte(0xA7); UShort(t.Length < 0 || t.Length > 8000 ? 0xFFFF : t.Length); }
+                    else { Byte(0xE7); UShort(t.Length < 0 || t.Length > 4000 ? 0xFFFF : t.Length * 2); }
+                    Bytes(Collation); break;
             }
             BVarChar(names[i]);
         }
@@ -219,13 +223,15 @@ public sealed class TdsWriter
                 return;
             default:
                 {
-                    byte[] b = isNull ? null : Encoding.Unicode.GetBytes((string)v);
-                    bool plp = t.Length < 0 || t.Length > 4000;
+                    byte[] b = isNull ? null : (t.Ansi ? Ansi : Encoding.Unicode).GetBytes((string)v);
+                    bool plp = t.Length < 0 || t.Length > (t.Ansi ? 8000 : 4000);
                     if (plp) Plp(b); else if (b == null) UShort(0xFFFF); else { UShort(b.Length); Bytes(b); }
                 }
                 return;
         }
     }
+
+    static readonly Encoding Ansi = CodePagesEncodingProvider.Instance.GetEncoding(1252);
 
     static decimal Pow10(int n) { decimal r = 1; for (int i = 0; i < n; i++) r *= 10; return r; }
 

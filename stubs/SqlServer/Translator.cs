@@ -446,7 +446,7 @@ public sealed class Translator : TSqlFragmentVisitor
         switch (e)
         {
             case ColumnReferenceExpression c: return ResolveColumn(c)?.Type;
-            case StringLiteral sl: return SqlType.Text(Math.Max(1, sl.Value.Length));
+            case StringLiteral sl: var st = SqlType.Text(Math.Max(1, sl.Value.Length)); st.Ansi = !sl.IsNational; return st;
             case IntegerLiteral: return SqlType.Int;
             case NumericLiteral nl:
                 {
