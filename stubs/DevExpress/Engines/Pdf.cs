@@ -101,9 +101,12 @@ namespace DevExpress.Pdf
     public class PdfDocumentSigner : IDisposable
     {
         readonly byte[] data;
+        readonly Stream source;
 
+        /// <summary>Reads the document from the stream, which is closed when the signer is disposed.</summary>
         public PdfDocumentSigner(Stream stream)
         {
+            source = stream;
             if (stream.CanSeek) stream.Position = 0;
             var ms = new MemoryStream();
             stream.CopyTo(ms);
@@ -129,7 +132,7 @@ namespace DevExpress.Pdf
             stream.Write(result, 0, result.Length);
         }
 
-        public void Dispose() { }
+        public void Dispose() { source.Dispose(); }
     }
 
     public class PdfDocumentProcessor : IDisposable
