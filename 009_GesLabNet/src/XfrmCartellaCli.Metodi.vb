@@ -54,25 +54,26 @@ Partial Public Class XfrmCartellaCli
     End Function
 
     ''' <summary>
-    ''' Prestazioni della cartella visualizzata (CartellaClinica_Prestazioni), con i medici.
+    ''' Prestazioni della cartella visualizzata (tabella di lavoro copiata da CartellaClinica_Prestazioni), con i medici.
     ''' </summary>
     Private Sub CaricaGrigliaPrestazioni()
         Try
-            grdPrestazioni.DataSource = CaricaTabella("Select P.*, P.prezzoprestazione*P.qtaErogata As TotaleRigo, R.Nominativo As MedicoRichiedente, E.Nominativo As MedicoEsecutore" &
-                " From CartellaClinica_Prestazioni P Left Join MediciStruttura R On R.idMedico=P.IdMedicoRichiedente Left Join MediciStruttura E On E.idMedico=P.IdMedicoEsecutore" &
-                " Where P.IdTesta=@IdTesta Order By P.dataErog")
+            grdPrestazioni.DataSource = CaricaTabella("Select P.*, P.Nre As NumDocumento, P.prezzoprestazione*P.qtaErogata As TotaleRigo, R.Nominativo As MedicoRichiedente, E.Nominativo As MedicoEsecutore," &
+                " (case P.TipoDocumento when 1 then 'Ricetta' when 2 then 'Preventivo' else '' end) As DescDocumento" &
+                " From [" & _nomeTabellaPrestazioniTmp & "] P Left Join MediciStruttura R On R.idMedico=P.IdMedicoRichiedente Left Join MediciStruttura E On E.idMedico=P.IdMedicoEsecutore" &
+                If(chkPrestazioni.Checked, " Where isnull(P.TipoPrestazione,0)=0", "") & " Order By P.idProg")
         Catch ex As Exception
             Messaggi.Errore(ex.Message, "Attenzione!")
         End Try
     End Sub
 
     ''' <summary>
-    ''' Incassi della cartella visualizzata (CartellaClinica_Pagamenti).
+    ''' Incassi della cartella visualizzata (tabella di lavoro copiata da CartellaClinica_Pagamenti).
     ''' </summary>
     Private Sub CaricaGrigliaIncassi()
         Try
-            grdPagamenti.DataSource = CaricaTabella("Select P.*, M.Nominativo As Medico From CartellaClinica_Pagamenti P Left Join MediciStruttura M On M.idMedico=P.IdMedicoEsecutore" &
-                " Where P.IdTesta=@IdTesta Order By P.dataPagamento")
+            grdPagamenti.DataSource = CaricaTabella("Select P.*, M.Nominativo As Medico From [" & _nomeTabellaIncassiTmp & "] P Left Join MediciStruttura M On M.idMedico=P.IdMedicoEsecutore" &
+                " Order By P.dataPagamento")
         Catch ex As Exception
             Messaggi.Errore(ex.Message, "Attenzione!")
         End Try
@@ -113,8 +114,9 @@ Partial Public Class XfrmCartellaCli
         mPulisciControlli.SvuotaControlliDev(Me)
         lblId.Text = "0"
         lblIdPaziente.Text = "0"
-        grdPrestazioni.DataSource = Nothing
-        grdPagamenti.DataSource = Nothing
+        SvuotaTmp()
+        CaricaGrigliaPrestazioni()
+        CaricaGrigliaIncassi()
         ListView1.Items.Clear()
     End Sub
 
