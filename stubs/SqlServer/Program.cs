@@ -37,6 +37,12 @@ public static class Program
         if (Db.Find("master") == null) Db.Create("master");
         if (traceFile != null) trace = new StreamWriter(traceFile, true) { AutoFlush = true };
 
+        // load the parser and SQLite before the first client needs them
+        new Thread(() =>
+        {
+            new Microsoft.SqlServer.TransactSql.ScriptDom.TSql160Parser(true).Parse(new StringReader("SELECT TOP 1 a FROM [t] WHERE b = @c"), out _);
+            using var cn = new Microsoft.Data.Sqlite.SqliteConnection("Data Source=:memory:"); cn.Open();
+        }) { IsBackground = true }.Start();
         var listener = new TcpListener(IPAddress.Loopback, port);
         listener.Start();
         Console.WriteLine($"SqlServerStub listening on 127.0.0.1:{port}, data in {Db.DataDir}");

@@ -314,7 +314,7 @@ public sealed class Translator : TSqlFragmentVisitor
     // ---------------- expressions ----------------
     public override void Visit(BinaryExpression b)
     {
-        if (b.BinaryExpressionType == BinaryExpressionType.Add && (IsStringy(b.FirstExpression) || IsStringy(b.SecondExpression)))
+        if (b.BinaryExpressionType == BinaryExpressionType.Add && IsConcat(TypeOf(b.FirstExpression), TypeOf(b.SecondExpression)))
             for (int i = b.FirstExpression.LastTokenIndex + 1; i < b.SecondExpression.FirstTokenIndex; i++)
                 if (toks[i].TokenType == TSqlTokenType.Plus) { text[i] = "||"; break; }
     }
@@ -441,6 +441,10 @@ public sealed class Translator : TSqlFragmentVisitor
 
     bool IsStringy(ScalarExpression e) => TypeOf(e)?.IsText ?? false;
 
+    // string + string concatenates; string + number adds (the number's type has precedence)
+    static bool IsConcat(SqlType l, SqlType r) =>
+        ((l?.IsText ?? false) && !(r?.IsNumber ?? false)) || ((r?.IsText ?? false) && !(l?.IsNumber ?? false));
+
     public SqlType TypeOf(ScalarExpression e)
     {
         switch (e)
@@ -485,8 +489,10 @@ public sealed class Translator : TSqlFragmentVisitor
             case BinaryExpression b:
                 {
                     var l = TypeOf(b.FirstExpression); var r = TypeOf(b.SecondExpression);
-                    if (b.BinaryExpressionType == BinaryExpressionType.Add && ((l?.IsText ?? false) || (r?.IsText ?? false)))
+                    if (b.BinaryExpressionType == BinaryExpressionType.Add && IsConcat(l, r))
                         return SqlType.Text(-1);
+                    if (l != null && l.IsText) l = null;
+                    if (r != null && r.IsText) r = null;
                     if (l == null) return r; if (r == null) return l;
                     if (l.Name == "float" || r.Name == "float") return SqlType.Float;
                     if (l.Name == "decimal" || r.Name == "decimal" || l.Name == "money" || r.Name == "money")
