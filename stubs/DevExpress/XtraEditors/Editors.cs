@@ -181,8 +181,7 @@ namespace DevExpress.XtraEditors
         var eb = buttons[i];
         if (!eb.Visible) continue;
         var b = new Button { Dock = DockStyle.Left, Width = eb.Width > 0 ? eb.Width : 18, Enabled = eb.Enabled, TabStop = false, Tag = eb,
-          FlatStyle = FlatStyle.Flat, Margin = Padding.Empty, Padding = Padding.Empty, Font = new Font(FontFamily.GenericSansSerif, 7f) };
-        b.FlatAppearance.BorderSize = 0;
+          Margin = Padding.Empty, Padding = Padding.Empty, Font = new Font(FontFamily.GenericSansSerif, 7f) };
         var img = eb.ImageOptions.Image;
         if (img != null) b.Image = img; else b.Text = GlyphText(eb);
         if (!string.IsNullOrEmpty(eb.ToolTip)) new ToolTip().SetToolTip(b, eb.ToolTip);
@@ -291,7 +290,8 @@ namespace DevExpress.XtraEditors
 
     protected override void OnButtonClick(ButtonPressedEventArgs e)
     {
-      if (e.Button.Kind == ButtonPredefines.Combo || e.Button.Kind == ButtonPredefines.DropDown) { if (!ReadOnly) ShowCalendar(); return; }
+      // the first button (or a drop-down one) opens the calendar
+      if (e.Button.Index == 0 || e.Button.Kind == ButtonPredefines.Combo || e.Button.Kind == ButtonPredefines.DropDown) { if (!ReadOnly) ShowCalendar(); return; }
       base.OnButtonClick(e);
     }
 

@@ -66,12 +66,16 @@ namespace DevExpress.XtraGrid
 
   public class GridFormatRuleCollection : Collection<GridFormatRule> { }
 
-  /// <summary>The grid: a DataGridView showing DataSource through MainView's columns, with a footer for summaries.</summary>
+  /// <summary>The grid: a DataGridView showing DataSource through MainView's columns. Summaries show in a footer line
+  /// under the grid; the auto-filter row is a text box under each column header (text = "begins with").</summary>
   public class GridControl : DataGridView
   {
     object dataSource;
     BaseView mainView;
-    readonly Label footer = new Label { Dock = DockStyle.Bottom, Height = 0, TextAlign = ContentAlignment.MiddleRight, BackColor = SystemColors.Control };
+    Label footer;
+    bool filterRow;
+    readonly Dictionary<string, string> filterTexts = new Dictionary<string, string>(StringComparer.OrdinalIgnoreCase);
+    readonly Dictionary<DataGridViewColumn, TextBox> filterBoxes = new Dictionary<DataGridViewColumn, TextBox>();
 
     public GridControl()
     {
@@ -82,7 +86,6 @@ namespace DevExpress.XtraGrid
       MultiSelect = false;
       RowHeadersWidth = 24;
       BackgroundColor = SystemColors.Window;
-      Controls.Add(footer);
     }
 
     public ControlNavigator EmbeddedNavigator { get; } = new ControlNavigator();
@@ -106,19 +109,113 @@ namespace DevExpress.XtraGrid
         dataSource = value;
         View?.OnDataSourceChanged();
         base.DataSource = value;
+        ApplyFilter();
         View?.OnDataBound();
       }
     }
 
+    // ---- footer -------------------------------------------------------------------------------------------------------
+
     internal void SetFooter(string text)
     {
-      footer.Text = text ?? "";
-      footer.Height = string.IsNullOrEmpty(text) ? 0 : 20;
+      if (string.IsNullOrEmpty(text)) { if (footer != null) footer.Visible = false; return; }
+      if (footer == null) footer = new Label { Height = 20, TextAlign = ContentAlignment.MiddleRight, BorderStyle = BorderStyle.FixedSingle, BackColor = SystemColors.Control };
+      footer.Text = text;
+      footer.Visible = true;
+      PlaceFooter();
     }
+
+    void PlaceFooter()
+    {
+      if (footer == null || Parent == null || footer.Parent == Parent) return;
+      footer.Parent?.Controls.Remove(footer);
+      if (Dock == DockStyle.Fill) footer.Dock = DockStyle.Bottom;
+      else
+      {
+        Height = Math.Max(40, Height - footer.Height);
+        footer.Bounds = new Rectangle(Left, Bottom, Width, footer.Height);
+        footer.Anchor = (Anchor & (AnchorStyles.Left | AnchorStyles.Right)) | ((Anchor & AnchorStyles.Bottom) != 0 ? AnchorStyles.Bottom : AnchorStyles.Top);
+      }
+      Parent.Controls.Add(footer);
+    }
+
+    protected override void OnParentChanged(EventArgs e) { base.OnParentChanged(e); PlaceFooter(); }
+
+    // ---- auto-filter row ------------------------------------------------------------------------------------------------
+
+    internal void SetFilterRow(bool on)
+    {
+      if (filterRow == on) return;
+      filterRow = on;
+      ColumnHeadersHeightSizeMode = DataGridViewColumnHeadersHeightSizeMode.DisableResizing;
+      ColumnHeadersHeight = on ? 52 : 23;
+      ColumnHeadersDefaultCellStyle.Padding = on ? new Padding(0, 0, 0, 23) : Padding.Empty;
+      ColumnHeadersDefaultCellStyle.Alignment = on ? DataGridViewContentAlignment.TopLeft : DataGridViewContentAlignment.MiddleLeft;
+      LayoutFilters();
+    }
+
+    /// <summary>Sets the filter text of a field (shown in its filter box) and filters the rows.</summary>
+    internal void SetFilterText(string field, string text)
+    {
+      if (field == null) return;
+      filterTexts[field] = text ?? "";
+      foreach (var kv in filterBoxes) if (string.Equals(kv.Key.DataPropertyName, field, StringComparison.OrdinalIgnoreCase)) kv.Value.Text = text ?? "";
+      ApplyFilter();
+    }
+
+    internal void LayoutFilters()
+    {
+      foreach (var kv in filterBoxes.ToList())
+        if (!filterRow || !Columns.Contains(kv.Key) || !kv.Key.Visible) { kv.Value.Dispose(); filterBoxes.Remove(kv.Key); }
+      if (!filterRow) return;
+      foreach (DataGridViewColumn c in Columns)
+      {
+        if (!c.Visible || string.IsNullOrEmpty(c.DataPropertyName)) continue;
+        TextBox box;
+        if (!filterBoxes.TryGetValue(c, out box))
+        {
+          string t;
+          box = new TextBox { BorderStyle = BorderStyle.FixedSingle, Tag = c.DataPropertyName, Text = filterTexts.TryGetValue(c.DataPropertyName, out t) ? t : "" };
+          box.TextChanged += (s, e) => { var b = (TextBox)s; filterTexts[(string)b.Tag] = b.Text; ApplyFilter(); };
+          filterBoxes[c] = box;
+          Controls.Add(box);
+        }
+        var r = GetColumnDisplayRectangle(c.Index, false);
+        box.Visible = r.Width > 4;
+        if (box.Visible) box.Bounds = new Rectangle(r.X + 1, ColumnHeadersHeight - 21, r.Width - 2, 19);
+      }
+    }
+
+    void ApplyFilter()
+    {
+      var view = dataSource as DataView ?? (dataSource as DataTable)?.DefaultView;
+      if (view == null) return;
+      var parts = new List<string>();
+      foreach (var kv in filterTexts)
+      {
+        if (string.IsNullOrEmpty(kv.Value) || !view.Table.Columns.Contains(kv.Key)) continue;
+        var v = new System.Text.StringBuilder();
+        foreach (var ch in kv.Value) v.Append(ch == '*' || ch == '%' || ch == '[' || ch == ']' ? "[" + ch + "]" : ch == '\'' ? "''" : ch.ToString());
+        parts.Add("Convert([" + kv.Key.Replace("]", "\\]") + "], 'System.String') LIKE '" + v + "%'");
+      }
+      try { view.RowFilter = string.Join(" AND ", parts); } catch (EvaluateException) { }
+      View?.OnDataBound();
+    }
+
+    protected override void OnColumnWidthChanged(DataGridViewColumnEventArgs e) { base.OnColumnWidthChanged(e); LayoutFilters(); }
+    protected override void OnColumnDisplayIndexChanged(DataGridViewColumnEventArgs e) { base.OnColumnDisplayIndexChanged(e); if (IsHandleCreated) BeginInvoke((Action)LayoutFilters); }
+    protected override void OnColumnStateChanged(DataGridViewColumnStateChangedEventArgs e) { base.OnColumnStateChanged(e); LayoutFilters(); }
+    protected override void OnColumnRemoved(DataGridViewColumnEventArgs e) { base.OnColumnRemoved(e); LayoutFilters(); }
+    protected override void OnColumnAdded(DataGridViewColumnEventArgs e) { base.OnColumnAdded(e); LayoutFilters(); }
+    protected override void OnScroll(ScrollEventArgs e) { base.OnScroll(e); LayoutFilters(); }
+    protected override void OnSizeChanged(EventArgs e) { base.OnSizeChanged(e); LayoutFilters(); }
+
+    // ---- events to the view -------------------------------------------------------------------------------------------
 
     protected override void OnDataBindingComplete(DataGridViewBindingCompleteEventArgs e)
     {
       base.OnDataBindingComplete(e);
+      LayoutFilters();
       View?.OnDataBound();
     }
 
@@ -346,7 +443,8 @@ namespace DevExpress.XtraGrid.Views.Grid
     public bool ColumnAutoWidth { get { return columnAutoWidth; } set { columnAutoWidth = value; Changed?.Invoke(this, EventArgs.Empty); } }
     public bool EnableAppearanceEvenRow { get; set; }
     public bool EnableAppearanceOddRow { get; set; }
-    public bool ShowAutoFilterRow { get; set; }
+    bool filterRow;
+    public bool ShowAutoFilterRow { get { return filterRow; } set { filterRow = value; Changed?.Invoke(this, EventArgs.Empty); } }
     public ShowFilterPanelMode ShowFilterPanelMode { get; set; }
     public bool ShowFooter { get { return footer; } set { footer = value; Changed?.Invoke(this, EventArgs.Empty); } }
     public bool ShowGroupPanel { get; set; } = true;
@@ -513,6 +611,7 @@ namespace DevExpress.XtraGrid.Views.Grid
       if (!Appearance.FocusedRow.BackColor.IsEmpty) { g.DefaultCellStyle.SelectionBackColor = Appearance.FocusedRow.BackColor; g.DefaultCellStyle.SelectionForeColor = g.DefaultCellStyle.ForeColor.IsEmpty ? SystemColors.ControlText : g.DefaultCellStyle.ForeColor; }
       if (Appearance.FocusedRow.Font != null) g.RowsDefaultCellStyle.SelectionForeColor = SystemColors.ControlText;
       if (Appearance.Row.Font != null) g.DefaultCellStyle.Font = Appearance.Row.Font;
+      GridControl.SetFilterRow(OptionsView.ShowAutoFilterRow);
     }
 
     // ---- rows -------------------------------------------------------------------------------------------------------
@@ -540,11 +639,13 @@ namespace DevExpress.XtraGrid.Views.Grid
       }
     }
 
+    GridColumn focusedColumn;
     public GridColumn FocusedColumn
     {
-      get { return Grid?.CurrentCell?.OwningColumn?.Tag as GridColumn; }
+      get { return Grid?.CurrentCell?.OwningColumn?.Tag as GridColumn ?? focusedColumn; }
       set
       {
+        focusedColumn = value;
         var g = Grid;
         if (g == null || value?.Shown == null || !value.Shown.Visible) return;
         int r = FocusedRowHandle;
@@ -578,13 +679,19 @@ namespace DevExpress.XtraGrid.Views.Grid
 
     public object GetRowCellValue(int rowHandle, GridColumn column) { return column == null ? null : GetRowCellValue(rowHandle, column.FieldName); }
 
-    /// <summary>Writes the value into the focused cell's field.</summary>
+    /// <summary>Writes the value into the focused cell's field; with no focused row and the auto-filter row shown,
+    /// the value becomes the focused column's filter.</summary>
     public void SetFocusedValue(object value)
     {
-      var r = GetFocusedDataRow();
       var c = FocusedColumn;
-      if (r == null || c == null || !r.Table.Columns.Contains(c.FieldName)) return;
-      r[c.FieldName] = value ?? DBNull.Value;
+      if (c == null) return;
+      var r = GetFocusedDataRow();
+      if (r == null)
+      {
+        if (OptionsView.ShowAutoFilterRow) GridControl?.SetFilterText(c.FieldName, Convert.ToString(value, CultureInfo.CurrentCulture));
+        return;
+      }
+      if (r.Table.Columns.Contains(c.FieldName)) r[c.FieldName] = value ?? DBNull.Value;
     }
 
     /// <summary>Handles of the selected rows in shown order; the focused row when none is marked.</summary>
