@@ -147,8 +147,9 @@ public sealed class Session
             foreach (var (name, value) in list.Skip(2)) p[name.StartsWith("@") ? name : "@" + name] = value;
             Batch(text, p, true);
         }
-        catch (StubException ex)
+        catch (Exception e)
         {
+            var ex = AsStub(e);
             Program.Trace(spid, "rpc error " + ex.Message);
             w.Message(true, ex.Number, ex.Class, ex.Message);
             w.Done(0xFE, TdsWriter.DoneError, 0, 0);
@@ -217,8 +218,9 @@ public sealed class Session
                 foreach (var st in b.Statements)
                     Guarded(st);
         }
-        catch (StubException ex)
+        catch (Exception e)
         {
+            var ex = AsStub(e);
             failed = true;
             Program.Trace(spid, $"  -> error {ex.Number}: {ex.Message}");
             w.Message(true, ex.Number, ex.Class, ex.Message);
@@ -232,10 +234,25 @@ public sealed class Session
     // errors that end only their statement on SQL Server; the others (syntax, names, conversions) end the batch
     static readonly HashSet<int> StatementErrors = new() { 515, 547, 2601, 2627, 8152, 2705, 2714, 1913, 3701, 4902, 4901, 4924, 1752, 1781, 1801, 1088, 2812, 3902, 3903, 3201, 3241, 3102, 5011 };
 
+    StubException AsStub(Exception e) => e switch
+    {
+        StubException se => se,
+        SqliteException qe => MapError(qe, ""),
+        _ => Internal(e)
+    };
+
+    StubException Internal(Exception e)
+    {
+        Program.Trace(spid, "  internal error: " + e);
+        return new StubException(40000, "SqlServerStub internal error: " + e.GetType().Name + ": " + e.Message);
+    }
+
     void Guarded(TSqlStatement st)
     {
-        try { Statement(st); }
-        catch (StubException ex) when (StatementErrors.Contains(ex.Number))
+        StubException ex;
+        try { Statement(st); return; }
+        catch (Exception e) { ex = AsStub(e); }
+        if (!StatementErrors.Contains(ex.Number)) throw ex;
         {
             failed = true;
             Program.Trace(spid, $"  -> error {ex.Number}: {ex.Message}");
@@ -478,12 +495,10 @@ public sealed class Session
             }
             types[i] = t;
         }
-        w.ColMetadata(names, types);
         foreach (var row in rows)
-        {
             for (int i = 0; i < n; i++) row[i] = SqlFunctions.ToClr(row[i], types[i], DateFormat);
-            w.Row(row, types);
-        }
+        w.ColMetadata(names, types);
+        foreach (var row in rows) w.Row(row, types);
         RowCount = rows.Count;
         Done(0xC1, rows.Count);
     }
