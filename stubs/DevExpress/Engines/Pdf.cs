@@ -41,10 +41,8 @@ namespace DevExpress.Pdf
     public class PdfFileAttachment
     {
         public DateTimeOffset? CreationDate { get; set; }
-        public DateTimeOffset? ModificationDate { get; set; }
         public string Description { get; set; }
         public string FileName { get; set; }
-        public string MimeType { get; set; }
         public byte[] Data { get; set; }
     }
 
@@ -52,9 +50,6 @@ namespace DevExpress.Pdf
     {
         public string FieldName { get; internal set; }
         public DateTimeOffset? SigningTime { get; internal set; }
-        public string SignerName { get; internal set; }
-        public string Reason { get; internal set; }
-        public string Location { get; internal set; }
     }
 
     public class Pkcs7Signer
@@ -92,9 +87,6 @@ namespace DevExpress.Pdf
         internal readonly PdfSignatureFieldInfo FieldInfo;
         internal byte[] ImageData;
         public PdfSignatureBuilder(Pkcs7Signer signer, PdfSignatureFieldInfo fieldInfo) { Signer = signer; FieldInfo = fieldInfo; }
-        public string Name { get; set; }
-        public string Reason { get; set; }
-        public string Location { get; set; }
         public void SetImageData(byte[] imageData) { ImageData = imageData; }
     }
 
@@ -125,13 +117,6 @@ namespace DevExpress.Pdf
             File.WriteAllBytes(fileName, result);
         }
 
-        public void SaveDocument(Stream stream, params PdfSignatureBuilder[] signatures)
-        {
-            byte[] result = data;
-            foreach (var b in signatures) result = PdfSignatures.Sign(new PdfFile(result), b);
-            stream.Write(result, 0, result.Length);
-        }
-
         public void Dispose() { source.Dispose(); }
     }
 
@@ -140,13 +125,9 @@ namespace DevExpress.Pdf
         PdfFile file;
         readonly List<PdfFileAttachment> attachments = new List<PdfFileAttachment>();
 
-        public void LoadDocument(string path) { LoadDocument(new MemoryStream(File.ReadAllBytes(path))); }
-
-        public void LoadDocument(Stream stream)
+        public void LoadDocument(string path)
         {
-            var ms = new MemoryStream();
-            stream.CopyTo(ms);
-            file = new PdfFile(ms.ToArray());
+            file = new PdfFile(File.ReadAllBytes(path));
             attachments.Clear();
         }
 
@@ -157,8 +138,6 @@ namespace DevExpress.Pdf
         }
 
         public void SaveDocument(string path) { File.WriteAllBytes(path, Build()); }
-
-        public void SaveDocument(Stream stream) { var b = Build(); stream.Write(b, 0, b.Length); }
 
         byte[] Build()
         {
@@ -178,10 +157,8 @@ namespace DevExpress.Pdf
                 var param = new PdfDict();
                 param["Size"] = new PdfToken(data.Length.ToString(CultureInfo.InvariantCulture));
                 if (a.CreationDate.HasValue) param["CreationDate"] = PdfSyntax.Date(a.CreationDate.Value);
-                if (a.ModificationDate.HasValue) param["ModDate"] = PdfSyntax.Date(a.ModificationDate.Value);
                 var ef = new PdfDict();
                 ef["Type"] = new PdfToken("/EmbeddedFile");
-                if (!string.IsNullOrEmpty(a.MimeType)) ef["Subtype"] = new PdfToken("/" + a.MimeType.Replace("/", "#2F"));
                 ef["Params"] = param;
                 upd.SetStream(efNum, ef, data);
                 var fs = new PdfDict();
@@ -240,9 +217,6 @@ namespace DevExpress.Pdf
                 {
                     FieldName = PdfSyntax.Text(field["T"]),
                     SigningTime = PdfSyntax.ParseDate(PdfSyntax.Text(sig["M"])),
-                    SignerName = PdfSyntax.Text(sig["Name"]),
-                    Reason = PdfSyntax.Text(sig["Reason"]),
-                    Location = PdfSyntax.Text(sig["Location"]),
                 });
             }
             return result;
@@ -258,7 +232,7 @@ namespace DevExpress.Pdf
             int fieldNum = upd.NewNumber(), sigNum = upd.NewNumber(), apNum = upd.NewNumber();
             var fieldRef = new PdfRef(fieldNum, 0);
             var cert = b.Signer.Certificate;
-            string name = info.Name ?? b.Name ?? "Signature" + fieldNum;
+            string name = info.Name ?? "Signature" + fieldNum;
             var now = DateTimeOffset.Now;
 
             // The page gets the widget in /Annots (inline array or an array object).
@@ -348,9 +322,7 @@ namespace DevExpress.Pdf
             const string rangeHolder = "[0 0000000000 0000000000 0000000000]";
             var sig = "<</Type /Sig /Filter /Adobe.PPKLite /SubFilter /adbe.pkcs7.detached /ByteRange " + rangeHolder
                 + " /Contents <" + new string('0', ContentsSize * 2) + "> /M " + PdfSyntax.Date(now).Text
-                + " /Name " + PdfSyntax.Str(cert.GetNameInfo(X509NameType.SimpleName, false)).Text
-                + (b.Reason != null ? " /Reason " + PdfSyntax.Str(b.Reason).Text : "")
-                + (b.Location != null ? " /Location " + PdfSyntax.Str(b.Location).Text : "") + ">>";
+                + " /Name " + PdfSyntax.Str(cert.GetNameInfo(X509NameType.SimpleName, false)).Text + ">>";
             upd.SetRaw(sigNum, PdfSyntax.Latin1.GetBytes(sig));
             byte[] doc = upd.ToArray();
 

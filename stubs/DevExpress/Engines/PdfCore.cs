@@ -168,7 +168,6 @@ namespace DevExpress.Pdf
         readonly string s;
         int p;
         public PdfParser(string text, int pos = 0) { s = text; p = pos; }
-        public int Position { get { return p; } }
 
         void Skip()
         {

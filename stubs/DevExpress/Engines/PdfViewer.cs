@@ -30,22 +30,15 @@ namespace DevExpress.XtraPdfViewer
 
         public bool AcceptsTab { get; set; }
         public PdfZoomMode ZoomMode { get; set; }
-        public string DocumentFilePath { get; private set; }
-        public int PageCount { get; private set; }
-        public bool IsDocumentOpened { get { return PageCount > 0 || DocumentFilePath != null; } }
+        internal int PageCount { get; private set; }
 
-        public void LoadDocument(string path)
-        {
-            Show(File.ReadAllBytes(path), Path.GetFileName(path));
-            DocumentFilePath = path;
-        }
+        public void LoadDocument(string path) { Show(File.ReadAllBytes(path), Path.GetFileName(path)); }
 
         public void LoadDocument(Stream stream)
         {
             var ms = new MemoryStream();
             stream.CopyTo(ms);
             Show(ms.ToArray(), "documento PDF");
-            DocumentFilePath = null;
         }
 
         void Show(byte[] data, string name)
@@ -58,7 +51,6 @@ namespace DevExpress.XtraPdfViewer
 
         public void CloseDocument()
         {
-            DocumentFilePath = null;
             PageCount = 0;
             view.Text = "Nessun documento";
         }

@@ -40,15 +40,11 @@ namespace DevExpress.XtraPrinting
         internal TableDocument Document;
         public LinkCollection Links { get; } = new LinkCollection();
 
-        TableDocument Current()
+        public void ExportToPdf(string filePath)
         {
             if (Document == null && Links.Count > 0 && Links[0] is PrintableComponentLink l) l.CreateDocument();
-            return Document ?? new TableDocument();
+            (Document ?? new TableDocument()).ExportToPdf(filePath);
         }
-
-        public void ExportToPdf(string filePath) { Current().ExportToPdf(filePath); }
-        public void ExportToPdf(string filePath, PdfExportOptions options) { Current().ExportToPdf(filePath); }
-        public void ExportToPdf(Stream stream) { Current().ExportToPdf(stream); }
     }
 
     public class PrintingSystem : PrintingSystemBase, ISupportInitialize
@@ -74,16 +70,15 @@ namespace DevExpress.XtraPrinting
     {
         public PrintableComponentLink() { }
         public PrintableComponentLink(IContainer container) { container?.Add(this); }
+        public PrintableComponentLink(PrintingSystemBase printingSystem) { PrintingSystemBase = printingSystem; }
 
         /// <summary>The printed component: a grid (DataGridView) or a data source.</summary>
         public object Component { get; set; }
-        public bool Landscape { get; set; }
         public object PageHeaderFooter { get; set; } = new PageHeaderFooter();
 
         public void CreateDocument()
         {
             var doc = TableDocument.From(Component);
-            doc.Landscape = Landscape;
             if (PageHeaderFooter is PageHeaderFooter hf)
             {
                 doc.Header = hf.Header.Content.ToArray();
@@ -91,10 +86,13 @@ namespace DevExpress.XtraPrinting
             PrintingSystem.Document = doc;
         }
 
-        TableDocument Doc() { if (PrintingSystem.Document == null) CreateDocument(); return PrintingSystem.Document; }
+        public void ShowPreview() { Preview(false); }
+        public void ShowPreviewDialog() { Preview(true); }
 
-        public void ShowPreview() { Doc().ShowPreview("Anteprima di stampa", false); }
-        public void ShowPreviewDialog() { Doc().ShowPreview("Anteprima di stampa", true); }
-        public void Print() { Doc().CreatePrintDocument().Print(); }
+        void Preview(bool modal)
+        {
+            if (PrintingSystem.Document == null) CreateDocument();
+            PrintingSystem.Document.ShowPreview("Anteprima di stampa", modal);
+        }
     }
 }

@@ -31,7 +31,6 @@ namespace DevExpress.DataAccess.Sql
         public SqlDataSource() { }
         public SqlDataSource(string name) { Name = name; }
         public string Name { get; set; }
-        public void AddService(Type serviceType, object service) { services[serviceType] = service; }
         public void RemoveService(Type serviceType) { services.Remove(serviceType); }
         public override string ToString() { return "SqlDataSource " + Name; }
     }
@@ -46,10 +45,7 @@ namespace DevExpress.XtraReports.Parameters
         public object Value { get; set; }
     }
 
-    public class ParameterCollection : Collection<Parameter>
-    {
-        public Parameter this[string name] { get { return this.FirstOrDefault(p => p.Name == name); } }
-    }
+    public class ParameterCollection : Collection<Parameter> { }
 }
 
 namespace DevExpress.XtraReports.UI
@@ -61,7 +57,6 @@ namespace DevExpress.XtraReports.UI
         public string Name { get; set; }
         public string DisplayName { get; set; }
         public object DataSource { get; set; }
-        public string DataMember { get; set; }
         public bool Landscape { get; set; }
         public PaperKind PaperKind { get; set; } = PaperKind.A4;
         public ParameterCollection Parameters { get; } = new ParameterCollection();
@@ -73,11 +68,6 @@ namespace DevExpress.XtraReports.UI
             string text = File.ReadAllText(fileName);
             layoutFile = fileName;
             ReadLayout(text);
-        }
-
-        public void LoadLayout(Stream stream)
-        {
-            using (var r = new StreamReader(stream)) ReadLayout(r.ReadToEnd());
         }
 
         void ReadLayout(string text)
@@ -144,12 +134,7 @@ namespace DevExpress.XtraReports.UI
             return doc;
         }
 
-        public void ExportToPdf(string path) { Document(Tables().FirstOrDefault()).ExportToPdf(path); }
-        public void ExportToPdf(Stream stream) { Document(Tables().FirstOrDefault()).ExportToPdf(stream); }
-        public void Print() { Document(Tables().FirstOrDefault()).CreatePrintDocument().Print(); }
-
         public void ShowPreviewDialog() { using (var f = CreatePreview()) f.ShowDialog(); }
-        public void ShowPreview() { CreatePreview().Show(); }
 
         Form CreatePreview()
         {

@@ -25,17 +25,10 @@ namespace DevExpress.XtraRichEdit
 
         public Document Document { get { return document; } }
 
-        public void CreateNewDocument() { CreateNewDocument(false); }
         public void CreateNewDocument(bool raiseInvalidOperation) { Clear(); document.Ranges.Clear(); }
 
         public void LoadDocument(string fileName) { LoadBytes(File.ReadAllBytes(fileName), FormatOf(fileName)); }
         public void LoadDocument(string fileName, DocumentFormat format) { LoadBytes(File.ReadAllBytes(fileName), format); }
-        public void LoadDocument(Stream stream, DocumentFormat format)
-        {
-            var ms = new MemoryStream();
-            stream.CopyTo(ms);
-            LoadBytes(ms.ToArray(), format);
-        }
 
         /// <summary>The document as bytes: RTF when read; RTF, .docx or text when set (recognised by content).</summary>
         public byte[] DocBytes
@@ -120,11 +113,6 @@ namespace DevExpress.XtraRichEdit
         /// <summary>Doc and Rtf are written as RTF; PlainText as text (UTF-8).</summary>
         public void SaveDocument(string fileName, DocumentFormat format)
         {
-            using (var fs = File.Create(fileName)) SaveDocument(fs, format);
-        }
-
-        public void SaveDocument(Stream stream, DocumentFormat format)
-        {
             byte[] b;
             switch (format)
             {
@@ -134,12 +122,11 @@ namespace DevExpress.XtraRichEdit
                 case DocumentFormat.Undefined: b = Encoding.Default.GetBytes(Rtf); break;
                 default: throw new NotSupportedException("The rich-text stand-in writes RTF, Doc (as RTF) and plain text only, not " + format + ".");
             }
-            stream.Write(b, 0, b.Length);
+            File.WriteAllBytes(fileName, b);
         }
 
-        public void ExportToPdf(string fileName) { TableDocument.FromText(Text).ExportToPdf(fileName); }
-        public void ExportToPdf(string fileName, PdfExportOptions options) { ExportToPdf(fileName); }
-        public void ExportToPdf(Stream stream) { TableDocument.FromText(Text).ExportToPdf(stream); }
+        /// <summary>The text as a plain PDF; PDF/A conformance (options) is not produced.</summary>
+        public void ExportToPdf(string fileName, PdfExportOptions options) { TableDocument.FromText(Text).ExportToPdf(fileName); }
     }
 }
 
@@ -161,8 +148,6 @@ namespace DevExpress.XtraRichEdit.API.Native
         readonly RichTextBox owner;
         internal readonly List<DocumentRange> Ranges = new List<DocumentRange>();
         internal Document(RichTextBox owner) { this.owner = owner; }
-
-        public string Text { get { return owner.Text; } }
 
         public DocumentRange[] FindAll(string text, SearchOptions options)
         {

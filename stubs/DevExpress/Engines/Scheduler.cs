@@ -57,7 +57,6 @@ namespace DevExpress.XtraScheduler
     public class AppointmentCustomFieldMapping
     {
         public AppointmentCustomFieldMapping(string name, string member, FieldValueType valueType) { Name = name; Member = member; ValueType = valueType; }
-        public AppointmentCustomFieldMapping(string name, string member) : this(name, member, FieldValueType.Object) { }
         public string Name { get; set; }
         public string Member { get; set; }
         public FieldValueType ValueType { get; set; }
@@ -81,7 +80,6 @@ namespace DevExpress.XtraScheduler
             Add(l);
             return l;
         }
-        public AppointmentLabel Add(Color color, string displayName) { return Add(color, displayName, displayName); }
     }
 
     public class AppointmentStatus
@@ -121,7 +119,6 @@ namespace DevExpress.XtraScheduler
         public object Id { get; internal set; }
         public DateTime Start { get; set; }
         public DateTime End { get; set; }
-        public TimeSpan Duration { get { return End - Start; } set { End = Start + value; } }
         public string Subject { get; set; }
         public string Description { get; set; }
         public string Location { get; set; }
@@ -195,7 +192,6 @@ namespace DevExpress.XtraScheduler
         public AppointmentCustomFieldMappingCollection CustomFieldMappings { get; } = new AppointmentCustomFieldMappingCollection();
         public AppointmentLabelCollection Labels { get; } = new AppointmentLabelCollection();
         public AppointmentStatusCollection Statuses { get; } = new AppointmentStatusCollection();
-        public string DataMember { get; set; }
 
         public object DataSource
         {
@@ -325,7 +321,6 @@ namespace DevExpress.XtraScheduler
         object dataSource;
         internal ResourceStorage(SchedulerStorage owner) { this.owner = owner; }
         public ResourceMappingInfo Mappings { get; } = new ResourceMappingInfo();
-        public string DataMember { get; set; }
         public object DataSource
         {
             get { return dataSource; }
@@ -392,13 +387,6 @@ namespace DevExpress.XtraScheduler
         public Appointment CreateAppointment() { return new Appointment { Start = DateTime.Now, End = DateTime.Now.AddMinutes(30) }; }
     }
 
-    /// <summary>The data storage of the newer releases: the same storage.</summary>
-    public class SchedulerDataStorage : SchedulerStorage
-    {
-        public SchedulerDataStorage() { }
-        public SchedulerDataStorage(IContainer container) : base(container) { }
-    }
-
     // ----- options (kept, the plain view does not use most of them) -----
 
     public class DateNavigationBarOptions { public bool ShowTodayButton { get; set; } = true; }
@@ -422,7 +410,6 @@ namespace DevExpress.XtraScheduler
     }
     public class TimeRuler
     {
-        public string Caption { get; set; }
         public string TimeZoneId { get; set; }
         public bool UseClientTimeZone { get; set; } = true;
         public bool ShowMinutes { get; set; }
@@ -452,7 +439,5 @@ namespace DevExpress.XtraScheduler
         public FullWeekView FullWeekView { get; } = new FullWeekView();
         public SchedulerViewBase MonthView { get; } = new SchedulerViewBase();
         public SchedulerViewBase YearView { get; } = new SchedulerViewBase();
-        public SchedulerViewBase TimelineView { get; } = new SchedulerViewBase();
-        public SchedulerViewBase GanttView { get; } = new SchedulerViewBase();
     }
 }

@@ -73,9 +73,6 @@ namespace DevExpress.XtraScheduler
             }
         }
 
-        /// <summary>The same storage under its older name.</summary>
-        public SchedulerStorage Storage { get { return DataStorage; } set { DataStorage = value; } }
-
         void StorageChanged(object sender, EventArgs e) { RefreshData(); }
 
         /// <summary>The day shown.</summary>
@@ -138,9 +135,6 @@ namespace DevExpress.XtraScheduler
 
         public void BeginInit() { initializing = true; }
         public void EndInit() { initializing = false; RefreshData(); }
-
-        /// <summary>The appointments of the day shown, by start time.</summary>
-        public IList<Appointment> VisibleAppointments { get { return shown; } }
 
         public void RefreshData()
         {
