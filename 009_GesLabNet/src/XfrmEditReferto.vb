@@ -25,7 +25,7 @@ Public Class XfrmEditReferto
         Me.Controls.Add(pnlPulsanti)
         Me.AcceptButton = btnConferma
         Me.CancelButton = btnAnnulla
-        editReferto.LoadDocument(FileDocumento, DocumentFormat.Doc)
+        editReferto.LoadDocument(FileDocumento)
     End Sub
 
 End Class
