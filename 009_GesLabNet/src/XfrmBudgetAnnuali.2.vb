@@ -140,7 +140,7 @@ Partial Public Class XfrmBudgetAnnuali
         Scorri_Tabella(Val(lblId.Text), "<")
     End Sub
 
-    Private Sub XfrmBudgetAnnuali_FormClosing(sender As Object, e As FormClosingEventArgs)
+    Private Sub XfrmBudgetAnnuali_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         ' The child-form counter is not decremented when the MDI parent itself is closing. When
         ' the last child closes, Struttura is reset to a new empty value.
@@ -154,7 +154,7 @@ Partial Public Class XfrmBudgetAnnuali
 
     End Sub
 
-    Private Sub XfrmBudgetAnnuali_Load(sender As Object, e As EventArgs)
+    Private Sub XfrmBudgetAnnuali_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         Me.Top = 0
         Me.Left = 0
@@ -407,7 +407,7 @@ Partial Public Class XfrmBudgetAnnuali
 
     End Sub
 
-    Private Sub XfrmBudgetAnnuali_Shown(sender As Object, e As EventArgs)
+    Private Sub XfrmBudgetAnnuali_Shown(sender As Object, e As EventArgs) Handles Me.Shown
 
         Try
 
