@@ -27,7 +27,7 @@ public sealed class Session
 
     public string Database;
     public string DateFormat = "dmy";
-    public long? Identity;
+    public long? Identity, ScopeIdentity;   // @@IDENTITY lasts for the session, SCOPE_IDENTITY() for the batch
     public long RowCount;
     public int TranCount;
     public readonly Catalog Catalog;
@@ -205,6 +205,7 @@ public sealed class Session
     {
         pars = p ?? new Dictionary<string, object>(StringComparer.OrdinalIgnoreCase);
         inRpc = rpc;
+        ScopeIdentity = null;
         Program.Trace(spid, (rpc ? "rpc " : "batch ") + "[" + Database + "] " + text +
             (pars.Count > 0 ? "  -- " + string.Join(", ", pars.Select(kv => kv.Key + "=" + Show(kv.Value))) : ""));
         failed = false;
@@ -437,9 +438,10 @@ public sealed class Session
         int n = Run(() => cmd.ExecuteNonQuery(), sql);
         RowCount = n;
         int curCmd = st is InsertStatement ? 0xC3 : st is UpdateStatement ? 0xC5 : 0xC4;
-        if (st is InsertStatement ins && n > 0 && ins.InsertSpecification.Target is NamedTableReference nt
-            && (Catalog.Table(nt.SchemaObject.BaseIdentifier.Value)?.HasIdentity ?? false))
-            Identity = (long)Db.Scalar(Connection, "SELECT last_insert_rowid()");
+        if (st is InsertStatement ins)
+            ScopeIdentity = Identity = n > 0 && ins.InsertSpecification.Target is NamedTableReference nt
+                && (Catalog.Table(nt.SchemaObject.BaseIdentifier.Value)?.HasIdentity ?? false)
+                ? (long)Db.Scalar(Connection, "SELECT last_insert_rowid()") : null;
         Done(curCmd, n);
     }
 

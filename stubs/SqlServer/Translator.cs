@@ -395,7 +395,7 @@ public sealed class Translator : TSqlFragmentVisitor
                 break;
             case "SCOPE_IDENTITY": case "IDENT_CURRENT":
                 Blank(f.FirstTokenIndex, f.LastTokenIndex);
-                text[f.FirstTokenIndex] = name == "SCOPE_IDENTITY" ? (s.Identity?.ToString() ?? "NULL")
+                text[f.FirstTokenIndex] = name == "SCOPE_IDENTITY" ? (s.ScopeIdentity?.ToString() ?? "NULL")
                     : "(SELECT seq FROM sqlite_sequence WHERE name = ms_objname(" + Render(f.Parameters[0]) + ") COLLATE NOCASE)";
                 break;
             case "OBJECT_ID":
