@@ -1,7 +1,7 @@
 // Stand-in for DevExpress.XtraBars.Ribbon (RibbonForm, RibbonControl, pages, groups, status bar; DevExpress WinForms
 // is not served by any registry). The ribbon is a TabControl docked at the top of its form: one tab per visible page,
 // each holding a ToolStrip with the page's visible groups (separated) and their items; the page-header and quick
-// toolbar links sit in a strip above the tabs. Items raise ItemClick.
+// toolbar and caption-bar links sit in a strip above the tabs. Items raise ItemClick.
 using System;
 using System.Collections.Generic;
 using System.Collections.ObjectModel;
@@ -102,6 +102,7 @@ namespace DevExpress.XtraBars.Ribbon
       Controls.Add(header);
       Pages.Changed += (s, e) => Rebuild();
       PageHeaderItemLinks.Changed += (s, e) => Rebuild();
+      CaptionBarItemLinks.Changed += (s, e) => Rebuild();
       QuickToolbarItemLinks.Changed += (s, e) => Rebuild();
     }
 
@@ -147,7 +148,7 @@ namespace DevExpress.XtraBars.Ribbon
       foreach (ToolStripItem i in header.Items.Cast<ToolStripItem>().ToList()) i.Dispose();
       header.Items.Clear();
       foreach (var l in QuickToolbarItemLinks) header.Items.Add(l.Item.CreateToolStripItem(l, false));
-      foreach (var l in PageHeaderItemLinks)
+      foreach (var l in CaptionBarItemLinks.Concat(PageHeaderItemLinks))
       {
         var t = l.Item.CreateToolStripItem(l, false);
         t.Alignment = ToolStripItemAlignment.Right;
@@ -183,19 +184,11 @@ namespace DevExpress.XtraBars.Ribbon
     protected override void OnCreateControl() { base.OnCreateControl(); if (dirty || tabs.TabPages.Count == 0) Rebuild(); }
   }
 
-  /// <summary>The ribbon form's status bar: a strip docked at the bottom showing its item links.</summary>
-  public class RibbonStatusBar : Control
+  /// <summary>The ribbon form's status bar: a strip docked at the bottom.</summary>
+  public class RibbonStatusBar : StatusStrip
   {
-    readonly StatusStrip strip = new StatusStrip { Dock = DockStyle.Fill, SizingGrip = false };
-    public RibbonStatusBar()
-    {
-      Dock = DockStyle.Bottom;
-      Height = 24;
-      Controls.Add(strip);
-      ItemLinks.Changed += (s, e) => { strip.Items.Clear(); foreach (var l in ItemLinks) strip.Items.Add(l.Item.CreateToolStripItem(l, false)); };
-    }
+    public RibbonStatusBar() { Dock = DockStyle.Bottom; SizingGrip = false; }
     public RibbonControl Ribbon { get; set; }
-    public BarItemLinkCollection ItemLinks { get; } = new BarItemLinkCollection();
   }
 
   /// <summary>The application button's menu.</summary>

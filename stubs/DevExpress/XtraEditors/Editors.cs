@@ -310,7 +310,7 @@ namespace DevExpress.XtraEditors
   /// <summary>Decimal editor (calculator button raises ButtonClick); Value and EditValue hold a Decimal.</summary>
   public class CalcEdit : PopupBaseEdit
   {
-    public CalcEdit() { TextAlign = HorizontalAlignment.Right; base.EditValue = 0m; }
+    public CalcEdit() { base.EditValue = 0m; }
     protected override RepositoryItem CreateRepositoryItem() { return new RepositoryItemCalcEdit(); }
     public new RepositoryItemCalcEdit Properties { get { return (RepositoryItemCalcEdit)PropertiesItem; } }
 
@@ -332,7 +332,7 @@ namespace DevExpress.XtraEditors
   /// <summary>Numeric editor with spin buttons (Up/Down keys change the value by one).</summary>
   public class SpinEdit : ButtonEdit
   {
-    public SpinEdit() { TextAlign = HorizontalAlignment.Right; base.EditValue = 0m; }
+    public SpinEdit() { base.EditValue = 0m; }
     protected override RepositoryItem CreateRepositoryItem() { return new RepositoryItemSpinEdit(); }
     public new RepositoryItemSpinEdit Properties { get { return (RepositoryItemSpinEdit)PropertiesItem; } }
 
