@@ -24,6 +24,8 @@ public static class SqlFunctions
         cn.CreateFunction("ms_dtl", (object v) => ToDateText(v, s.DateFormat, legacy: true));
         cn.CreateFunction("ms_bit", (object v) => v == null ? null : (object)(ToBit(v) ? 1L : 0L));
         cn.CreateFunction("ms_num", (object v) => v is string t ? ToNumber(t) : v);
+        cn.CreateFunction("ms_like", (object v, object pat) => v == null || pat == null ? null : (object)(Like(ToText(v), ToText(pat), null) ? 1L : 0L));
+        cn.CreateFunction("ms_like", (object v, object pat, string esc) => v == null || pat == null ? null : (object)(Like(ToText(v), ToText(pat), esc) ? 1L : 0L));
         cn.CreateFunction("ms_len", (object v) => v == null ? null : (object)(long)ToText(v).TrimEnd(' ').Length);
         cn.CreateFunction("ms_year", (object v) => v == null ? null : (object)(long)ParseDate(v, s.DateFormat).Year);
         cn.CreateFunction("ms_month", (object v) => v == null ? null : (object)(long)ParseDate(v, s.DateFormat).Month);
@@ -42,6 +44,33 @@ public static class SqlFunctions
         cn.CreateFunction("ms_datepart", (string part, object d) => d == null ? null : (object)DatePart(part, ParseDate(d, s.DateFormat)));
         cn.CreateFunction("ms_concat", (object[] args) => string.Concat(args.Select(a => a == null ? "" : ToText(a))));
         cn.CreateFunction("ms_newid", () => Guid.NewGuid().ToString().ToUpperInvariant(), isDeterministic: false);
+    }
+
+    static readonly System.Collections.Concurrent.ConcurrentDictionary<string, Regex> likeCache = new();
+
+    static bool Like(string v, string pattern, string esc)
+    {
+        var rx = likeCache.GetOrAdd(pattern + "\0" + esc, _ =>
+        {
+            var sb = new System.Text.StringBuilder("^");
+            for (int i = 0; i < pattern.Length; i++)
+            {
+                char c = pattern[i];
+                if (esc != null && esc.Length == 1 && c == esc[0] && i + 1 < pattern.Length) sb.Append(Regex.Escape(pattern[++i].ToString()));
+                else if (c == '%') sb.Append(".*");
+                else if (c == '_') sb.Append('.');
+                else if (c == '[' && pattern.IndexOf(']', i + 1) > i + 1)
+                {
+                    int j = pattern.IndexOf(']', i + 1);
+                    string set = pattern.Substring(i + 1, j - i - 1);
+                    sb.Append('[').Append(set.StartsWith("^") ? "^" + Regex.Escape(set.Substring(1)).Replace("\\-", "-") : Regex.Escape(set).Replace("\\-", "-")).Append(']');
+                    i = j;
+                }
+                else sb.Append(Regex.Escape(c.ToString()));
+            }
+            return new Regex(sb.Append('$').ToString(), RegexOptions.IgnoreCase | RegexOptions.Singleline | RegexOptions.CultureInvariant);
+        });
+        return rx.IsMatch(v);
     }
 
     /// <summary>Implicit conversion of a string to a number column ('' is 0, '12.5' is 12.5).</summary>

@@ -305,6 +305,21 @@ public sealed class Translator : TSqlFragmentVisitor
             foreach (var v in p.Values) if (!IsDateColumn(v)) WrapDate(dc, v);
     }
 
+    // LIKE with SQL Server's wildcards ([a-z], [^x]) and its case-insensitive collation
+    public override void Visit(LikePredicate p)
+    {
+        Before(p.FirstExpression.FirstTokenIndex, (p.NotDefined ? "NOT " : "") + "ms_like(");
+        Blank(p.FirstExpression.LastTokenIndex + 1, p.SecondExpression.FirstTokenIndex - 1);
+        text[p.FirstExpression.LastTokenIndex + 1] = ", ";
+        if (p.EscapeExpression != null)
+        {
+            Blank(p.SecondExpression.LastTokenIndex + 1, p.EscapeExpression.FirstTokenIndex - 1);
+            text[p.SecondExpression.LastTokenIndex + 1] = ", ";
+            After(p.EscapeExpression.LastTokenIndex, ")");
+        }
+        else After(p.SecondExpression.LastTokenIndex, ")");
+    }
+
     bool IsNumericCall(ScalarExpression e) =>
         e is FunctionCall f && f.FunctionName.Value.ToUpperInvariant() is "YEAR" or "MONTH" or "DAY" or "LEN" or "COUNT" or "DATEPART";
 
