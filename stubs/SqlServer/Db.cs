@@ -55,7 +55,7 @@ CREATE TEMP VIEW sys_objects AS SELECT rowid AS object_id, name COLLATE CI AS na
   FROM main.sqlite_master WHERE type IN ('table','view') AND name NOT LIKE 'sqlite%';
 CREATE TEMP VIEW sys_tables AS SELECT * FROM sys_objects WHERE type = 'U';
 CREATE TEMP VIEW sys_views AS SELECT * FROM sys_objects WHERE type = 'V';
-CREATE TEMP VIEW sys_columns AS SELECT o.rowid AS object_id, c.name COLLATE CI AS name, c.cid + 1 AS column_id, 1 - c.""notnull"" AS is_nullable
+CREATE TEMP VIEW sys_columns AS SELECT o.rowid AS object_id, c.name COLLATE CI AS name, c.cid + 1 AS column_id, CASE WHEN c.""notnull"" OR (c.pk = 1 AND c.type = 'INTEGER') THEN 0 ELSE 1 END AS is_nullable
   FROM main.sqlite_master o JOIN pragma_table_info(o.name) c WHERE o.type IN ('table','view') AND o.name NOT LIKE 'sqlite%';
 CREATE TEMP VIEW sys_indexes AS SELECT i.rowid AS index_id, substr(i.name, instr(i.name, '$') + 1) COLLATE CI AS name, t.rowid AS object_id
   FROM main.sqlite_master i JOIN main.sqlite_master t ON t.name = i.tbl_name AND t.type = 'table' WHERE i.type = 'index' AND i.name NOT LIKE 'sqlite%';
@@ -63,8 +63,8 @@ CREATE TEMP VIEW information_schema_tables AS SELECT '{db}' AS TABLE_CATALOG, 'd
   CASE type WHEN 'table' THEN 'BASE TABLE' ELSE 'VIEW' END AS TABLE_TYPE FROM main.sqlite_master WHERE type IN ('table','view') AND name NOT LIKE 'sqlite%';
 CREATE TEMP VIEW information_schema_columns AS SELECT '{db}' AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, o.name COLLATE CI AS TABLE_NAME,
   c.name COLLATE CI AS COLUMN_NAME, c.cid + 1 AS ORDINAL_POSITION, c.dflt_value AS COLUMN_DEFAULT,
-  CASE WHEN c.""notnull"" THEN 'NO' ELSE 'YES' END AS IS_NULLABLE,
-  CASE WHEN c.pk = 1 AND c.type = 'INTEGER' THEN 'int' WHEN instr(c.type, '(') > 0 THEN substr(c.type, 1, instr(c.type, '(') - 1) ELSE c.type END AS DATA_TYPE,
+  CASE WHEN c.""notnull"" OR (c.pk = 1 AND c.type = 'INTEGER') THEN 'NO' ELSE 'YES' END AS IS_NULLABLE,
+  lower(CASE WHEN c.pk = 1 AND c.type = 'INTEGER' THEN 'int' WHEN instr(c.type, '(') > 0 THEN substr(c.type, 1, instr(c.type, '(') - 1) ELSE c.type END) AS DATA_TYPE,
   CASE WHEN c.type LIKE '%char(max)' THEN -1 WHEN c.type LIKE '%char(%' THEN CAST(substr(c.type, instr(c.type, '(') + 1) AS INTEGER) END AS CHARACTER_MAXIMUM_LENGTH
   FROM main.sqlite_master o JOIN pragma_table_info(o.name) c WHERE o.type IN ('table','view') AND o.name NOT LIKE 'sqlite%';
 CREATE TEMP VIEW sys_master_files AS SELECT 1 AS database_id, 1 AS file_id, 'master' AS name, '{masterFile}' AS physical_name;
