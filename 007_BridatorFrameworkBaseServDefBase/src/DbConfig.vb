@@ -1100,7 +1100,7 @@ Public Class DbConfig
                        If Not IO.File.Exists(objProgram.Drive & objProgram.CompletePath & strRoot & ".dll") Then
                            'Carica i messaggi del design
                            _InvokeMethod( _
-                             "Bridator.Framework.Base.Serv_Messaggi.dll, Version=8.0.0.0, Culture=neutral, PublicKeyToken=5b140ec297b2d57b", _
+                             IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Bridator.Framework.Base.Serv_Xml.dll"), _
                              "Bridator.Framework.Base.Serv_Messaggi.LoadMessaggiDesing", _
                              "ReadMessaggi", _
                              Nothing, _
@@ -1436,7 +1436,7 @@ Public Class DbConfig
                    If Not IO.File.Exists(strPathProg & strRoot & ".dll") Then
                        'Carica i messaggi del design
                        _InvokeMethod( _
-                       "Bridator.Framework.Base.Serv_Messaggi.dll, Version=8.0.0.0, Culture=neutral, PublicKeyToken=5b140ec297b2d57b", _
+                       IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Bridator.Framework.Base.Serv_Xml.dll"), _
                          "Bridator.Framework.Base.Serv_Messaggi.LoadMessaggiDesing", _
                          "ReadMessaggi", _
                          Nothing, _

@@ -89,11 +89,11 @@ Friend Class GestUteRidotta
                 Return _strCompletePath
             End Get
             Set(ByVal Value As String)
-                ' The setter adds a trailing backslash to any non-empty value, for example
+                ' The setter adds a trailing directory separator to any non-empty value, for example
                 ' "4002\PRG" becomes "4002\PRG\". Empty and Nothing are stored unchanged, since
                 ' Nothing compares equal to String.Empty in VB.
-                If Value <> String.Empty AndAlso (Not Value.EndsWith("\")) Then
-                    Value &= "\"
+                If Value <> String.Empty AndAlso (Not Value.EndsWith(IO.Path.DirectorySeparatorChar)) Then
+                    Value &= IO.Path.DirectorySeparatorChar
                 End If
                 _strCompletePath = Value
             End Set
@@ -111,8 +111,8 @@ Friend Class GestUteRidotta
             Get
                 ' The getter writes the trailing backslash back into the field as well, so reading
                 ' this property can change what CompletePath returns afterwards.
-                If _strCompletePath <> String.Empty AndAlso (Not _strCompletePath.EndsWith("\")) Then
-                    _strCompletePath &= "\"
+                If _strCompletePath <> String.Empty AndAlso (Not _strCompletePath.EndsWith(IO.Path.DirectorySeparatorChar)) Then
+                    _strCompletePath &= IO.Path.DirectorySeparatorChar
                 End If
                 ' No separator is inserted between the two parts. The drive must carry bridator own
                 ' separator, as in "c:\" & "4002\PRG\" = "c:\4002\PRG\".
@@ -379,7 +379,7 @@ Friend Class GestUteRidotta
         End If
 
         If strDriveProgrammi = String.Empty Then
-            Runtime.InteropServices.Marshal.ReleaseComObject(objGestioneUtenti)
+            _ReleaseComObject(objGestioneUtenti)
             Return lstProgram
         End If
 
@@ -416,7 +416,7 @@ Friend Class GestUteRidotta
             If bolDisplayMsg Then
                 MsgBox("GestioneUtenti.Initialize" & vbCrLf & objGestioneUtenti.LastError, MsgBoxStyle.Exclamation)
             End If
-            Runtime.InteropServices.Marshal.ReleaseComObject(objGestioneUtenti)
+            _ReleaseComObject(objGestioneUtenti)
             Return lstProgram
         End If
 
@@ -455,7 +455,7 @@ Friend Class GestUteRidotta
                             If bolDisplayMsg Then
                                 MsgBox("GestioneUtenti.AllineaProgrammi" & vbCrLf & objGestioneUtenti.LastError, MsgBoxStyle.Exclamation)
                             End If
-                            Runtime.InteropServices.Marshal.ReleaseComObject(objGestioneUtenti)
+                            _ReleaseComObject(objGestioneUtenti)
                             Return lstProgram
                         End If
                     End If
@@ -499,7 +499,7 @@ Friend Class GestUteRidotta
                 MsgBox(strMsg, MsgBoxStyle.Exclamation)
             End If
 
-            Runtime.InteropServices.Marshal.ReleaseComObject(objGestioneUtenti)
+            _ReleaseComObject(objGestioneUtenti)
             Return lstProgram
         End Try
 
@@ -507,7 +507,7 @@ Friend Class GestUteRidotta
         ' first so Count is never called on it.
         If objPrograms Is Nothing OrElse objPrograms Is Convert.DBNull OrElse _
             CType(objPrograms, Object).Count = 0 Then
-            Runtime.InteropServices.Marshal.ReleaseComObject(objGestioneUtenti)
+            _ReleaseComObject(objGestioneUtenti)
             Return lstProgram
         End If
 
@@ -540,7 +540,7 @@ Friend Class GestUteRidotta
             lstProgram.Add(obj)
         Next objProgram
 
-        Runtime.InteropServices.Marshal.ReleaseComObject(objGestioneUtenti)
+        _ReleaseComObject(objGestioneUtenti)
 
         Return lstProgram
     End Function
@@ -590,7 +590,7 @@ Friend Class GestUteRidotta
         End If
 
         If strDriveProgrammi = String.Empty Then
-            Runtime.InteropServices.Marshal.ReleaseComObject(objGestioneUtenti)
+            _ReleaseComObject(objGestioneUtenti)
             Return lstProgram
         End If
 
@@ -599,7 +599,7 @@ Friend Class GestUteRidotta
             If bolDisplayMsg Then
                 MsgBox("GestioneUtenti.Initialize" & vbCrLf & objGestioneUtenti.LastError, MsgBoxStyle.Exclamation)
             End If
-            Runtime.InteropServices.Marshal.ReleaseComObject(objGestioneUtenti)
+            _ReleaseComObject(objGestioneUtenti)
             Return lstProgram
         End If
 
@@ -624,13 +624,13 @@ Friend Class GestUteRidotta
                 MsgBox(strMsg, MsgBoxStyle.Exclamation)
             End If
 
-            Runtime.InteropServices.Marshal.ReleaseComObject(objGestioneUtenti)
+            _ReleaseComObject(objGestioneUtenti)
             Return lstProgram
         End Try
 
         If objPrograms Is Nothing OrElse objPrograms Is Convert.DBNull OrElse _
             CType(objPrograms, Object).Count = 0 Then
-            Runtime.InteropServices.Marshal.ReleaseComObject(objGestioneUtenti)
+            _ReleaseComObject(objGestioneUtenti)
             Return lstProgram
         End If
 
@@ -659,7 +659,7 @@ Friend Class GestUteRidotta
             lstProgram.Add(obj)
         Next objProgram
 
-        Runtime.InteropServices.Marshal.ReleaseComObject(objGestioneUtenti)
+        _ReleaseComObject(objGestioneUtenti)
 
         Return lstProgram
     End Function
@@ -782,6 +782,14 @@ Friend Class GestUteRidotta
 
         Return strCompletePath
     End Function
+
+    ''' <summary>
+    ''' Rilascia l'oggetto GestioneUtenti.Interface quando e' un oggetto COM; la classe .NET con lo
+    ''' stesso ProgId (senza COM) non ha nulla da rilasciare.
+    ''' </summary>
+    Private Shared Sub _ReleaseComObject(ByVal objGestioneUtenti As Object)
+        If Marshal.IsComObject(objGestioneUtenti) Then Marshal.ReleaseComObject(objGestioneUtenti)
+    End Sub
 
     Private Shared Function _GetFileINI(ByVal strFileIni As String, _
                                       ByVal strSezione As String, _

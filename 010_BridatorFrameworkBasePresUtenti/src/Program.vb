@@ -7,13 +7,13 @@ Public Class Program
 
     Public Property ArchiveDrive As String = ""
     Public Property CatLenght As Integer
-    ''' <summary>Percorso senza unita' disco, sempre con "\" finale se valorizzato.</summary>
+    ''' <summary>Percorso senza unita' disco, sempre con il separatore finale se valorizzato.</summary>
     Public Property CompletePath() As String
         Get
             Return _strCompletePath
         End Get
         Set(ByVal Value As String)
-            If Value <> String.Empty AndAlso (Not Value.EndsWith("\")) Then Value &= "\"
+            If Value <> String.Empty AndAlso (Not Value.EndsWith(IO.Path.DirectorySeparatorChar)) Then Value &= IO.Path.DirectorySeparatorChar
             _strCompletePath = Value
         End Set
     End Property
