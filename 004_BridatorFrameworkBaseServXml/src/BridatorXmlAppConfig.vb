@@ -37,6 +37,10 @@ Public Class BridatorXmlAppConfig
         ' Writes the same domain data slot that GetDominioConfig reads, so later reads through
         ' this class use the new path.
         objDominio.SetData("APP_CONFIG_FILE", strConfigFile)
+        ' Mono legge "APP_CONFIG_FILE" sempre da AppDomainSetup.ConfigurationFile del dominio: lo
+        ' si aggiorna li', altrimenti SetData non avrebbe effetto.
+        Dim objSetup As Reflection.PropertyInfo = GetType(AppDomain).GetProperty("SetupInformationNoCopy", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If objSetup IsNot Nothing Then CType(objSetup.GetValue(objDominio), AppDomainSetup).ConfigurationFile = strConfigFile
     End Sub
 
     Public Shared Function GetDominioConfig(ByVal objDominio As AppDomain) As String
