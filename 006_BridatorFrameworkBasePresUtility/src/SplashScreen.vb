@@ -51,6 +51,9 @@ Public Class SplashScreen
 
         Dim MenuHandle As Integer
         Dim itemCount As Integer
+        ' Sotto Mono le API del menu di sistema di user32 mancano; la form senza bordo non ha
+        ' comunque il pulsante di chiusura.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Exit Sub
 
         ' The menu handle is taken while the form has a sizable border, then the border goes back
         ' to None as set in the designer.
