@@ -148,9 +148,9 @@ Public Class XfrmControlloEsitoInvioReferti
         ctrConsegnaRichiesta.DataRicercaA = Referto.Data.ToString("yyyyMMdd") & "235959"
 
         'Configuro Servizio
-        Dim HttpsBinding As New System.ServiceModel.BasicHttpsBinding()
+        Dim HttpsBinding As New System.ServiceModel.BasicHttpBinding()
         With HttpsBinding
-            .Security.Mode = System.ServiceModel.BasicHttpsSecurityMode.Transport
+            .Security.Mode = ModoSicurezza(fseEndPointEsitoCaricamentoDocumento)
             .Security.Message.ClientCredentialType = System.ServiceModel.BasicHttpMessageCredentialType.Certificate
             .MessageEncoding = System.ServiceModel.WSMessageEncoding.Mtom        'MTOM
             .Security.Transport.ClientCredentialType = System.ServiceModel.HttpClientCredentialType.Certificate

@@ -109,7 +109,7 @@ Public Class XfrmEromatoMensile
             ' that runs longer than 1 minute 30 seconds times out.
             .TransferMode = TransferMode.Streamed
             .MessageEncoding = WSMessageEncoding.Mtom
-            .Security.Mode = BasicHttpSecurityMode.Transport
+            .Security.Mode = ModoSicurezza(sEndPointReportErogatoMensile)
             .SendTimeout = New TimeSpan(0, 1, 30)
         End With
 
@@ -249,7 +249,7 @@ Public Class XfrmEromatoMensile
         With oBasicHttpBinding
             .TransferMode = TransferMode.Streamed
             .MessageEncoding = WSMessageEncoding.Mtom
-            .Security.Mode = BasicHttpSecurityMode.Transport
+            .Security.Mode = ModoSicurezza(sEndPointRicevuteSac)
             .SendTimeout = New TimeSpan(0, 1, 30)
         End With
 

@@ -355,6 +355,7 @@ Public Class XfrmExport
         Dim xProprietario As New WS_InvioSpese730.proprietario
         Dim xRicevuta As New WS_InvioSpese730.ricevutaInvio
         Dim oService As New WS_InvioSpese730.InvioTelematicoSS730pMtomClient("InvioTelematicoSS730pMtomPort", sEndPointInvio)
+        CType(oService.Endpoint.Binding, ServiceModel.BasicHttpBinding).Security.Mode = ModoSicurezza(sEndPointInvio)
         Dim xRequest As New WS_InvioSpese730.inviaFileMtomRequest
         Dim xResponse As New WS_InvioSpese730.inviaFileMtomResponse
         cnt.Open()

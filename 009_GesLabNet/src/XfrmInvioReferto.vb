@@ -323,10 +323,10 @@ Public Class XfrmInvioReferto
         invio.Metadato(0).DocumentoFirmato = "true^Documento firmato"
         invio.documento = Referto.RefertoPdf
 
-        Dim tb As New BasicHttpsBinding
+        Dim tb As New BasicHttpBinding
         With tb
             '1) setting the binding
-            .Security.Mode = BasicHttpsSecurityMode.Transport
+            .Security.Mode = ModoSicurezza(fseEndPointComunicazioneMetadati)
             .Security.Message.ClientCredentialType = BasicHttpMessageCredentialType.Certificate
             ' MTOM sends the PDF bytes as a binary part instead of inline base64 text.
             .MessageEncoding = WSMessageEncoding.Mtom

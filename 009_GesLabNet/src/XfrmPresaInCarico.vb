@@ -115,7 +115,7 @@ Public Class XfrmPresaInCarico
         With binding
             .TransferMode = TransferMode.Streamed
             .MessageEncoding = WSMessageEncoding.Mtom
-            .Security.Mode = BasicHttpSecurityMode.Transport
+            .Security.Mode = ModoSicurezza(sEndPointVisualizzaErogato)
             ' The send timeout is 0 h 1 m 30 s, that is 90 seconds.
             .SendTimeout = New TimeSpan(0, 1, 30)
         End With
@@ -275,7 +275,7 @@ Public Class XfrmPresaInCarico
         With binding
             .TransferMode = TransferMode.Streamed
             .MessageEncoding = WSMessageEncoding.Mtom
-            .Security.Mode = BasicHttpSecurityMode.Transport
+            .Security.Mode = ModoSicurezza(sEndPointVisualizzaErogato)
             .SendTimeout = New TimeSpan(0, 1, 30)
         End With
         Dim endPoint As EndpointAddress
@@ -829,7 +829,7 @@ Public Class XfrmPresaInCarico
         With binding
             .TransferMode = TransferMode.Streamed
             .MessageEncoding = WSMessageEncoding.Mtom
-            .Security.Mode = BasicHttpSecurityMode.Transport
+            .Security.Mode = ModoSicurezza(sEndPointVisualizzaErogato)
             .SendTimeout = New TimeSpan(0, 1, 30)
         End With
         Dim endPoint As EndpointAddress

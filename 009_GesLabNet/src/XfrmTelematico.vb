@@ -68,10 +68,10 @@ Public Class XfrmTelematico
 
         With binding
             ' Streamed transfer with MTOM lets the binary PDF travel as an attachment rather than
-            ' inline Base64. Transport security means the endpoint must be HTTPS.
+            ' inline Base64. An https endpoint gets Transport security (TLS).
             .TransferMode = TransferMode.Streamed
             .MessageEncoding = WSMessageEncoding.Mtom
-            .Security.Mode = BasicHttpSecurityMode.Transport
+            .Security.Mode = ModoSicurezza(sEndpointPDF)
             ' The send timeout is 1 min 30 s, which is 90 seconds.
             .SendTimeout = New TimeSpan(0, 1, 30)
         End With
@@ -184,7 +184,7 @@ Public Class XfrmTelematico
         With binding
             .TransferMode = TransferMode.Streamed
             .MessageEncoding = WSMessageEncoding.Mtom
-            .Security.Mode = BasicHttpSecurityMode.Transport
+            .Security.Mode = ModoSicurezza(sEndPointDettaglio)
             .SendTimeout = New TimeSpan(0, 1, 30)
         End With
         Dim sEndPoint As EndpointAddress

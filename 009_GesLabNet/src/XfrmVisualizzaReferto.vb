@@ -184,9 +184,9 @@ Public Class XfrmVisualizzaReferto
         Request.IdentificativoDocumento = New String(0) {}
         Request.IdentificativoDocumento(0) = Referto.Identificativo
         Request.IdentificativoAssistito = _CFPaziente.ToString
-        Dim myBinding As BasicHttpsBinding = New BasicHttpsBinding()
+        Dim myBinding As BasicHttpBinding = New BasicHttpBinding()
         With myBinding
-            .Security.Mode = BasicHttpsSecurityMode.Transport
+            .Security.Mode = ModoSicurezza(fseEndPointCancellazioneMetadati)
             .Security.Message.ClientCredentialType = BasicHttpMessageCredentialType.Certificate
             .MessageEncoding = WSMessageEncoding.Mtom
             .Security.Transport.ClientCredentialType = HttpClientCredentialType.Certificate

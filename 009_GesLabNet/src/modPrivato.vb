@@ -477,6 +477,7 @@ Module modPrivato
                         If InStr(UCase(testo), "BACKUP=") Then PercorsoBackup = Mid(testo, 8)
                         If InStr(UCase(testo), "EXPORT=") Then PercorsoExport = Mid(testo, 8)
                         If InStr(UCase(testo), "DOCCARTELLA=") Then PercorsoDocCartella = Mid(testo, 13)
+                        If InStr(UCase(testo), "SERVIZI=") = 1 Then ImpostaServizi(Mid(testo, 9))
                     Loop While Not testo Is Nothing
                     sr.Close()
                 End Using

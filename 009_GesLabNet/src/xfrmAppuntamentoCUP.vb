@@ -723,13 +723,13 @@ Public Class XfrmAppuntamentoCUP
         richiesta.cfAssistito = GestioneRicetta.CifraPinCode(modPrivato.Notifica._personIdentifier)
         richiesta.nre = modPrivato.NotificaDettaglio._prescriptionNumber
         richiesta.tipoOperazione = ModalitaIn.ToString
-        ' Transport security needs an https endpoint address. SendTimeout is 1 minute 30 seconds,
+        ' An https endpoint address gets Transport security. SendTimeout is 1 minute 30 seconds,
         ' which is 90 seconds.
         Dim strBinding As New System.ServiceModel.BasicHttpBinding
         With strBinding
             .TransferMode = System.ServiceModel.TransferMode.Streamed
             .MessageEncoding = System.ServiceModel.WSMessageEncoding.Mtom
-            .Security.Mode = System.ServiceModel.BasicHttpSecurityMode.Transport
+            .Security.Mode = ModoSicurezza(modPrivato.sEndPointVisualizzaErogato)
             .SendTimeout = New TimeSpan(0, 1, 30)
         End With
         Dim endPoint As System.ServiceModel.EndpointAddress

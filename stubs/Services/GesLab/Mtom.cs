@@ -11,6 +11,8 @@ public static class Mtom
 {
     public static readonly XNamespace Env = "http://schemas.xmlsoap.org/soap/envelope/";
     static readonly XNamespace Xop = "http://www.w3.org/2004/08/xop/include";
+    // Mono's WCF client writes the unwrapped body element with no namespace and reads the reply's the same way
+    [ThreadStatic] static bool radiceSenzaNamespace;
 
     /// <summary>The first element of the SOAP body, with xop:Include parts replaced by their base64 content.</summary>
     public static XElement Read(HttpListenerContext ctx)
@@ -20,6 +22,13 @@ public static class Mtom
         string type = ctx.Request.ContentType ?? "";
         var parts = new Dictionary<string, byte[]>();
         string xml;
+        if (type.StartsWith("multipart/related", StringComparison.OrdinalIgnoreCase) && !type.Contains("boundary=", StringComparison.OrdinalIgnoreCase))
+        {
+            // Mono writes the MIME headers (with the boundary) at the start of the body
+            int fine = IndexOf(body, Encoding.ASCII.GetBytes("\r\n\r\n"), 0);
+            if (fine > 0) type = string.Join(";", Encoding.ASCII.GetString(body, 0, fine).Split("\r\n")
+                .Where(l => l.StartsWith("Content-Type:", StringComparison.OrdinalIgnoreCase)).Select(l => l.Substring(13).Trim()));
+        }
         int b = type.IndexOf("boundary=", StringComparison.OrdinalIgnoreCase);
         if (type.StartsWith("multipart/related", StringComparison.OrdinalIgnoreCase) && b >= 0)
         {
@@ -45,7 +54,9 @@ public static class Mtom
             string href = Uri.UnescapeDataString(((string)inc.Attribute("href") ?? "").Replace("cid:", ""));
             inc.Parent.Value = parts.TryGetValue(href, out var data) ? Convert.ToBase64String(data) : "";
         }
-        return doc.Root.Element(Env + "Body").Elements().First();
+        var radice = doc.Root.Element(Env + "Body").Elements().First();
+        radiceSenzaNamespace = radice.Name.Namespace == XNamespace.None;
+        return radice;
     }
 
     /// <summary>Value of the first descendant with this local name (namespaces vary between proxies), or null.</summary>
@@ -55,6 +66,7 @@ public static class Mtom
     /// <summary>Answers with the body element, as MTOM when the request was MTOM, else as text/xml.</summary>
     public static void Reply(HttpListenerContext ctx, XElement bodyContent)
     {
+        if (radiceSenzaNamespace) bodyContent.Name = bodyContent.Name.LocalName;
         string env = new XElement(Env + "Envelope", new XAttribute(XNamespace.Xmlns + "soapenv", Env.NamespaceName),
             new XElement(Env + "Body", bodyContent)).ToString(SaveOptions.DisableFormatting);
         if (!(ctx.Request.ContentType ?? "").StartsWith("multipart/related", StringComparison.OrdinalIgnoreCase))
