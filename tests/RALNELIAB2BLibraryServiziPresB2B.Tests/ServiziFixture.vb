@@ -82,6 +82,7 @@ Public Class ServiziFixture
     Dim objInfo As New ProcessStartInfo("mono", String.Join(" ", {Path.Combine(CartellaExe, NOME_EXE)}.Concat(astrArgomenti).Select(Function(s) """" & s & """")))
     objInfo.UseShellExecute = False
     objInfo.EnvironmentVariables("TMPDIR") = Path.Combine(Lavoro, "tmp")
+    objInfo.EnvironmentVariables("MONO_IOMAP") = "all"
     Using objProcesso As Process = Process.Start(objInfo)
       If Not objProcesso.WaitForExit(120000) Then
         objProcesso.Kill()
