@@ -386,7 +386,12 @@ namespace DevExpress.XtraBars.Navigation
   {
     readonly TabPane pane;
     public NavigationPageCollection(TabPane pane) { this.pane = pane; }
-    public void AddRange(params NavigationPageBase[] pages) { pane.TabPages.AddRange(pages); }
+    /// <summary>Puts the pages (already among the pane's controls or not) in this order.</summary>
+    public void AddRange(params NavigationPageBase[] pages)
+    {
+      foreach (var p in pages) if (pane.TabPages.Contains(p)) pane.TabPages.Remove(p);
+      pane.TabPages.AddRange(pages);
+    }
     public int Count { get { return pane.TabPages.Count; } }
     public NavigationPageBase this[int index] { get { return (NavigationPageBase)pane.TabPages[index]; } }
   }

@@ -173,6 +173,7 @@ namespace DevExpress.XtraEditors
   {
     void ISupportInitialize.BeginInit() { }
     void ISupportInitialize.EndInit() { }
+    public SeparatorControl() { SetStyle(ControlStyles.SupportsTransparentBackColor | ControlStyles.ResizeRedraw, true); }
     public Color LineColor { get; set; } = SystemColors.ControlDark;
     public int LineThickness { get; set; } = 1;
     protected override void OnPaint(PaintEventArgs e)
@@ -221,6 +222,7 @@ namespace DevExpress.XtraEditors
   {
     void ISupportInitialize.BeginInit() { }
     void ISupportInitialize.EndInit() { }
+    public RangeControl() { SetStyle(ControlStyles.SupportsTransparentBackColor, true); }
     public object Client { get; set; }
     public RangeControlRange SelectedRange { get; set; }
     public double VisibleRangeMaximumScaleFactor { get; set; }
