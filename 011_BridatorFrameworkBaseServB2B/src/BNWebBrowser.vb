@@ -593,7 +593,7 @@ Public Class BNWebBrowser
 		Dim objExcZip As Exception = Nothing
 		Dim objColZip As System.Collections.ArrayList = Nothing
 
-		' Only when the result is NoError are nodes added. Otherwise the attachment stays a plain
+		' Only when the result is Extracted are nodes added. Otherwise the attachment stays a plain
 		' leaf.
 		Dim enResult As Serv_Utility.GestZip.enExtractResult = objZ.DecomprimiZip(strFileName, True, True, strDir, Directory.GetDirectoryRoot(strDir), objColZip, objExcZip)
 		If (enResult = Serv_Utility.GestZip.enExtractResult.Extracted) Then
