@@ -83,6 +83,7 @@ Public Class ServiziFixture
     objInfo.UseShellExecute = False
     objInfo.EnvironmentVariables("TMPDIR") = Path.Combine(Lavoro, "tmp")
     objInfo.EnvironmentVariables("MONO_IOMAP") = "all"
+    objInfo.WorkingDirectory = Lavoro
     Using objProcesso As Process = Process.Start(objInfo)
       If Not objProcesso.WaitForExit(120000) Then
         objProcesso.Kill()
