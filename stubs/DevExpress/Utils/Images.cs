@@ -54,9 +54,7 @@ namespace DevExpress.Utils
 
   public class ImageCollectionImages : List<Image>
   {
-    readonly Dictionary<string, int> keys = new Dictionary<string, int>();
-    public void SetKeyName(int index, string name) { keys[name] = index; }
-    public Image this[string name] { get { int i; return keys.TryGetValue(name, out i) && i < Count ? this[i] : null; } }
+    public void SetKeyName(int index, string name) { }
   }
 
   public class ImageCollection : Component, ISupportInitialize

@@ -61,8 +61,6 @@ namespace DevExpress.XtraBars
 
     public event ItemClickEventHandler ItemClick;
 
-    /// <summary>Raises ItemClick as a click on the item does.</summary>
-    public void PerformClick() { OnItemClick(null); }
     protected virtual void OnItemClick(BarItemLink link) { ItemClick?.Invoke(this, new ItemClickEventArgs(this, link)); }
 
     /// <summary>Makes the ToolStrip item that shows this item in a ribbon group or menu.</summary>
@@ -110,18 +108,7 @@ namespace DevExpress.XtraBars
     internal override ToolStripItem CreateToolStripItem(BarItemLink link, bool large) { return Track(new ToolStripLabel(), large); }
   }
 
-  /// <summary>A drop-down holding its own links.</summary>
-  public class BarSubItem : BarItem
-  {
-    public BarItemLinkCollection ItemLinks { get; } = new BarItemLinkCollection();
-    internal override ToolStripItem CreateToolStripItem(BarItemLink link, bool large)
-    {
-      var d = new ToolStripDropDownButton();
-      foreach (var l in ItemLinks) d.DropDownItems.Add(l.Item.CreateToolStripItem(l, false));
-      d.Click += (s, e) => OnItemClick(link);
-      return Track(d, large);
-    }
-  }
+  public class BarSubItem : BarItem { }
 
   /// <summary>An editor (RepositoryItem) placed on a bar: a combo box for a lookup (DataSource, DisplayMember,
   /// ValueMember), else a text box. EditValue is the chosen value; EditValueChanged tells of a change.</summary>
@@ -225,7 +212,6 @@ namespace DevExpress.XtraBars
   {
     public BarItemLink(BarItem item) { Item = item; }
     public BarItem Item { get; }
-    public bool BeginGroup { get; set; }
   }
 
   public class BarItemLinkCollection : Collection<BarItemLink>
@@ -293,12 +279,6 @@ namespace DevExpress.XtraBars
       m.Closed += (s, e) => owner.BeginInvoke((Action)m.Dispose);
       m.Show(owner, location);
     }
-
-    public void ShowPopup(Point screenPoint)
-    {
-      var f = Form.ActiveForm;
-      if (f != null) ShowPopup(f, f.PointToClient(screenPoint));
-    }
   }
 
   /// <summary>A panel a menu may show; kept hidden.</summary>
@@ -328,7 +308,7 @@ namespace DevExpress.XtraBars.Alerter
 
   public class AlertButtonCollection : Collection<AlertButton> { }
 
-  /// <summary>Shows a small toast (caption and text) at the bottom right of the screen for AutoFormDelay ms.</summary>
+  /// <summary>Alert settings (the project's code shows no alert).</summary>
   public class AlertControl : Component
   {
     public AlertControl() { }
@@ -342,21 +322,6 @@ namespace DevExpress.XtraBars.Alerter
     public AlertFormShowingEffect FormShowingEffect { get; set; }
     public bool ShowPinButton { get; set; }
     public bool ShowToolTips { get; set; }
-
-    public void Show(Form owner, string caption, string text)
-    {
-      var f = new Form { FormBorderStyle = FormBorderStyle.FixedToolWindow, ShowInTaskbar = false, TopMost = true, StartPosition = FormStartPosition.Manual, Size = new Size(300, 110), Text = caption ?? "" };
-      var l = new Label { Dock = DockStyle.Fill, Text = text ?? "", Padding = new Padding(8) };
-      AppearanceText.ApplyTo(l);
-      f.Controls.Add(l);
-      var wa = Screen.PrimaryScreen.WorkingArea;
-      f.Location = new Point(wa.Right - f.Width - 8, wa.Bottom - f.Height - 8);
-      var t = new Timer { Interval = Math.Max(1000, AutoFormDelay) };
-      t.Tick += (s, e) => { t.Dispose(); f.Close(); };
-      f.FormClosed += (s, e) => { t.Dispose(); f.Dispose(); };
-      if (owner != null) f.Show(owner); else f.Show();
-      t.Start();
-    }
   }
 }
 

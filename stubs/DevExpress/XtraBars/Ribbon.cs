@@ -132,8 +132,7 @@ namespace DevExpress.XtraBars.Ribbon
     public RibbonStatusBar StatusBar { get; set; }
     public RibbonQuickAccessToolbar Toolbar { get; } = new RibbonQuickAccessToolbar();
 
-    /// <summary>The page whose tab is shown.</summary>
-    public RibbonPage SelectedPage
+    RibbonPage SelectedPage
     {
       get { return tabs.SelectedTab?.Tag as RibbonPage; }
       set { foreach (TabPage t in tabs.TabPages) if (t.Tag == value) tabs.SelectedTab = t; }

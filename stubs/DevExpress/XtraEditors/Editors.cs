@@ -405,7 +405,6 @@ namespace DevExpress.XtraEditors
     }
     public RepositoryItemCheckEdit Properties { get; }
     public event EventHandler EditValueChanged;
-    public bool EnterMoveNextControl { get; set; }
     public object EditValue
     {
       get { return Checked; }

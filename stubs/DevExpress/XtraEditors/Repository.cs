@@ -29,7 +29,6 @@ namespace DevExpress.XtraEditors.Repository
   {
     readonly Dictionary<string, object> values = new Dictionary<string, object>();
     public void Set(string name, object value) { values[name] = value; }
-    public object Get(string name) { object v; return values.TryGetValue(name, out v) ? v : null; }
   }
 
   public class RepositoryItem : Component, ISupportInitialize

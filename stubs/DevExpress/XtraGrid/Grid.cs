@@ -254,9 +254,8 @@ namespace DevExpress.XtraGrid.Columns
   public class OptionsColumn
   {
     internal event EventHandler Changed;
-    bool readOnly; bool allowEdit = true;
+    bool readOnly;
     public bool ReadOnly { get { return readOnly; } set { readOnly = value; Changed?.Invoke(this, EventArgs.Empty); } }
-    public bool AllowEdit { get { return allowEdit; } set { allowEdit = value; Changed?.Invoke(this, EventArgs.Empty); } }
   }
 
   public class OptionsColumnFilter
@@ -462,7 +461,7 @@ namespace DevExpress.XtraGrid.Views.Grid
     void ISupportInitialize.BeginInit() { }
     void ISupportInitialize.EndInit() { BuildColumns(); }
     /// <summary>The handle of no row.</summary>
-    public const int InvalidRowHandle = int.MinValue;
+    const int InvalidRowHandle = int.MinValue;
     bool building;
     readonly Dictionary<GridFormatRule, HashSet<DataRow>> ruleRows = new Dictionary<GridFormatRule, HashSet<DataRow>>();
 
@@ -576,7 +575,7 @@ namespace DevExpress.XtraGrid.Views.Grid
       col.HeaderText = c.ToString();
       col.Visible = c.Visible;
       if (c.Width > 0) col.Width = c.Width;
-      col.ReadOnly = c.OptionsColumn.ReadOnly || !c.OptionsColumn.AllowEdit;
+      col.ReadOnly = c.OptionsColumn.ReadOnly;
       var st = col.DefaultCellStyle;
       if (c.DisplayFormat.FormatType != FormatType.None && !string.IsNullOrEmpty(c.DisplayFormat.FormatString) && !c.DisplayFormat.FormatString.Contains("{"))
         st.Format = c.DisplayFormat.FormatString;

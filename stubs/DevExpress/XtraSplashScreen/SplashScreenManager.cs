@@ -113,7 +113,6 @@ namespace DevExpress.XtraWaitForm
 
     protected override void OnTextChanged(EventArgs e) { base.OnTextChanged(e); caption.Text = Text; }
 
-    public virtual void SetCaption(string text) { Text = text; }
     public virtual void SetDescription(string text) { description.Text = text; }
   }
 }
