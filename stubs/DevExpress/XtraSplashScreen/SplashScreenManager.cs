@@ -107,8 +107,10 @@ namespace DevExpress.XtraWaitForm
       ShowInTaskbar = false;
       TopMost = true;
       ClientSize = new Size(280, 70);
-      Controls.Add(description);
-      Controls.Add(caption);
+      var frame = new Panel { Dock = DockStyle.Fill, BorderStyle = BorderStyle.FixedSingle };
+      frame.Controls.Add(description);
+      frame.Controls.Add(caption);
+      Controls.Add(frame);
     }
 
     protected override void OnTextChanged(EventArgs e) { base.OnTextChanged(e); caption.Text = Text; }
