@@ -92,6 +92,8 @@ Friend Class GestSystem
     ''' The return value of SetWindowTheme is not checked.
     ''' </summary>
     Public Shared Sub ApplyExplorerTheme(ByVal ControlHandle As IntPtr)
+        ' Sotto Mono uxtheme.dll manca: i controlli restano con il tema predefinito.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Exit Sub
         SetWindowTheme(ControlHandle, "explorer", Nothing)
     End Sub
 
@@ -386,6 +388,8 @@ ByVal msg As UInteger, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As IntPtr
         ByVal intColumnIndex As Integer, ByVal enOrder As System.Windows.Forms.SortOrder)
 
 
+        ' Sotto Mono SendMessage di user32 manca: le frecce dell'ordinamento non vengono disegnate.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Exit Sub
         ' Get the header control
         Dim hdrHeader As IntPtr = SendMessage(lvwListViewControl.Handle, LVM_GETHEADER, IntPtr.Zero, IntPtr.Zero)
 

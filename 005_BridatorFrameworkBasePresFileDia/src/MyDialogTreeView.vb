@@ -7,7 +7,8 @@ Public Class MyDialogTreeView
     Private Const SB_BOTH As Integer = &H3
 
     Public Sub New()
-
+        ' FullPath dei nodi come percorso del file system (\ in Windows, / sotto Mono su Linux).
+        Me.PathSeparator = IO.Path.DirectorySeparatorChar
     End Sub
     Private Declare Unicode Function SetWindowTheme Lib "uxtheme.dll" (ByVal hWnd As IntPtr, _
                                              ByVal pszSubAppName As String, _
@@ -22,7 +23,8 @@ Public Class MyDialogTreeView
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         Select Case m.Msg
             Case WM_NCCALCSIZE
-                ShowScrollBar(Me.Handle, SB_HORZ, 0)
+                ' Sotto Mono ShowScrollBar di user32 manca: la barra orizzontale resta.
+                If Environment.OSVersion.Platform <> PlatformID.Unix Then ShowScrollBar(Me.Handle, SB_HORZ, 0)
         End Select
         MyBase.WndProc(m)
     End Sub

@@ -38,6 +38,8 @@ Public Class TsPlusUtility
             ' In HTML5 mode this returns Nothing, not an empty array, so callers must check
             ' for it.
             If IsHtml5Mode() Then Return Nothing
+            ' Sotto Mono non c'e' WScript.Network (ne' le unita' \\TSCLIENT del desktop remoto).
+            If Environment.OSVersion.Platform = PlatformID.Unix Then Return New String() {}
 
             objNetworkType = Type.GetTypeFromProgID("WScript.Network")
 

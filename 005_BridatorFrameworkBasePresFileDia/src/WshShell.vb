@@ -75,8 +75,8 @@ Friend Class WshShell
             End If
 
             ' The COM object is released whether or not disposing is True, and the flag
-            ' ensures this happens only once.
-            Marshal.ReleaseComObject(_objShell)
+            ' ensures this happens only once. The .NET class with the same ProgId has nothing to release.
+            If Marshal.IsComObject(_objShell) Then Marshal.ReleaseComObject(_objShell)
 
         End If
 
