@@ -208,13 +208,17 @@ namespace DevExpress.XtraGrid
     protected override void OnColumnRemoved(DataGridViewColumnEventArgs e) { base.OnColumnRemoved(e); LayoutFilters(); }
     protected override void OnColumnAdded(DataGridViewColumnEventArgs e) { base.OnColumnAdded(e); LayoutFilters(); }
     protected override void OnScroll(ScrollEventArgs e) { base.OnScroll(e); LayoutFilters(); }
-    protected override void OnSizeChanged(EventArgs e) { base.OnSizeChanged(e); LayoutFilters(); }
+    protected override void OnSizeChanged(EventArgs e) { base.OnSizeChanged(e); View?.FitColumns(); LayoutFilters(); }
+
+    /// <summary>The width the columns can take without a horizontal scroll bar.</summary>
+    internal int FitWidth { get { return ClientSize.Width - (RowHeadersVisible ? RowHeadersWidth : 0) - (VerticalScrollBar.Visible ? VerticalScrollBar.Width : 0) - 2; } }
 
     // ---- events to the view -------------------------------------------------------------------------------------------
 
     protected override void OnDataBindingComplete(DataGridViewBindingCompleteEventArgs e)
     {
       base.OnDataBindingComplete(e);
+      View?.FitColumns();
       LayoutFilters();
       View?.OnDataBound();
     }
@@ -507,10 +511,11 @@ namespace DevExpress.XtraGrid.Views.Grid
 
     internal void OnColumnEditChanged(GridColumn c) { BuildColumns(); }
 
-    /// <summary>With no columns, a newly bound source shows all of its fields.</summary>
+    /// <summary>With no columns, a newly bound source shows all of its fields; else the columns are made again
+    /// for the field types (check boxes for Boolean fields).</summary>
     internal void OnDataSourceChanged()
     {
-      if (Columns.Count > 0) return;
+      if (Columns.Count > 0) { BuildColumns(); return; }
       var props = FieldsOf(GridControl?.DataSource);
       if (props == null) return;
       building = true;
@@ -606,11 +611,24 @@ namespace DevExpress.XtraGrid.Views.Grid
       g.ReadOnly = !OptionsBehavior.Editable || OptionsBehavior.ReadOnly;
       g.EditMode = g.ReadOnly ? DataGridViewEditMode.EditProgrammatically : DataGridViewEditMode.EditOnKeystrokeOrF2;
       g.MultiSelect = OptionsSelection.MultiSelect;
-      g.AutoSizeColumnsMode = OptionsView.ColumnAutoWidth ? DataGridViewAutoSizeColumnsMode.Fill : DataGridViewAutoSizeColumnsMode.None;
       if (!Appearance.FocusedRow.BackColor.IsEmpty) { g.DefaultCellStyle.SelectionBackColor = Appearance.FocusedRow.BackColor; g.DefaultCellStyle.SelectionForeColor = g.DefaultCellStyle.ForeColor.IsEmpty ? SystemColors.ControlText : g.DefaultCellStyle.ForeColor; }
       if (Appearance.FocusedRow.Font != null) g.RowsDefaultCellStyle.SelectionForeColor = SystemColors.ControlText;
       if (Appearance.Row.Font != null) g.DefaultCellStyle.Font = Appearance.Row.Font;
       GridControl.SetFilterRow(OptionsView.ShowAutoFilterRow);
+      FitColumns();
+    }
+
+    /// <summary>With ColumnAutoWidth the shown columns share the grid's width in the proportion of their Width.</summary>
+    internal void FitColumns()
+    {
+      var g = GridControl;
+      if (g == null || building || !OptionsView.ColumnAutoWidth) return;
+      var shown = Columns.Where(c => c.Shown != null && c.Shown.Visible).ToList();
+      int total = shown.Sum(c => Math.Max(c.Width, 10));
+      if (shown.Count == 0 || g.FitWidth < shown.Count * 10) return;
+      building = true;
+      try { foreach (var c in shown) c.Shown.Width = Math.Max(10, Math.Max(c.Width, 10) * g.FitWidth / total); }
+      finally { building = false; }
     }
 
     // ---- rows -------------------------------------------------------------------------------------------------------
