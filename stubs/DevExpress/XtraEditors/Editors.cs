@@ -418,10 +418,16 @@ namespace DevExpress.XtraEditors
   {
     int selected = -1;
     bool building;
+    object wanted;   // an EditValue set before the items that hold it
     public RadioGroup()
     {
       Properties = new RepositoryItemRadioGroup();
-      Properties.Changed += (s, e) => { Properties.Appearance.ApplyTo(this); Build(); };
+      Properties.Changed += (s, e) =>
+      {
+        Properties.Appearance.ApplyTo(this);
+        BorderStyle = Properties.BorderStyle == BorderStyles.NoBorder ? System.Windows.Forms.BorderStyle.None : System.Windows.Forms.BorderStyle.FixedSingle;
+        Build();
+      };
       BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle;
     }
     public RepositoryItemRadioGroup Properties { get; }
@@ -450,6 +456,7 @@ namespace DevExpress.XtraEditors
       get { return selected >= 0 && selected < Properties.Items.Count ? Properties.Items[selected].Value : null; }
       set
       {
+        wanted = value;
         int idx = -1;
         for (int i = 0; i < Properties.Items.Count; i++)
           if (Equals(Properties.Items[i].Value, value) || (value != null && Properties.Items[i].Value != null && Convert.ToString(Properties.Items[i].Value) == Convert.ToString(value))) { idx = i; break; }
@@ -470,6 +477,7 @@ namespace DevExpress.XtraEditors
       }
       building = false;
       LayoutItems();
+      if (selected < 0 && wanted != null) EditValue = wanted;
     }
 
     protected override void OnResize(EventArgs e) { base.OnResize(e); LayoutItems(); }
