@@ -1,6 +1,6 @@
-// Stand-in for DevExpress.XtraSplashScreen (SplashScreenManager and WaitForm; DevExpress WinForms is not served by any
-// registry). The wait form (DevExpress.XtraWaitForm.WaitForm) is shown modeless and TopMost on the calling (UI) thread and painted at once, because the
-// project does its long work on that thread right after ShowForm; CloseForm closes it.
+// Stand-in for DevExpress.XtraSplashScreen.SplashScreenManager and DevExpress.XtraWaitForm.WaitForm (DevExpress WinForms
+// is not served by any registry). The wait form is shown modeless and TopMost on the calling (UI) thread and painted at
+// once, because the project does its long work on that thread right after ShowForm; CloseForm closes it.
 using System;
 using System.ComponentModel;
 using System.Drawing;
@@ -17,15 +17,12 @@ namespace DevExpress.XtraSplashScreen
     static SplashScreenManager current;
     readonly Form owner;
     readonly Type formType;
-    readonly bool useFadeIn, useFadeOut;
     readonly SplashFormStartPosition startPosition;
     Form form;
 
-    public SplashScreenManager() { }
-
     public SplashScreenManager(Form parentForm, Type formType, bool useFadeIn, bool useFadeOut, SplashFormStartPosition startPos, Point location)
     {
-      owner = parentForm; this.formType = formType; this.useFadeIn = useFadeIn; this.useFadeOut = useFadeOut; startPosition = startPos;
+      owner = parentForm; this.formType = formType; startPosition = startPos;   // no fading here
       SplashFormLocation = location;
     }
 
@@ -56,8 +53,6 @@ namespace DevExpress.XtraSplashScreen
       }
       current.CloseWaitForm();
     }
-
-    public static void CloseForm() { CloseForm(true); }
 
     public void ShowWaitForm()
     {
