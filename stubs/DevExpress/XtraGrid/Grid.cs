@@ -825,8 +825,26 @@ namespace DevExpress.XtraGrid.Views.Grid
         if (ap.Font != null) e.CellStyle.Font = ap.Font;
         if (!ap.BackColor.IsEmpty) e.CellStyle.BackColor = ap.BackColor;
         if (!ap.ForeColor.IsEmpty) e.CellStyle.ForeColor = ap.ForeColor;
+        var named = ((FormatConditionRuleAppearanceBase)rule.Rule).PredefinedName;
+        if (!string.IsNullOrEmpty(named)) ApplyPredefined(named, e.CellStyle, Grid.Font);
       }
     }
+
+    /// <summary>A predefined look named by colour and style words ("Green Bold Text", "Red Fill", "Italic Text").</summary>
+    static void ApplyPredefined(string name, DataGridViewCellStyle st, Font font)
+    {
+      var color = name.Contains("Green") ? Color.Green : name.Contains("Red") ? Color.Red : name.Contains("Yellow") ? Color.Goldenrod : Color.Empty;
+      if (!color.IsEmpty) { if (name.Contains("Fill")) st.BackColor = ControlPaint.LightLight(color); else st.ForeColor = color; }
+      var fs = (name.Contains("Bold") ? FontStyle.Bold : 0) | (name.Contains("Italic") ? FontStyle.Italic : 0) | (name.Contains("Strikeout") ? FontStyle.Strikeout : 0);
+      if (fs == 0) return;
+      var baseFont = st.Font ?? font;
+      var key = Tuple.Create(baseFont, baseFont.Style | fs);
+      Font f;
+      if (!styledFonts.TryGetValue(key, out f)) styledFonts[key] = f = new Font(baseFont, key.Item2);
+      st.Font = f;
+    }
+
+    static readonly Dictionary<Tuple<Font, FontStyle>, Font> styledFonts = new Dictionary<Tuple<Font, FontStyle>, Font>();
 
     /// <summary>The rows that meet a rule: its criteria text is run as a DataView row filter
     /// (the two syntaxes agree on [Field] = 'text', &lt;&gt;, comparisons, AND/OR).</summary>
