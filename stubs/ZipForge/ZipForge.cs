@@ -49,6 +49,7 @@ namespace ComponentAce.Compression.ZipForge
     public class ZipForge : IDisposable
     {
         private ZipFile _zip;
+        private Exception _damage;
         private bool _modified;
         private string _mask;
         private int _pos;
@@ -68,7 +69,16 @@ namespace ComponentAce.Compression.ZipForge
 
         private static string N(string p) => p == null ? "" : (Path.DirectorySeparatorChar == '/' ? p.Replace('\\', '/') : p);
 
-        public bool IsValidArchiveFile() => File.Exists(N(FileName)) && ZipFile.IsZipFile(N(FileName), false);
+        /// <summary>True when the file starts with a zip signature (local file header or empty archive); a damaged
+        /// central directory is found later, by reading, testing or repairing.</summary>
+        public bool IsValidArchiveFile()
+        {
+            string f = N(FileName);
+            if (!File.Exists(f)) return false;
+            var sig = new byte[4];
+            using (var fs = File.OpenRead(f)) { if (fs.Read(sig, 0, 4) < 4) return false; }
+            return sig[0] == 0x50 && sig[1] == 0x4B && ((sig[2] == 3 && sig[3] == 4) || (sig[2] == 5 && sig[3] == 6));
+        }
 
         public void OpenArchive(FileMode mode) => OpenArchive(mode, FileAccess.ReadWrite);
 
@@ -81,7 +91,8 @@ namespace ComponentAce.Compression.ZipForge
                 throw new FileNotFoundException("Archive not found", f);
             if (exists && mode != FileMode.Create && mode != FileMode.CreateNew)
             {
-                _zip = ZipFile.Read(f);
+                // A damaged archive still opens, as for RepairArchive; reading it then fails.
+                try { _zip = ZipFile.Read(f); } catch (ZipException ex) { _damage = ex; }
                 _modified = false;
             }
             else
@@ -93,6 +104,7 @@ namespace ComponentAce.Compression.ZipForge
 
         public void CloseArchive()
         {
+            _damage = null;
             if (_zip == null) return;
             try
             {
@@ -110,7 +122,7 @@ namespace ComponentAce.Compression.ZipForge
             }
         }
 
-        private ZipFile Zip => _zip ?? throw new InvalidOperationException("Archive is not open");
+        private ZipFile Zip => _zip ?? throw (_damage != null ? new ZipException("Archive is damaged: " + _damage.Message, _damage) : (Exception)new InvalidOperationException("Archive is not open"));
 
         private static Regex MaskRegex(string mask)
         {
@@ -260,7 +272,9 @@ namespace ComponentAce.Compression.ZipForge
             string target = N(repairedFileName);
             if (target != "" && target != f) File.Copy(f, target, true); else target = f;
             ZipFile.FixZipDirectory(target);
-            _zip = ZipFile.Read(f);
+            _damage = null;
+            FileName = target;
+            _zip = ZipFile.Read(target);
         }
 
         public void Dispose() => CloseArchive();

@@ -85,6 +85,27 @@ Public Class ServUtilityTests
   End Sub
 
   <Fact>
+  Public Sub Zip_RiparaLArchivioSenzaDirectoryCentrale()
+    File.WriteAllText(Path.Combine(_strDir, "dati.txt"), New String("x"c, 5000))
+    Dim strZip As String = Path.Combine(_strDir, "rotto.zip")
+    Dim objZip As New GestZip
+    Assert.True(objZip.CreaFileZip(New String() {Path.Combine(_strDir, "dati.txt")}, False, False, strZip, True, True))
+    ' Tronca la directory centrale in fondo all'archivio.
+    Dim abyt() As Byte = File.ReadAllBytes(strZip)
+    File.WriteAllBytes(strZip, abyt.Take(abyt.Length - 30).ToArray)
+    Dim strRiparato As String = Path.Combine(_strDir, "riparato.zip")
+    Assert.True(objZip.RiparaZip(strZip, strRiparato))
+    Assert.False(objZip.ZipCorrotto(strRiparato))
+    Assert.Equal(New String() {"dati.txt"}, objZip.ContenutoZip(strRiparato, False).Cast(Of String).ToArray)
+    ' Un byte alterato nei dati compressi fa fallire la verifica.
+    abyt = File.ReadAllBytes(strRiparato)
+    Dim intDati As Integer = 30 + BitConverter.ToInt16(abyt, 26) + BitConverter.ToInt16(abyt, 28) + 2
+    abyt(intDati) = CByte(abyt(intDati) Xor &HFF)
+    File.WriteAllBytes(strRiparato, abyt)
+    Assert.True(objZip.ZipCorrotto(strRiparato))
+  End Sub
+
+  <Fact>
   Public Sub DataSet_ModificheMergeEProssimoNumero()
     Dim ds As New dsS520Messaggi
     ds.S520Messaggi.Rows.Add("A", 0, 16, 0, "uno")
