@@ -67,7 +67,6 @@ Partial Class XfrmAddPaziente
         'btnEsegui
         '
         Me.btnEsegui.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.btnEsegui.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.btnEsegui.ImageOptions.Image = CType(resources.GetObject("btnEsegui.ImageOptions.Image"), System.Drawing.Image)
         Me.btnEsegui.ImageOptions.Location = DevExpress.XtraEditors.ImageLocation.MiddleLeft
         Me.btnEsegui.Location = New System.Drawing.Point(148, 227)
