@@ -25,7 +25,7 @@ Public Class XfrmEditReferto
         Me.Controls.Add(pnlPulsanti)
         Me.AcceptButton = btnConferma
         Me.CancelButton = btnAnnulla
-        editReferto.LoadDocument(FileDocumento)
+        editReferto.LoadDocument(FileDocumento, DocumentFormat.Doc)
     End Sub
 
 End Class

@@ -8,7 +8,7 @@ Partial Public Class frmInizio
     ''' <summary>
     ''' Avvio della procedura: impostazioni (GesLab.Ini), connessione, creazione del database se
     ''' manca, adeguamento archivi, accesso dell'utente, scelta della struttura e barra di stato.
-    ''' Se un passo non riesce la procedura si chiude.
+    ''' Se un passo non riesce (o l'utente esce) la procedura si chiude.
     ''' </summary>
     Private Sub frmInizio_Load(sender As Object, e As EventArgs) Handles Me.Load
         NomeComputer = Environment.MachineName
@@ -17,15 +17,15 @@ Partial Public Class frmInizio
             ' senza GesLab.Ini si chiedono le impostazioni (XfrmIniFile scrive il file e lo rilegge)
             m_ChildFormNumber += 1
             XfrmIniFile.ShowDialog(Me)
-            If Not Leggi_File_Ini() Then Me.Close() : Exit Sub
+            If Not Leggi_File_Ini() Then ChiudiProcedura() : Exit Sub
         End If
         Leggi_File_Ini_Stanza()
         If Not TestConnessione() Then
-            If Not MasterTestConnessione() Then Me.Close() : Exit Sub
+            If Not MasterTestConnessione() Then ChiudiProcedura() : Exit Sub
             XfrmCreaDb.ShowDialog(Me)
         End If
         Adegua_Archivi()
-        If Not Accesso() Then Me.Close() : Exit Sub
+        If Not Accesso() Then ChiudiProcedura() : Exit Sub
         ' l'utente senza struttura (amministratore) la sceglie; gli altri lavorano sulla propria
         If Utente.IdAzienda = 0 Then
             frmSelezionaStruttura.SceltaMenu = 1
@@ -38,6 +38,13 @@ Partial Public Class frmInizio
         stsUtente.Text = Utente.User
         stsServer.Text = Serverdb
         stsAnnoGestione.Text = AnnoGestione
+    End Sub
+
+    ''' <summary>
+    ''' Chiude la procedura durante l'avvio: la chiusura avviene appena parte il ciclo dei messaggi.
+    ''' </summary>
+    Private Sub ChiudiProcedura()
+        BeginInvoke(New MethodInvoker(AddressOf Close))
     End Sub
 
     ''' <summary>
