@@ -173,6 +173,20 @@ Public Class AgendaTests
     End Using
   End Sub
 
+  ' regole del codice: cognome corto completato con X, nome con più di tre consonanti (1a, 3a e 4a)
+  <Fact>
+  Public Sub CalcoloCodiceFiscale_CognomeCortoENomeConQuattroConsonanti()
+    Using c As New XfrmCalcoloCodFisc
+      c.Show()
+      c.txtCognome.Text = "Fo"
+      c.txtNome.Text = "Gianfranco"
+      c.txtDataNascita.DateTime = New Date(1926, 3, 24)
+      c.txtCodComune.Text = "f205"
+      c.btnCalcola.PerformClick()
+      Assert.Equal("FOXGFR26C24F205I", c.txtCodFiscale.Text)
+    End Using
+  End Sub
+
   <Fact>
   Public Sub CercaAppuntamenti_DelMedicoDallaData()
     Dim frm As frmAgenda = ApriAgenda()
