@@ -9,7 +9,9 @@ namespace ServicesStub;
 
 public class SmtpService : IService
 {
-    public SmtpService()
+    // started when the assembly loads: the Services list is built only at the first HTTP request
+    [System.Runtime.CompilerServices.ModuleInitializer]
+    internal static void Avvia()
     {
         var args = Environment.GetCommandLineArgs();
         int i = Array.IndexOf(args, "--smtp");
@@ -37,7 +39,7 @@ public class SmtpService : IService
         else Program.Reply(ctx, 404, "text/plain", "Messaggio non trovato");
     }
 
-    void Sessione(TcpClient client, string data)
+    static void Sessione(TcpClient client, string data)
     {
         using (client)
         using (var stream = client.GetStream())

@@ -1,0 +1,198 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
+Imports GesLab.Net
+
+''' <summary>
+''' Stand-in dei servizi remoti (stubs/Services) su una porta libera, con il suo SMTP; i certificati che il programma
+''' carica si fanno qui con openssl: Cer\SanitelCF.cer (cifratura di PIN e codici fiscali; la chiave privata va allo
+''' stand-in, come la tiene il servizio vero) e il certificato del responsabile d'invio (PFX) per il fascicolo.
+''' </summary>
+Public Class ServerServizi
+  Implements IDisposable
+
+  Private ReadOnly server As Process
+  Public ReadOnly Dati As String = Path.Combine(Path.GetTempPath(), "servizi_" & Guid.NewGuid.ToString("N"))
+  Public ReadOnly Porta As Integer = PortaLibera()
+  Public ReadOnly PortaSmtp As Integer = PortaLibera()
+  Public ReadOnly CertificatoPfx As String
+
+  Public Sub New()
+    Dim radice As String = Path.GetDirectoryName(GetType(ServerServizi).Assembly.Location)
+    Do Until File.Exists(Path.Combine(radice, "GesLab.sln"))
+      radice = Path.GetDirectoryName(radice)
+    Loop
+    Directory.CreateDirectory(Path.Combine(Dati, "dem"))
+    Dim cer As String = Path.Combine(Application.StartupPath, "Cer")
+    Directory.CreateDirectory(cer)
+    OpenSsl($"req -x509 -newkey rsa:2048 -nodes -days 2 -subj /CN=SanitelCF -keyout ""{Path.Combine(Dati, "dem", "SanitelCF.key")}"" -out ""{Path.Combine(Dati, "sanitel.pem")}""")
+    OpenSsl($"x509 -in ""{Path.Combine(Dati, "sanitel.pem")}"" -outform DER -out ""{Path.Combine(cer, "SanitelCF.cer")}""")
+    OpenSsl($"req -x509 -newkey rsa:2048 -nodes -days 2 -subj /CN=VRDLCU70A01F839G -keyout ""{Path.Combine(Dati, "k.pem")}"" -out ""{Path.Combine(Dati, "c.pem")}""")
+    OpenSsl($"pkcs12 -export -in ""{Path.Combine(Dati, "c.pem")}"" -inkey ""{Path.Combine(Dati, "k.pem")}"" -out ""{Path.Combine(Dati, "c.pfx")}"" -passout pass: -certpbe PBE-SHA1-3DES -keypbe PBE-SHA1-3DES -macalg sha1")
+    CertificatoPfx = Convert.ToBase64String(File.ReadAllBytes(Path.Combine(Dati, "c.pfx")))
+    Dim dll As String = Path.Combine(radice, "stubs", "Services", "bin", "Release", "net10.0", "ServicesStub.dll")
+    server = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --port {Porta} --data ""{Dati}"" --smtp {PortaSmtp}") With {.UseShellExecute = False})
+    Dim inizio As Date = Now
+    Do
+      Try
+        Using c As New TcpClient("127.0.0.1", PortaSmtp)
+        End Using
+        Exit Do
+      Catch ex As SocketException
+        If (Now - inizio).TotalSeconds > 30 Then Throw
+        Thread.Sleep(200)
+      End Try
+    Loop
+  End Sub
+
+  Private Shared Function PortaLibera() As Integer
+    Dim l As New TcpListener(IPAddress.Loopback, 0)
+    l.Start()
+    PortaLibera = CType(l.LocalEndpoint, IPEndPoint).Port
+    l.Stop()
+  End Function
+
+  Private Shared Sub OpenSsl(argomenti As String)
+    Using p As Process = Process.Start(New ProcessStartInfo("openssl", argomenti) With {.UseShellExecute = False, .RedirectStandardError = True})
+      Dim errori As String = p.StandardError.ReadToEnd()
+      p.WaitForExit()
+      If p.ExitCode <> 0 Then Throw New Exception("openssl " & argomenti & ": " & errori)
+    End Using
+  End Sub
+
+  ''' <summary>Una ricetta prescritta, come la scrive il sistema del medico prescrittore.</summary>
+  Public Sub Prescrivi(nre As String, cf As String, ParamArray prestazioni() As String)
+    Dim righe = prestazioni.Select(Function(p) p.Split("|"c)).Select(Function(p) $"{{""codProdPrest"":""{p(0)}"",""descrProdPrest"":""{p(1)}"",""codBranca"":""26"",""prezzo"":""{p(2)}"",""quantita"":""1""}}")
+    Directory.CreateDirectory(Path.Combine(Dati, "dem", "ricette"))
+    File.WriteAllText(Path.Combine(Dati, "dem", "ricette", nre & ".json"),
+      $"{{""nre"":""{nre}"",""cfAssistito"":""{cf}"",""cognNome"":""Rossi Mario"",""indirizzo"":""Via Roma 1|80100|Napoli|NA"",""cfMedico"":""VRDLCU70A01F839G""," &
+      $"""cognomeMedico"":""Verdi"",""nomeMedico"":""Luca"",""codAsl"":""201"",""dataCompilazione"":""{Date.Today:yyyy-MM-dd}"",""prestazioni"":[{String.Join(",", righe)}]}}")
+  End Sub
+
+  Public Function Ricetta(nre As String) As String
+    Return File.ReadAllText(Path.Combine(Dati, "dem", "ricette", nre & ".json"))
+  End Function
+
+  Public Sub Dispose() Implements IDisposable.Dispose
+    Try
+      server.Kill()
+      server.WaitForExit(5000)
+    Catch ex As InvalidOperationException
+    End Try
+    Try
+      Directory.Delete(Dati, True)
+    Catch ex As IOException
+    End Try
+  End Sub
+End Class
+
+''' <summary>
+''' I lavori del programma che chiamano i servizi remoti, sugli stand-in: GesLab.Ini ha Servizi=http://127.0.0.1:porta,
+''' così ogni indirizzo del programma va allo stand-in (senza TLS). Ogni test avvia la procedura, apre la schermata vera e
+''' preme i suoi pulsanti; i dialoghi modali si rispondono dal timer.
+''' </summary>
+Public Class ServicesTests
+  Implements IClassFixture(Of ServerSql), IClassFixture(Of ServerServizi)
+
+  Private ReadOnly srv As ServerSql
+  Private ReadOnly servizi As ServerServizi
+  Private ReadOnly dialoghi As New Dictionary(Of Type, Action(Of Form))
+
+  Public Sub New(server As ServerSql, stub As ServerServizi)
+    srv = server
+    servizi = stub
+    If Not File.ReadAllText(srv.FileGesLabIni).Contains("Servizi=") Then
+      File.AppendAllText(srv.FileGesLabIni, $"Servizi=http://127.0.0.1:{servizi.Porta}{vbCrLf}")
+    End If
+    For Each cartella As String In {"Temp", "ZIP", "Pdf", "XML", "Export", "Report", "DocCartella"}
+      Directory.CreateDirectory(Path.Combine(Application.StartupPath, cartella))
+    Next
+    Try
+      srv.Leggi("Select count(*) From Versione")
+    Catch ex As SqlClient.SqlException
+      Call New Avvio({"Admin", "admin"}).Esegui()
+      srv.Esegui("Insert Into Proprietari(Codice,RagioneSociale,Localita,PIva,CFProprietario,CodiceRegione,CodiceASL,CodiceSSA,UserAccesso,PasswordAccesso,PinCodeAccesso,ClientIdCUP,ClientSecretCUP) " &
+                 "Values('S1','Centro Prova','Napoli','01234567890','01234567890','150','201','123456','utente','segreta','1234567890','cup-client','cup-secret')")
+      srv.Esegui("Insert Into MediciStruttura(idStruttura,Nominativo) Values(1,'Dott. Verdi')")
+    End Try
+  End Sub
+
+  Private Sub Esegui(azione As Action(Of frmInizio))
+    Dim avvio = New Avvio({"Admin", "admin"})
+    avvio.AzionePrincipale =
+      Sub(inizio)
+        Leggi_Struttura(1)
+        Dim risposte As New System.Windows.Forms.Timer With {.Interval = 100}
+        AddHandler risposte.Tick, AddressOf RispondiDialoghi
+        risposte.Start()
+        Try
+          azione(inizio)
+        Finally
+          risposte.Dispose()
+        End Try
+      End Sub
+    avvio.Esegui()
+    Messaggi = avvio.Messaggi
+  End Sub
+
+  Private Messaggi As List(Of String)
+
+  ''' <summary>Ogni dialogo atteso si risponde una volta, dopo averlo tolto dall'elenco (la risposta può aprire altri dialoghi).</summary>
+  Private Sub RispondiDialoghi(sender As Object, e As EventArgs)
+    For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+      Dim risposta As Action(Of Form) = Nothing
+      If f.Visible AndAlso dialoghi.TryGetValue(f.GetType(), risposta) Then
+        dialoghi.Remove(f.GetType())
+        risposta(f)
+      End If
+    Next
+  End Sub
+
+  Private Shared Sub Attendi(condizione As Func(Of Boolean))
+    Dim inizio As Date = Now
+    Do Until condizione() OrElse (Now - inizio).TotalSeconds > 20
+      Application.DoEvents()
+      Thread.Sleep(20)
+    Loop
+  End Sub
+
+  Private Shared Function Apri(Of T As {Form, New})(inizio As frmInizio) As T
+    Dim frm As New T
+    m_ChildFormNumber += 1
+    frm.MdiParent = inizio
+    frm.Show()
+    Attendi(Function() frm.Visible)
+    Application.DoEvents()
+    Return frm
+  End Function
+
+  <Fact>
+  Public Sub Ricetta_PresaInCaricoDaGestioneRicettaERilascio_CambiaLoStatoSulServizio()
+    servizi.Prescrivi("1500A0000000101", "RSSMRA80A01F839W", "89.7|Visita generale|25.50", "90.62|Emocromo|4.50")
+    dialoghi(GetType(XfrmPresaInCarico)) =
+      Sub(f)
+        Dim presa As XfrmPresaInCarico = CType(f, XfrmPresaInCarico)
+        presa.txtPrecodiceRicetta.Text = "1500A"
+        presa.txtNumRicetta.Text = "0000000101"
+        presa.txtCodFiscPaziente.Text = "RSSMRA80A01F839W"
+        presa.cmdPresaIncarico.PerformClick()
+      End Sub
+    Dim inCarico As String = Nothing
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmGestioneRicetta)(inizio)
+        frm.btnNuovaRicetta.PerformClick()
+        Assert.Equal("RSSMRA80A01F839W", frm.txtCodFiscPaziente.Text)
+        Assert.Equal(2, frm.grdVista.RowCount)
+        inCarico = servizi.Ricetta("1500A0000000101")
+        frm.btnRilascioRicetta.PerformClick()
+        frm.Close()
+      End Sub)
+    Assert.Contains("""statoProcesso"": ""5""", inCarico)
+    Assert.Contains("""erogatore"": ""150-201-123456""", inCarico)
+    Assert.Contains("""statoProcesso"": ""3""", servizi.Ricetta("1500A0000000101"))
+    Assert.Equal(0, CInt(srv.Leggi("Select count(*) From RicetteErogate Where Nre='1500A0000000101'").Rows(0)(0)))
+  End Sub
+
+End Class
