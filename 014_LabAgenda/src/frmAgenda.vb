@@ -123,6 +123,7 @@ Partial Class frmAgenda
     Catch ex As Exception
       Messaggi.Errore("Errore in fase di lettura appuntamenti:" & vbCrLf & ex.Message, "Attenzione!")
     End Try
+    ApplicaFiltri()
     ApplicaParametri()
     schedulerControl.Start = Date.Today
   End Sub
@@ -155,12 +156,17 @@ Partial Class frmAgenda
     End Select
   End Sub
 
-  ' medico scelto nel filtro del ribbon (0 = tutti) e medici selezionati ("id,id,...")
+  ' medico scelto nel filtro del ribbon (0 = tutti), medici selezionati ("id,id,...") o, senza scelta, i medici
+  ' della struttura selezionata; 0 sono gli appuntamenti senza medico
   Private Sub ApplicaFiltri()
+    Dim medici As String = FiltroMediciSelezionati
+    If medici = "" And IdStruttura <> 0 Then
+      medici = String.Join(",", AppDBDataSet.MediciStruttura.Select().Select(Function(r) r("idMedico").ToString).Concat({"0"}))
+    End If
     If IdMedico <> 0 Then
       AppuntamentiBindingSource.Filter = "UserId = " & IdMedico
-    ElseIf FiltroMediciSelezionati <> "" Then
-      AppuntamentiBindingSource.Filter = "ISNULL(UserId, 0) IN (" & FiltroMediciSelezionati & ")"
+    ElseIf medici <> "" Then
+      AppuntamentiBindingSource.Filter = "ISNULL(UserId, 0) IN (" & medici & ")"
     Else
       AppuntamentiBindingSource.RemoveFilter()
     End If

@@ -48,6 +48,7 @@ Public Class AgendaTests
       Assert.Equal("Laboratorio Due", frm.titoloStruttura.Caption)
       Assert.Equal(db.IdStruttura("Laboratorio Due"), Privato.IdStruttura)
       Assert.Equal({"VERDI LUCA"}, frm.schedulerStorage.Resources.Items.Select(Function(r) r.Caption))
+      Assert.Empty(frm.schedulerStorage.Appointments.Items)
     Finally
       frm.Close()
     End Try
