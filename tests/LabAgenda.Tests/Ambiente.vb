@@ -133,12 +133,13 @@ Public Module Dialoghi
     QuandoAperto(Function(f) TypeOf f Is T, Sub(f) azione(DirectCast(f, T)))
   End Sub
 
-  ' i messaggi (MessageBox di Mono): si annota il testo e si chiude con la risposta
-  Public Sub QuandoMessaggio(ByVal testi As List(Of String), Optional ByVal risposta As DialogResult = DialogResult.OK)
+  ' i messaggi (MessageBox di Mono, un solo pulsante OK): si annota il testo e si preme OK
+  Public Sub QuandoMessaggio(ByVal testi As List(Of String))
     QuandoAperto(Function(f) f.GetType.Name = "MessageBoxForm",
                  Sub(f)
-                   testi.Add(CStr(f.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)))
-                   f.DialogResult = risposta
+                   Dim campo = Function(nome As String) f.GetType.GetField(nome, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f)
+                   testi.Add(CStr(campo("msgbox_text")))
+                   CType(campo("buttons"), Button()).First(Function(b) b IsNot Nothing).PerformClick()
                  End Sub)
   End Sub
 
