@@ -4,7 +4,6 @@ Imports System.Xml.Serialization
 ' solo gli elementi che il programma valorizza, nell'ordine dello schema; gli importi sono testi già formattati.
 Namespace Global.Media.B2B.Framework
 
-    <XmlRoot("FatturaElettronica", [Namespace]:="http://ivaservizi.agenziaentrate.gov.it/docs/xsd/fatture/v1.2")>
     Public Class FatturaElettronica
         <XmlAttribute("versione")>
         Public Property versione As String
