@@ -163,14 +163,29 @@ namespace DevExpress.XtraBars
       {
         var cb = new ToolStripComboBox { DropDownStyle = ComboBoxStyle.DropDownList, AutoSize = false, Width = w };
         cb.ComboBox.BindingContext = new BindingContext();
-        cb.ComboBox.DisplayMember = lookup.DisplayMember ?? "";
-        cb.ComboBox.ValueMember = lookup.ValueMember ?? "";
-        cb.ComboBox.DataSource = lookup.DataSource;
-        cb.ComboBox.SelectedIndex = -1;
+        EventHandler bind = (s, e) =>
+        {
+          syncing = true;
+          try
+          {
+            cb.ComboBox.DataSource = null;
+            cb.ComboBox.DisplayMember = lookup.DisplayMember ?? "";
+            cb.ComboBox.ValueMember = lookup.ValueMember ?? "";
+            cb.ComboBox.DataSource = lookup.DataSource;
+            cb.ComboBox.SelectedIndex = -1;
+          }
+          finally { syncing = false; }
+          Sync();
+        };
+        bind(null, EventArgs.Empty);
+        lookup.Changed += bind;
+        cb.Disposed += (s, e) => lookup.Changed -= bind;
         cb.ComboBox.SelectedIndexChanged += (s, e) =>
         {
           if (syncing) return;
           var c = cb.ComboBox;
+          // only the user's choice sets the value; a move of the bound list's position shows the value again
+          if (!c.Focused && !c.DroppedDown) { Sync(); return; }
           EditValue = c.SelectedIndex < 0 ? null : string.IsNullOrEmpty(c.ValueMember) ? c.SelectedItem : c.SelectedValue;
         };
         t = cb;

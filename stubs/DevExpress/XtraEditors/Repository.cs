@@ -88,9 +88,10 @@ namespace DevExpress.XtraEditors.Repository
   /// <summary>A lookup (value/display list) used as a grid column editor.</summary>
   public class RepositoryItemLookUpEdit : RepositoryItemPopupBase
   {
-    public object DataSource { get; set; }
-    public string DisplayMember { get; set; }
-    public string ValueMember { get; set; }
+    object dataSource; string displayMember, valueMember;
+    public object DataSource { get { return dataSource; } set { dataSource = value; OnChanged(); } }
+    public string DisplayMember { get { return displayMember; } set { displayMember = value; OnChanged(); } }
+    public string ValueMember { get { return valueMember; } set { valueMember = value; OnChanged(); } }
     public int DropDownRows { get; set; } = 7;
     public void PopulateColumns() { }
   }
