@@ -88,7 +88,7 @@ Partial Public Class XfrmGestioneRicetta
         sql &= "Update RicetteErogateDett Set statoPresc=t.statoPresc,qtaErogata=t.qtaErogata,dataIniErog=t.dataIniErog,dataFineErog=t.dataFineErog,IdMedicoEsecutore=t.IdMedicoEsecutore"
         sql &= " From RicetteErogateDett INNER JOIN [" & NomeTabellaTmp & "] as t ON RicetteErogateDett.idDettaglio=t.idDettaglio Where RicetteErogateDett.nre=@nre"
         With cmd.Parameters
-            .AddWithValue("@IdMedico", Val(cmbMedici.SelectedValue))
+            .AddWithValue("@IdMedico", IIf(cmbMedici.SelectedIndex >= 0, Val(cmbMedici.SelectedValue), sRicetta.IdMedicoEsecutore))
             .AddWithValue("@CodiceIDC9", txtCodDiagnosiPrincipale.Text)
             .AddWithValue("@codMedicoASL", txtCodMedASL.Text)
             .AddWithValue("@CodIstat", txtCodIstat.Text)
@@ -96,7 +96,7 @@ Partial Public Class XfrmGestioneRicetta
             .AddWithValue("@tipoErogazioneSpec", IIf(cmbTipoErogazione.SelectedIndex > 0, Mid(cmbTipoErogazione.Text, 1, 1), ""))
             .AddWithValue("@classePriorita", txtClassePriorita.Text)
             .AddWithValue("@dataSpedizione", txtDataSpedizione.DateTime)
-            .AddWithValue("@statoProcesso", Val(cmbprocesso.SelectedValue).ToString)
+            .AddWithValue("@statoProcesso", IIf(cmbprocesso.SelectedIndex >= 0, Val(cmbprocesso.SelectedValue), Val(sRicetta.statoProcesso)))
             .AddWithValue("@nre", sRicetta.Nre)
             .AddWithValue("@IdErogatore", Struttura.IdStruttura)
         End With

@@ -1,0 +1,216 @@
+Imports GesLab.Net
+
+''' <summary>
+''' Le schermate di lavoro aperte dalla procedura avviata sullo stand-in SQL Server: ogni test apre il
+''' form vero come figlio della finestra principale, preme i suoi pulsanti e legge le righe scritte.
+''' Le griglie di ricerca (frmGriglia) si rispondono scegliendo la prima riga, le anteprime di stampa
+''' si chiudono, i messaggi li risponde Avvio (primo pulsante: OK / Sì).
+''' </summary>
+Public Class ScreensTests
+  Implements IClassFixture(Of ServerSql)
+
+  Private ReadOnly srv As ServerSql
+  Private ReadOnly anteprime As New List(Of String)
+  Private Shared portaPreparata As Integer
+  Private ReadOnly risposti As New HashSet(Of Form)
+
+  Public Sub New(server As ServerSql)
+    srv = server
+    ' la prima volta la procedura crea il database; poi una struttura con medico, paziente e tariffa
+    If portaPreparata <> srv.Porta Then
+      portaPreparata = srv.Porta
+      Call New Avvio({"Admin", "admin"}).Esegui()
+      srv.Esegui("Insert Into Proprietari(Codice,RagioneSociale,Localita) Values('S1','Centro Prova','Napoli')")
+      srv.Esegui("Insert Into MediciStruttura(idStruttura,Nominativo) Values(1,'Dott. Rossi')")
+      srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente,Indirizzo,Cap,Localita,Provincia,Telefono,DataNascita,DocumentoIdentita) Values('Bianchi Anna','BNCNNA80A41F839X','Via Roma 1','80100','Napoli','NA','081123',@p0,'CI1')", New Date(1980, 1, 1))
+      srv.Esegui("Insert Into Tariffe(codesa,desesa,valtar,flgval,codbra) Values('89.7','Visita generale',25.5,1,26)")
+    End If
+  End Sub
+
+  ''' <summary>Avvia la procedura e lavora sulla struttura 1.</summary>
+  Private Sub Esegui(azione As Action(Of frmInizio))
+    Dim avvio = New Avvio({"Admin", "admin"})
+    avvio.AzionePrincipale =
+      Sub(inizio)
+        Leggi_Struttura(1)
+        ' i dialoghi modali si rispondono da un altro thread, attraverso la coda dei messaggi del form
+        Using risposte As New Threading.Timer(AddressOf RispondiDialoghi, Nothing, 200, 200)
+          azione(inizio)
+        End Using
+      End Sub
+    avvio.Esegui()
+  End Sub
+
+  Private Sub RispondiDialoghi(stato As Object)
+    Dim forms As Form()
+    Try
+      forms = Application.OpenForms.Cast(Of Form).ToArray()
+    Catch ex As InvalidOperationException
+      Return
+    End Try
+    For Each f As Form In forms
+      If risposti.Contains(f) Then Continue For
+      Dim g As frmGriglia = TryCast(f, frmGriglia)
+      ' frmGriglia (istanza predefinita) attende la scelta finché RigaGriglia è vuota (la svuota il Load)
+      If g IsNot Nothing AndAlso g.Visible AndAlso g.IsHandleCreated AndAlso g.grdVista.RowCount > 0 AndAlso RigaGriglia.Count = 0 Then
+        risposti.Add(f)
+        g.BeginInvoke(Sub()
+                        g.grdVista.FocusedRowHandle = 0
+                        g.mnuSeleziona.PerformClick()
+                        risposti.Remove(g)
+                      End Sub)
+      ElseIf f.Text = "Anteprima di stampa" AndAlso f.Visible AndAlso f.IsHandleCreated Then
+        risposti.Add(f)
+        anteprime.Add(f.Text)
+        f.BeginInvoke(Sub() f.Close())
+      End If
+    Next
+  End Sub
+
+  Private Shared Sub Attendi(condizione As Func(Of Boolean))
+    Dim inizio As Date = Now
+    Do Until condizione() OrElse (Now - inizio).TotalSeconds > 20
+      Application.DoEvents()
+      Threading.Thread.Sleep(20)
+    Loop
+  End Sub
+
+  Private Shared Function Apri(Of T As {Form, New})(inizio As frmInizio) As T
+    Dim frm As New T
+    m_ChildFormNumber += 1
+    frm.MdiParent = inizio
+    frm.Show()
+    Attendi(Function() frm.Visible)
+    Application.DoEvents()
+    Return frm
+  End Function
+
+  Private Sub SeminaRicetta(nre As String)
+    srv.Esegui("Delete From RicetteErogate Where Nre=@p0;Delete From RicetteErogateDett Where Nre=@p0", nre)
+    srv.Esegui("Insert Into RicetteErogate(IdErogatore,Nre,CfAssistito,CognomeMedico,NomeMedico,CfMedico,CodAsl,statoProcesso,prescrizioneFruita,tipoErogazioneSpec,quotaFissa,Franchigia," &
+               "dataCompilazione,dataSpedizione,codAutenticazioneMedico,codAutenticazioneErogatore,codEsitoVisualizzazione,codEseNaz,NonACaricoSSN,IdMedicoEsecutore,codEsenzione,codMedicoASL," &
+               "classePriorita,TipoRicetta,codISTAT,EmessaFattura,InviatoFileC,InviatoFileXML,EmessoReferto,CodiceIDC9) Values(1,@p0,'BNCNNA80A41F839X','Verdi','Luca','VRDLCU70A01F839X','201',3,0,'','0','0'," &
+               "@p1,@p1,'A1','E1','0000','',0,1,'','1234567','P','E','063049',0,0,0,0,'')", nre, Date.Today)
+    srv.Esegui("Insert Into RicetteErogateDett(Nre,statoPresc,codProdPrestErog,descrProdPrestErog,prezzo,qtaDaErogare,qtaErogata,codCatalogoErog) Values(@p0,1,'89.7','Visita generale',25.5,1,0,'89.7')", nre)
+    srv.Esegui("Insert Into RicetteErogateDett(Nre,statoPresc,codProdPrestErog,descrProdPrestErog,prezzo,qtaDaErogare,qtaErogata,codCatalogoErog) Values(@p0,1,'90.62','Emocromo',4.5,1,0,'90.62')", nre)
+  End Sub
+
+  <Fact>
+  Public Sub BudgetAnnuali_ApreLaStrutturaELeggeIlBudgetEChiudendoScalaIFigli()
+    srv.Esegui("Delete From BudgetAnnuale")
+    Esegui(
+      Sub(inizio)
+        srv.Esegui("Insert Into BudgetAnnuale(idProprietario,AnnoGestione,NEsami,Lordo,Netto,FRegione) Values(1,@p0,100,5000,4000,1000)", Date.Today.Year)
+        Dim aperti As Integer = m_ChildFormNumber
+        Dim frm = Apri(Of XfrmBudgetAnnuali)(inizio)
+        Attendi(Function() frm.txtNumEsami.Text <> "" AndAlso Val(frm.txtNumEsami.EditValue) = 100)
+        Assert.Equal("Centro Prova", frm.lblStruttura.Text)
+        Assert.Equal(5000D, CDec(frm.txtBudgetLordo.EditValue))
+        frm.btnChiudi.PerformClick()
+        Assert.Equal(aperti, m_ChildFormNumber)
+      End Sub)
+  End Sub
+
+  <Fact>
+  Public Sub GestioneRicetta_ElencoErogaTuttoESalva_ScriveIlDettaglioErogato()
+    SeminaRicetta("1500A0000000001")
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmGestioneRicetta)(inizio)
+        frm.btnCercaRicette.PerformClick()
+        Assert.Equal("BNCNNA80A41F839X", frm.txtCodFiscPaziente.Text)
+        Assert.Equal(2, frm.grdVista.RowCount)
+        frm.txtDataSpedizione.DateTime = Date.Today
+        frm.mnuErogaTuttoOggi.PerformClick()
+        frm.btnSalvaRicetta.PerformClick()
+        frm.Close()
+      End Sub)
+    Dim righe As DataTable = srv.Leggi("Select statoPresc, qtaErogata, dataFineErog From RicetteErogateDett Where Nre='1500A0000000001'")
+    Assert.All(righe.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(2, CInt(r("statoPresc"))))
+    Assert.All(righe.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(1, CInt(r("qtaErogata"))))
+    Assert.Equal(Date.Today, CDate(righe.Rows(0)("dataFineErog")).Date)
+  End Sub
+
+  <Fact>
+  Public Sub DocumentiFiscali_AcquisisceRicettaESalva_ScriveLaFatturaESegnaLaRicetta()
+    SeminaRicetta("1500A0000000002")
+    srv.Esegui("Update RicetteErogateDett Set statoPresc=2, qtaErogata=1 Where Nre='1500A0000000002'")
+    srv.Esegui("Update RicetteErogate Set EmessaFattura=1 Where Nre<>'1500A0000000002'")
+    srv.Esegui("Delete From DocumentiFiscali")
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of xfrmDocumentiFiscali)(inizio)
+        Attendi(Function() frm.txtData.DateTime = Date.Today)
+        frm.btnImportaRicetta.PerformClick()
+        Assert.Equal("BNCNNA80A41F839X", frm.txtCodFiscPaziente.Text)
+        Assert.Equal(30D, CDec(frm.txtTotDocumento.EditValue))
+        frm.rdBancomat.Checked = True
+        frm.btnSalvaDocumento.PerformClick()
+        frm.Close()
+      End Sub)
+    Dim doc As DataRow = srv.Leggi("Select * From DocumentiFiscali").Rows(0)
+    Assert.Equal("F", doc("TipoDocumento"))
+    Assert.Equal(1, CInt(doc("numDocumento")))
+    Assert.Equal("BNCNNA80A41F839X", doc("cfPaziente"))
+    Assert.Equal(30D, CDec(doc("importoTicket")))
+    Assert.Equal(1, CInt(doc("TipoPagamento")))
+    Assert.Equal("89.7", doc("CodiceEsame1"))
+    Assert.Equal("Emocromo", doc("DescEsame2"))
+    Assert.True(CBool(srv.Leggi("Select EmessaFattura From RicetteErogate Where Nre='1500A0000000002'").Rows(0)(0)))
+    Assert.NotEmpty(anteprime)
+  End Sub
+
+  <Fact>
+  Public Sub CartellaClinica_NuovaConPazientePrestazioneESalva_ScriveCartellaEPrestazioni()
+    srv.Esegui("Delete From CartellaClinica_Anagrafica;Delete From CartellaClinica_Prestazioni")
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmCartellaCli)(inizio)
+        frm.btnNuovo.PerformClick()
+        frm.txtPaziente.PerformButtonClick(frm.txtPaziente.Properties.Buttons(0))
+        Assert.Equal("BNCNNA80A41F839X", frm.txtCF.Text)
+        frm.txtPeso.EditValue = 61.5D
+        frm.txtAllergie.Text = "Penicillina"
+        frm.mnuAggiungiPrestazione.PerformClick()
+        Assert.Equal(1, frm.gridPrestazioni.RowCount)
+        frm.gridPrestazioni.FocusedRowHandle = 0
+        frm.mnuErogaPrestazione.PerformClick()
+        frm.btnSalva.PerformClick()
+        Assert.False(frm.btnSalva.Enabled)
+        frm.Close()
+      End Sub)
+    Dim cartella As DataRow = srv.Leggi("Select * From CartellaClinica_Anagrafica").Rows(0)
+    Assert.Equal("BNCNNA80A41F839X", cartella("CFPaziente"))
+    Assert.Equal(61.5D, CDec(cartella("Peso")))
+    Assert.Equal("Penicillina", cartella("Allergie"))
+    Dim prestazione As DataRow = srv.Leggi("Select * From CartellaClinica_Prestazioni Where IdTesta=@p0", cartella("idProg")).Rows(0)
+    Assert.Equal("89.7", prestazione("codPrestazione"))
+    Assert.Equal(1, CInt(prestazione("TipoPrestazione")))
+    Assert.False(IsDBNull(prestazione("dataErog")))
+  End Sub
+
+  <Fact>
+  Public Sub Giornata_AppuntamentiDelGiornoAvanzaStanzaEApreLaCartella()
+    srv.Esegui("Delete From Appuntamenti;Delete From EC_Configurazione;Delete From EC_Numerazione")
+    srv.Esegui("Insert Into EC_Configurazione(Stanza1,Stanza1Frase1,TipoNumerazione) Values(1,'Ambulatorio A',0)")
+    srv.Esegui("Insert Into Appuntamenti(UserId,Status,Soggetto,Descrizione,Label,StartTime,EndTime,Location,AllDay,EventType,ContactInfo,IdPaziente) Values(1,0,'Bianchi Anna','Visita',3,@p0,@p1,'BNCNNA80A41F839X',0,0,'',1)",
+               Date.Today.AddHours(9), Date.Today.AddHours(9.5))
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmGiornata)(inizio)
+        Assert.Equal(1, frm.grdVista.RowCount)
+        Assert.Equal("BNCNNA80A41F839X", frm.txtCFPaziente.Text)
+        Assert.Equal("Ambulatorio A", frm.lblStanza1.Text)
+        frm.btnAvanza1.PerformClick()
+        frm.btnAvanza1.PerformClick()
+        Assert.Equal("2", frm.lblUltimoNum1.Text)
+        frm.btnCartella.PerformClick()
+        Dim cartella As XfrmCartellaCli = Application.OpenForms.OfType(Of XfrmCartellaCli)().Single()
+        Assert.Same(inizio, cartella.MdiParent)
+        Assert.Equal("BNCNNA80A41F839X", cartella.sCFPaziente)
+        frm.Close()
+      End Sub)
+    Assert.Equal(2, CInt(srv.Leggi("Select Stanza1Serviti From EC_Numerazione Where Anno=@p0 And GiornoAnno=@p1", Date.Today.Year, Date.Today.DayOfYear).Rows(0)(0)))
+  End Sub
+
+End Class
