@@ -343,7 +343,7 @@ Public Class XfrmExport
         ' Repaints the form before the blocking zip work.
         Me.Refresh()
         ' An empty directory path puts the XML at the root of the archive, with no folders.
-        oZip.AddFile(PercorsoXML & NomeFile & ".XML", "")
+        oZip.AddFile(PercorsoXML & NomeFile & ".xml", "")
         oZip.Save(PercorsoZIP & NomeFileZip)
     End Sub
 

@@ -132,7 +132,11 @@ Public Class ServicesTests
           risposte.Dispose()
         End Try
       End Sub
-    avvio.Esegui()
+    Try
+      avvio.Esegui()
+    Finally
+      Console.WriteLine("MESSAGGI: " & String.Join(" | ", avvio.Messaggi))
+    End Try
     Messaggi = avvio.Messaggi
   End Sub
 
@@ -142,7 +146,9 @@ Public Class ServicesTests
   Private Sub RispondiDialoghi(sender As Object, e As EventArgs)
     For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
       Dim risposta As Action(Of Form) = Nothing
-      If f.Visible AndAlso dialoghi.TryGetValue(f.GetType(), risposta) Then
+      If f.Visible AndAlso f.GetType() Is GetType(Form) AndAlso f.Modal Then
+        f.Close()
+      ElseIf f.Visible AndAlso dialoghi.TryGetValue(f.GetType(), risposta) Then
         dialoghi.Remove(f.GetType())
         risposta(f)
       End If
@@ -194,5 +200,77 @@ Public Class ServicesTests
     Assert.Contains("""statoProcesso"": ""3""", servizi.Ricetta("1500A0000000101"))
     Assert.Equal(0, CInt(srv.Leggi("Select count(*) From RicetteErogate Where Nre='1500A0000000101'").Rows(0)(0)))
   End Sub
+
+  Private Shared Function FileProgramma(cartella As String, nome As String) As String
+    Return Path.Combine(Application.StartupPath, cartella, nome)
+  End Function
+
+  <Fact>
+  Public Sub ErogatoMensile_ReportEdRicevuteSac_DelleRicetteInCaricoNelMese()
+    servizi.Prescrivi("1500A0000000201", "RSSMRA80A01F839W", "89.7|Visita generale|25.50")
+    Dim mese As String = Date.Today.ToString("yyyyMM")
+    For Each nome As String In {"ReportErogato_" & mese & ".csv", "RicevutaTransazioni_" & mese & ".pdf", "RicevutaOperazioni_" & mese & ".pdf"}
+      File.Delete(FileProgramma("Temp", nome))
+    Next
+    Esegui(
+      Sub(inizio)
+        Dim presa = Apri(Of XfrmPresaInCarico)(inizio)
+        presa.txtPrecodiceRicetta.Text = "1500A"
+        presa.txtNumRicetta.Text = "0000000201"
+        presa.txtCodFiscPaziente.Text = "RSSMRA80A01F839W"
+        presa.cmdPresaIncarico.PerformClick()
+        Dim frm = Apri(Of XfrmEromatoMensile)(inizio)
+        frm.cmbAnno.SelectedItem = Date.Today.Year
+        frm.cmbMese.SelectedIndex = Date.Today.Month - 1
+        frm.btnPrelevaCsv.PerformClick()
+        frm.btnPdfTransazioni.PerformClick()
+        frm.btnPdfOperazioni.PerformClick()
+        frm.Close()
+      End Sub)
+    Assert.Contains("1500A0000000201;RSSMRA80A01F839W;5;", File.ReadAllText(FileProgramma("Temp", "ReportErogato_" & mese & ".csv")))
+    Assert.StartsWith("%PDF", File.ReadAllText(FileProgramma("Temp", "RicevutaTransazioni_" & mese & ".pdf")))
+    Assert.Contains("1500A0000000201;89.7;1;25.50", File.ReadAllText(FileProgramma("Temp", "RicevutaOperazioni_" & mese & ".pdf")))
+  End Sub
+
+  <Fact>
+  Public Sub Spese730_CreaValidaInviaEPrelevaRicevutaEDettaglioErrori()
+    srv.Esegui("Delete From DocumentiFiscali;Delete From InvioTelematico")
+    For Each doc In {({"1", "RSSMRA80A01F839W"}), ({"2", "RSSMRA80A01F839X"})}
+      srv.Esegui("Insert Into DocumentiFiscali(TipoDocumento,IdStruttura,dataEmissione,repartoDoc,numDocumento,dataPagamento,repDocRiferimento,numDocRiferimento,dataDocFattRiferimento," &
+                 "flagPagamentoAnticipato,flagOperazione,cfPaziente,importoEsami,importoTicket,diniegoInvioFattura,Bollo,TipoPagamento,Trasferito) " &
+                 "Values('F',1,@p0,'',@p1,@p0,'','',@p0,0,'I',@p2,20,10,0,0,1,0)", Date.Today, doc(0), doc(1))
+    Next
+    Directory.CreateDirectory(FileProgramma("XMLSchema", ""))
+    File.Copy(Path.Combine(Radice(), "009_GesLabNet", "src", "XMLSchema", "730_precompilata.xsd"), FileProgramma("XMLSchema", "730_precompilata.xsd"), True)
+    File.WriteAllText(FileProgramma("Report", "rptRicevutaInvio.repx"),
+      "<XtraReportsLayoutSerializer Name=""rptRicevutaInvio""><Parameters><Item1 Name=""NumProtocollo"" /><Item2 Name=""EsitoInvio"" /></Parameters></XtraReportsLayoutSerializer>")
+    Dim protocollo As String = Nothing
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmExport)(inizio)
+        frm.dtEmissioneDA.DateTime = Date.Today
+        frm.dtEmissioneA.DateTime = Date.Today
+        frm.btnEsporta.PerformClick()
+        protocollo = CStr(srv.Leggi("Select Protocollo From InvioTelematico").Rows(0)(0))
+        Dim telematico = Apri(Of XfrmTelematico)(inizio)
+        telematico.txtProtocollo.Text = protocollo
+        telematico.btnPrelevaRic.PerformClick()
+        telematico.btnPrelevaCsv.PerformClick()
+        telematico.Close()
+        frm.Close()
+      End Sub)
+    Assert.Equal(2, CInt(srv.Leggi("Select count(*) From DocumentiFiscali Where Trasferito=1 And ProtocolloInvio=@p0", protocollo).Rows(0)(0)))
+    Assert.Contains("Documenti ricevuti 2", File.ReadAllText(FileProgramma("Pdf", "Ric_" & protocollo & ".pdf")))
+    Dim errori As String() = File.ReadAllLines(FileProgramma("Pdf", protocollo & ".csv"))
+    Assert.Equal(2, errori.Length)
+    Assert.StartsWith("2;2;CF001;", errori(1))
+  End Sub
+
+  Private Shared Function Radice() As String
+    Radice = Path.GetDirectoryName(GetType(ServicesTests).Assembly.Location)
+    Do Until File.Exists(Path.Combine(Radice, "GesLab.sln"))
+      Radice = Path.GetDirectoryName(Radice)
+    Loop
+  End Function
 
 End Class

@@ -20,8 +20,10 @@ public class InvioTelematico730Service : IService
         var req = Mtom.Read(ctx);
         string nomeFile = req.Val("nomeFileAllegato");
         var zip = Convert.FromBase64String(req.Val("documento") ?? "");
+        // the members are unqualified in the contract; Mono's client writes (and reads) them in the wrapper's namespace
+        XNamespace membri = req.Elements().FirstOrDefault()?.Name.Namespace ?? XNamespace.None;
         XElement ricevuta(string esito, string descrizione, string errore, string protocollo) =>
-            new XElement(Ns + "inviaFileMtomResponse", new XElement("return",
+            new XElement(Ns + "inviaFileMtomResponse", new XElement(membri + "return",
                 new XElement(Ns + "codiceEsito", esito), new XElement(Ns + "descrizioneEsito", descrizione), new XElement(Ns + "idErrore", errore),
                 new XElement(Ns + "dataAccoglienza", DateTime.Now.ToString("dd-MM-yyyy HH:mm:ss")),
                 new XElement(Ns + "protocollo", protocollo), new XElement(Ns + "nomeFileAllegato", nomeFile)));
