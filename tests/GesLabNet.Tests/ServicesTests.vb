@@ -148,6 +148,9 @@ Public Class ServicesTests
       Dim risposta As Action(Of Form) = Nothing
       If f.Visible AndAlso f.GetType() Is GetType(Form) AndAlso f.Modal Then
         f.Close()
+      ElseIf f.Visible AndAlso TypeOf f Is frmGriglia AndAlso CType(f, frmGriglia).grdVista.RowCount > 0 Then
+        CType(f, frmGriglia).grdVista.FocusedRowHandle = 0
+        CType(f, frmGriglia).mnuSeleziona.PerformClick()
       ElseIf f.Visible AndAlso dialoghi.TryGetValue(f.GetType(), risposta) Then
         dialoghi.Remove(f.GetType())
         risposta(f)
@@ -264,6 +267,41 @@ Public Class ServicesTests
     Dim errori As String() = File.ReadAllLines(FileProgramma("Pdf", protocollo & ".csv"))
     Assert.Equal(2, errori.Length)
     Assert.StartsWith("2;2;CF001;", errori(1))
+  End Sub
+
+  <Fact>
+  Public Sub Referti_InvioAlFascicoloEControlloEsito_FirmatoCaricatoNonFirmatoScartato()
+    srv.Esegui("Delete From Referti;Delete From ResponsabiliInvioReferto;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
+    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
+    srv.Esegui("Update MediciStruttura Set CodiceFiscale='VRDLCU70A01F839G', IdRuolo=(Select IdRuolo From FSE_Ruoli Where Valore='AAS')")
+    srv.Esegui("Insert Into ResponsabiliInvioReferto(IdStruttura,Nominativo,CodiceFiscale,PinCode,IdRuolo,Obsoleto,Certificato) Values(1,'Dott. Verdi','VRDLCU70A01F839G','1234',(Select IdRuolo From FSE_Ruoli Where Valore='AAS'),0,@p0)", servizi.CertificatoPfx)
+    Dim firmato As Byte() = Text.Encoding.ASCII.GetBytes("%PDF-1.4" & vbLf & "<</Type /Sig /Filter /Adobe.PPKLite /SubFilter /adbe.pkcs7.detached /ByteRange [0 10 20 30] /Contents <00>>>" & vbLf & "%%EOF")
+    Dim nonFirmato As Byte() = Text.Encoding.ASCII.GetBytes("%PDF-1.4" & vbLf & "%%EOF")
+    For Each pdf As Byte() In {firmato, nonFirmato}
+      srv.Esegui("Insert Into Referti(IdStruttura,IdMedicoRefertante,DataReferto,Oscuramento,CFPaziente,FileRefertoPdf,Inviato,Cancellato,TipologiaStrutturaProdDoc,ClassificazionePratica,TipologiaAttivitaStruttura,LivelloConfidenzialita) " &
+                 "Values(1,(Select min(idMedico) From MediciStruttura),@p0,0,'RSSMRA80A01F839W',@p1,0,0,'Ospedale','AD_PSC001','CON','N')", Date.Today, pdf)
+    Next
+    Esegui(
+      Sub(inizio)
+        Dim invio = Apri(Of XfrmInvioReferto)(inizio)
+        invio.txtResponsabileInvio.PerformButtonClick(invio.txtResponsabileInvio.Properties.Buttons(0))
+        For i As Integer = 1 To 2
+          invio.btnFiltra.PerformClick()
+          invio.grdVista.FocusedRowHandle = 0
+          invio.btnInvia.PerformClick()
+        Next
+        Dim controllo = Apri(Of XfrmControlloEsitoInvioReferti)(inizio)
+        controllo.txtResponsabileInvio.PerformButtonClick(controllo.txtResponsabileInvio.Properties.Buttons(0))
+        controllo.btnEsegui.PerformClick()
+        controllo.Close()
+        invio.Close()
+      End Sub)
+    Dim referti As DataTable = srv.Leggi("Select Inviato, EsitoInvio, EsitoControllo, RiferimentoDocumento, TMP_RiferimentoDocumento From Referti Order By IdReferto")
+    Assert.All(referti.Rows.Cast(Of DataRow), Sub(r) Assert.True(CBool(r("Inviato"))))
+    Assert.Equal(1, CInt(referti.Rows(0)("EsitoInvio")))
+    Assert.Equal("DOC" & CStr(referti.Rows(0)("TMP_RiferimentoDocumento")).Replace(".", ""), referti.Rows(0)("RiferimentoDocumento"))
+    Assert.Equal(2, CInt(referti.Rows(1)("EsitoInvio")))
+    Assert.Equal("Firma non presente", referti.Rows(1)("EsitoControllo"))
   End Sub
 
   Private Shared Function Radice() As String
