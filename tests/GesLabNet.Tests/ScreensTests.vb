@@ -3,10 +3,10 @@ Imports GesLab.Net
 ''' <summary>
 ''' Le schermate di lavoro aperte dalla procedura avviata sullo stand-in SQL Server: ogni test apre il
 ''' form vero come figlio della finestra principale, preme i suoi pulsanti e legge le righe scritte.
-''' Le griglie di ricerca (frmGriglia) si rispondono scegliendo la prima riga, le anteprime di stampa
+''' Le griglie di ricerca (frmGriglia) si rispondono scegliendo la prima riga (Esci se vuote), le anteprime di stampa
 ''' si chiudono, i messaggi li risponde Avvio (primo pulsante: OK / Sì).
 ''' </summary>
-Public Class ScreensTests
+Partial Public Class ScreensTests
   Implements IClassFixture(Of ServerSql)
 
   Private ReadOnly srv As ServerSql
@@ -52,11 +52,15 @@ Public Class ScreensTests
       If risposti.Contains(f) Then Continue For
       Dim g As frmGriglia = TryCast(f, frmGriglia)
       ' frmGriglia (istanza predefinita) attende la scelta finché RigaGriglia è vuota (la svuota il Load)
-      If g IsNot Nothing AndAlso g.Visible AndAlso g.IsHandleCreated AndAlso g.grdVista.RowCount > 0 AndAlso RigaGriglia.Count = 0 Then
+      If g IsNot Nothing AndAlso g.Visible AndAlso g.IsHandleCreated AndAlso RigaGriglia.Count = 0 Then
         risposti.Add(f)
         g.BeginInvoke(Sub()
-                        g.grdVista.FocusedRowHandle = 0
-                        g.mnuSeleziona.PerformClick()
+                        If g.grdVista.RowCount > 0 Then
+                          g.grdVista.FocusedRowHandle = 0
+                          g.mnuSeleziona.PerformClick()
+                        Else
+                          g.mnuEsci.PerformClick()
+                        End If
                         risposti.Remove(g)
                       End Sub)
       ElseIf f.Text = "Anteprima di stampa" AndAlso f.Visible AndAlso f.IsHandleCreated Then
@@ -75,11 +79,13 @@ Public Class ScreensTests
     Loop
   End Sub
 
-  Private Shared Function Apri(Of T As {Form, New})(inizio As frmInizio) As T
-    Dim frm As New T
-    m_ChildFormNumber += 1
-    frm.MdiParent = inizio
-    frm.Show()
+  ''' <summary>Preme la voce del ribbon e restituisce la maschera aperta come figlia della finestra principale.</summary>
+  Private Shared Function Apri(Of T As Form)(inizio As frmInizio, voce As String) As T
+    Dim aperte As Integer = m_ChildFormNumber
+    Avvio.PremiPulsante(inizio, voce)
+    Dim frm As T = Application.OpenForms.OfType(Of T)().Single()
+    Assert.Same(inizio, frm.MdiParent)
+    Assert.Equal(aperte + 1, m_ChildFormNumber)
     Attendi(Function() frm.Visible)
     Application.DoEvents()
     Return frm
@@ -102,7 +108,7 @@ Public Class ScreensTests
       Sub(inizio)
         srv.Esegui("Insert Into BudgetAnnuale(idProprietario,AnnoGestione,NEsami,Lordo,Netto,FRegione) Values(1,@p0,100,5000,4000,1000)", Date.Today.Year)
         Dim aperti As Integer = m_ChildFormNumber
-        Dim frm = Apri(Of XfrmBudgetAnnuali)(inizio)
+        Dim frm = Apri(Of XfrmBudgetAnnuali)(inizio, "Budget Annuali")
         Attendi(Function() frm.txtNumEsami.Text <> "" AndAlso Val(frm.txtNumEsami.EditValue) = 100)
         Assert.Equal("Centro Prova", frm.lblStruttura.Text)
         Assert.Equal(5000D, CDec(frm.txtBudgetLordo.EditValue))
@@ -116,7 +122,7 @@ Public Class ScreensTests
     SeminaRicetta("1500A0000000001")
     Esegui(
       Sub(inizio)
-        Dim frm = Apri(Of XfrmGestioneRicetta)(inizio)
+        Dim frm = Apri(Of XfrmGestioneRicetta)(inizio, "Prescrizioni")
         frm.btnCercaRicette.PerformClick()
         Assert.Equal("BNCNNA80A41F839X", frm.txtCodFiscPaziente.Text)
         Assert.Equal(2, frm.grdVista.RowCount)
@@ -139,7 +145,7 @@ Public Class ScreensTests
     srv.Esegui("Delete From DocumentiFiscali")
     Esegui(
       Sub(inizio)
-        Dim frm = Apri(Of xfrmDocumentiFiscali)(inizio)
+        Dim frm = Apri(Of xfrmDocumentiFiscali)(inizio, "Documenti Fiscali")
         Attendi(Function() frm.txtData.DateTime = Date.Today)
         frm.btnImportaRicetta.PerformClick()
         Assert.Equal("BNCNNA80A41F839X", frm.txtCodFiscPaziente.Text)
@@ -165,7 +171,7 @@ Public Class ScreensTests
     srv.Esegui("Delete From CartellaClinica_Anagrafica;Delete From CartellaClinica_Prestazioni")
     Esegui(
       Sub(inizio)
-        Dim frm = Apri(Of XfrmCartellaCli)(inizio)
+        Dim frm = Apri(Of XfrmCartellaCli)(inizio, "Cartella Clinica")
         frm.btnNuovo.PerformClick()
         frm.txtPaziente.PerformButtonClick(frm.txtPaziente.Properties.Buttons(0))
         Assert.Equal("BNCNNA80A41F839X", frm.txtCF.Text)
@@ -197,7 +203,7 @@ Public Class ScreensTests
                Date.Today.AddHours(9), Date.Today.AddHours(9.5))
     Esegui(
       Sub(inizio)
-        Dim frm = Apri(Of XfrmGiornata)(inizio)
+        Dim frm = Apri(Of XfrmGiornata)(inizio, "Planning Giornaliero")
         Assert.Equal(1, frm.grdVista.RowCount)
         Assert.Equal("BNCNNA80A41F839X", frm.txtCFPaziente.Text)
         Assert.Equal("Ambulatorio A", frm.lblStanza1.Text)

@@ -323,11 +323,44 @@ namespace DevExpress.XtraBars.Alerter
 
   public class AlertButtonCollection : Collection<AlertButton> { }
 
-  /// <summary>Alert settings (the project's code shows no alert).</summary>
+  public class AlertButtonClickEventArgs : EventArgs
+  {
+    public AlertButtonClickEventArgs(AlertButton button) { Button = button; }
+    public AlertButton Button { get; }
+    public string ButtonName { get { return Button?.Name; } }
+  }
+
+  public delegate void AlertButtonClickEventHandler(object sender, AlertButtonClickEventArgs e);
+
+  /// <summary>Alert window: Show opens a small window with the caption, the text and the alert buttons
+  /// (by hint), closed after AutoFormDelay; a button raises ButtonClick.</summary>
   public class AlertControl : Component
   {
     public AlertControl() { }
     public AlertControl(IContainer container) { container?.Add(this); }
+    public event AlertButtonClickEventHandler ButtonClick;
+    public void RaiseButtonClick(AlertButton button) { ButtonClick?.Invoke(this, new AlertButtonClickEventArgs(button)); }
+    public Form Show(Form owner, string caption, string text)
+    {
+      var f = new Form { Text = caption, Width = 360, Height = 150, FormBorderStyle = FormBorderStyle.FixedToolWindow, StartPosition = FormStartPosition.Manual, TopMost = true, ShowInTaskbar = false };
+      var screen = Screen.PrimaryScreen.WorkingArea;
+      f.Location = new Point(screen.Right - f.Width - 10, screen.Bottom - f.Height - 10);
+      f.Controls.Add(new Label { Text = text, Dock = DockStyle.Fill, Padding = new Padding(8) });
+      var bar = new FlowLayoutPanel { Dock = DockStyle.Bottom, Height = 32 };
+      foreach (var b in Buttons)
+      {
+        var btn = new Button { Text = b.Hint ?? b.Name, AutoSize = true, Tag = b };
+        btn.Click += (s, e) => { RaiseButtonClick((AlertButton)((Button)s).Tag); f.Close(); };
+        bar.Controls.Add(btn);
+      }
+      f.Controls.Add(bar);
+      var timer = new Timer { Interval = AutoFormDelay };
+      timer.Tick += (s, e) => { timer.Dispose(); f.Close(); };
+      f.FormClosed += (s, e) => timer.Dispose();
+      timer.Start();
+      f.Show(owner);
+      return f;
+    }
     public bool AllowHotTrack { get; set; }
     public AppearanceObject AppearanceCaption { get; } = new AppearanceObject();
     public AppearanceObject AppearanceText { get; } = new AppearanceObject();
