@@ -304,6 +304,35 @@ Public Class ServicesTests
     Assert.Equal("Firma non presente", referti.Rows(1)("EsitoControllo"))
   End Sub
 
+  <Fact>
+  Public Sub NotificaCUP_AppuntamentoSalvato_PrendeInCaricoLaRicettaSulServizio()
+    servizi.Prescrivi("1500A0000000301", "RSSMRA80A01F839W", "89.7|Visita generale|25.50")
+    srv.Esegui("Delete From NotificheCUPTestata;Delete From NotificheCUPCorpo;Delete From Appuntamenti;Delete From RicetteErogate Where Nre='1500A0000000301'")
+    srv.Esegui("Update MediciStruttura Set IdAgendaCUP='AG1'")
+    srv.Esegui("Insert Into NotificheCUPTestata(TipoMovimento,bookingCode,contactEmail,contactphoneNumber,externalDiaryId,personIdentifier,supplyModeId,DataNotifica) " &
+               "Values(1,'PR123','rossi@example.it','081555','AG1','RSSMRA80A01F839W','1',@p0)", Date.Now)
+    srv.Esegui("Insert Into NotificheCUPCorpo(idTestata,bookingCode,admissionCode,curCode,prescriptionNumber,scheduledDateTime) " &
+               "Values((Select max(idProg) From NotificheCUPTestata),'PR123','ACC9','89.7','1500A0000000301',@p0)", Date.Today.AddDays(1).AddHours(9))
+    Esegui(
+      Sub(inizio)
+        Dim frm As New XfrmAppuntamentoCUP
+        frm.impostaIdNotifica = CInt(srv.Leggi("Select max(idProg) From NotificheCUPTestata").Rows(0)(0))
+        m_ChildFormNumber += 1
+        frm.MdiParent = inizio
+        frm.Show()
+        Attendi(Function() frm.Visible)
+        Assert.Equal("PR123", frm.txtbookingCode.Text)
+        frm.btnSalva.PerformClick()
+        If Not frm.IsDisposed Then frm.Close()
+      End Sub)
+    Dim appuntamento As DataRow = srv.Leggi("Select * From Appuntamenti").Rows(0)
+    Assert.Equal("PR123", appuntamento("CodicePrenotazione"))
+    Assert.Equal("ACC9", appuntamento("CodiceAccettazione"))
+    Assert.Equal(1, CInt(srv.Leggi("Select count(*) From RicetteErogate Where Nre='1500A0000000301'").Rows(0)(0)))
+    Assert.Contains("""statoProcesso"": ""5""", servizi.Ricetta("1500A0000000301"))
+    Assert.True(CBool(srv.Leggi("Select NotificaLavorata From NotificheCUPTestata").Rows(0)(0)))
+  End Sub
+
   Private Shared Function Radice() As String
     Radice = Path.GetDirectoryName(GetType(ServicesTests).Assembly.Location)
     Do Until File.Exists(Path.Combine(Radice, "GesLab.sln"))
