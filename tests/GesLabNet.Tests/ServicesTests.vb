@@ -333,6 +333,38 @@ Public Class ServicesTests
     Assert.True(CBool(srv.Leggi("Select NotificaLavorata From NotificheCUPTestata").Rows(0)(0)))
   End Sub
 
+  <Fact>
+  Public Sub Ricetta_InvioTotaleErogatoEAnnullamento_SulServizioEInArchivio()
+    servizi.Prescrivi("1500A0000000401", "RSSMRA80A01F839W", "89.7|Visita generale|25.50", "90.62|Emocromo|4.50")
+    dialoghi(GetType(XfrmPresaInCarico)) =
+      Sub(f)
+        Dim presa As XfrmPresaInCarico = CType(f, XfrmPresaInCarico)
+        presa.txtPrecodiceRicetta.Text = "1500A"
+        presa.txtNumRicetta.Text = "0000000401"
+        presa.txtCodFiscPaziente.Text = "RSSMRA80A01F839W"
+        presa.cmdPresaIncarico.PerformClick()
+      End Sub
+    Dim erogata As String = Nothing, statoErogata As Object = Nothing
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmGestioneRicetta)(inizio)
+        frm.btnNuovaRicetta.PerformClick()
+        frm.txtDataSpedizione.DateTime = Date.Today
+        frm.mnuErogaTuttoOggi.PerformClick()
+        frm.btnInviaTotaleErogato.PerformClick()
+        erogata = servizi.Ricetta("1500A0000000401")
+        statoErogata = srv.Leggi("Select statoProcesso From RicetteErogate Where Nre='1500A0000000401'").Rows(0)(0)
+        Assert.False(frm.btnInviaTotaleErogato.Enabled)
+        frm.btnAnnullaErogato.PerformClick()
+        frm.Close()
+      End Sub)
+    Assert.Contains("""statoProcesso"": ""8""", erogata)
+    Assert.Contains("""quantitaErogata"": ""1""", erogata)
+    Assert.Equal(8, CInt(statoErogata))
+    Assert.Contains("""statoProcesso"": ""5""", servizi.Ricetta("1500A0000000401"))
+    Assert.Equal(5, CInt(srv.Leggi("Select statoProcesso From RicetteErogate Where Nre='1500A0000000401'").Rows(0)(0)))
+  End Sub
+
   Private Shared Function Radice() As String
     Radice = Path.GetDirectoryName(GetType(ServicesTests).Assembly.Location)
     Do Until File.Exists(Path.Combine(Radice, "GesLab.sln"))

@@ -41,6 +41,7 @@ public class Ricetta
     public string statoProcesso { get; set; } = "3";
     public string erogatore { get; set; }
     public string codAutenticazioneErogatore { get; set; }
+    public string codAutenticazioneInvio { get; set; }
     public string dataPresaInCarico { get; set; }
     public string dataSpedizione { get; set; }
     public List<Prestazione> prestazioni { get; set; } = new();
