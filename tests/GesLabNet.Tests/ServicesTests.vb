@@ -365,6 +365,32 @@ Public Class ServicesTests
     Assert.Equal(5, CInt(srv.Leggi("Select statoProcesso From RicetteErogate Where Nre='1500A0000000401'").Rows(0)(0)))
   End Sub
 
+  <Fact>
+  Public Sub FattureXml_EsportaLaFatturaSceltaESegnaIlDocumento()
+    srv.Esegui("Delete From DocumentiFiscali;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
+    srv.Esegui("Update Proprietari Set RegimeFiscaleFE='RF01',Indirizzo='Via Toledo 10',Cap='80134',Pr='NA',Telefono='081000',Email='centro@example.it'")
+    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente,Indirizzo,Cap,Localita,Provincia) Values('Rossi Mario','RSSMRA80A01F839W','Via Roma 1','80100','Napoli','NA')")
+    srv.Esegui("Insert Into DocumentiFiscali(TipoDocumento,IdStruttura,dataEmissione,repartoDoc,numDocumento,dataPagamento,flagPagamentoAnticipato,flagOperazione,cfPaziente,importoEsami,importoTicket,diniegoInvioFattura,Bollo,TipoPagamento,Trasferito,EsportatoB2B,CodiceEsame1,DescEsame1) " &
+               "Values('F',1,@p0,'',7,@p0,0,'I','RSSMRA80A01F839W',30,0,0,0,1,0,0,'89.7','Visita generale')", Date.Today)
+    For Each f As String In Directory.GetFiles(FileProgramma("XML", ""), "IT01234567890_*.xml")
+      File.Delete(f)
+    Next
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of xfrmExportFattureToXML)(inizio)
+        frm.dtEmissioneDA.DateTime = Date.Today
+        frm.dtEmissioneA.DateTime = Date.Today
+        frm.btnFiltra.PerformClick()
+        frm.grdFatture.FocusedRowHandle = 0
+        frm.btnExport.PerformClick()
+        frm.Close()
+      End Sub)
+    Dim xml As String = File.ReadAllText(Directory.GetFiles(FileProgramma("XML", ""), "IT01234567890_*.xml").Single())
+    Assert.Contains("RSSMRA80A01F839W", xml)
+    Assert.Contains("<Numero>7</Numero>", xml)
+    Assert.True(CBool(srv.Leggi("Select EsportatoB2B From DocumentiFiscali").Rows(0)(0)))
+  End Sub
+
   Private Shared Function Radice() As String
     Radice = Path.GetDirectoryName(GetType(ServicesTests).Assembly.Location)
     Do Until File.Exists(Path.Combine(Radice, "GesLab.sln"))
