@@ -315,7 +315,12 @@ Partial Public Class frmInizio
     End Sub
 
     Private Sub notificaAggiornamento_ButtonClick(sender As Object, e As DevExpress.XtraBars.Alerter.AlertButtonClickEventArgs) Handles notificaAggiornamento.ButtonClick
-        If e.ButtonName = "download" Then Process.Start(New ProcessStartInfo(HttpDownload) With {.UseShellExecute = True})
+        If e.ButtonName <> "download" Then Exit Sub
+        Try
+            Process.Start(New ProcessStartInfo(HttpDownload) With {.UseShellExecute = True})
+        Catch ex As System.ComponentModel.Win32Exception
+            Errore(ex.Message, "Attenzione")
+        End Try
     End Sub
 
     Private Sub AgentiNotify_DoubleClick(sender As Object, e As EventArgs) Handles AgentiNotify.DoubleClick
