@@ -5,9 +5,11 @@ set -u
 cd "$(dirname "$0")"
 export MONO_IOMAP=all LANG=it_IT.UTF-8 LC_ALL=it_IT.UTF-8
 dotnet build GesLab.sln -c Release -nologo -v q -clp:ErrorsOnly -m:4 || { echo "0 passed, 1 failed"; exit 1; }
-runner=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net452/xunit.console.exe)
-passed=0; failed=0; rc=0
+# a private copy of the runner: the programs' tests write their GesLab.Ini beside it (their Application.StartupPath)
 mkdir -p TestResults
+rm -rf TestResults/runner && cp -r ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net452 TestResults/runner
+runner=TestResults/runner/xunit.console.exe
+passed=0; failed=0; rc=0
 for dll in tests/*.Tests/bin/Release/net48/*.Tests.dll; do
   [ -f "$dll" ] || continue
   name=$(basename "$dll" .dll)
