@@ -162,7 +162,7 @@ Public Class XfrmFirmaMassiva
                         CertificatoMedico = New X509Certificate2(Convert.FromBase64String(objDr.Item("Certificato").ToString))
                         Dim rsaPrivateKey As New RSACryptoServiceProvider
                         rsaPrivateKey.FromXmlString(objDr.Item("ChiavePrivata").ToString)
-                        CertificatoMedico.PrivateKey = rsaPrivateKey
+                        CertificatoMedico = CertificatoMedico.CopyWithPrivateKey(rsaPrivateKey)
                     End If
                 End If
 

@@ -138,7 +138,7 @@ Public Class XfrmImportaReferto
                         CertificatoMedico = New X509Certificate2(Convert.FromBase64String(dr("Certificato").ToString()))
                         Dim pk As New RSACryptoServiceProvider
                         pk.FromXmlString(dr("ChiavePrivata").ToString)
-                        CertificatoMedico.PrivateKey = pk
+                        CertificatoMedico = CertificatoMedico.CopyWithPrivateKey(pk)
                     End If
                 End If
                 REM Firma e l'Immagine del Medico

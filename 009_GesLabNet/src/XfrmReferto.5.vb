@@ -259,7 +259,7 @@ Partial Public Class XfrmReferto
                         CertificatoMedico = New X509Certificate2(Convert.FromBase64String(Result("Certificato").ToString))
                         Dim RSA As New RSACryptoServiceProvider
                         RSA.FromXmlString(Result("ChiavePrivata").ToString)
-                        CertificatoMedico.PrivateKey = RSA
+                        CertificatoMedico = CertificatoMedico.CopyWithPrivateKey(RSA)
                     End If
                 End If
 

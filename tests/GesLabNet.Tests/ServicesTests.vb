@@ -391,6 +391,51 @@ Public Class ServicesTests
     Assert.True(CBool(srv.Leggi("Select EsportatoB2B From DocumentiFiscali").Rows(0)(0)))
   End Sub
 
+  ''' <summary>Un PDF di una pagina, come lo salva un programma di scrittura.</summary>
+  Private Shared Function PdfSemplice(testo As String) As Byte()
+    Dim oggetti As String() = {"<< /Type /Catalog /Pages 2 0 R >>", "<< /Type /Pages /Kids [3 0 R] /Count 1 >>",
+      "<< /Type /Page /Parent 2 0 R /MediaBox [0 0 595 842] /Contents 4 0 R >>", $"<< /Length {testo.Length + 22} >>" & vbLf & $"stream{vbLf}BT 50 800 Td ({testo}) Tj ET{vbLf}endstream"}
+    Dim pdf As New Text.StringBuilder("%PDF-1.4" & vbLf)
+    Dim posizioni As New List(Of Integer)
+    For i As Integer = 0 To oggetti.Length - 1
+      posizioni.Add(pdf.Length)
+      pdf.Append($"{i + 1} 0 obj{vbLf}{oggetti(i)}{vbLf}endobj{vbLf}")
+    Next
+    Dim xref As Integer = pdf.Length
+    pdf.Append($"xref{vbLf}0 {oggetti.Length + 1}{vbLf}0000000000 65535 f {vbLf}")
+    posizioni.ForEach(Sub(p) pdf.Append($"{p:D10} 00000 n {vbLf}"))
+    pdf.Append($"trailer{vbLf}<< /Size {oggetti.Length + 1} /Root 1 0 R >>{vbLf}startxref{vbLf}{xref}{vbLf}%%EOF{vbLf}")
+    Return Text.Encoding.ASCII.GetBytes(pdf.ToString())
+  End Function
+
+  <Fact>
+  Public Sub Referto_ImportatoEFirmatoColCertificatoDelMedico_SalvatoDaInviare()
+    srv.Esegui("Delete From Referti;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
+    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
+    Dim certificato As New System.Security.Cryptography.X509Certificates.X509Certificate2(Convert.FromBase64String(servizi.CertificatoPfx), "", System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.Exportable)
+    srv.Esegui("Update MediciStruttura Set CodiceFiscale='VRDLCU70A01F839G', Certificato=@p0, ChiavePrivata=@p1",
+               Convert.ToBase64String(certificato.RawData), CType(certificato.PrivateKey, System.Security.Cryptography.RSA).ToXmlString(True))
+    Dim file As String = Path.Combine(servizi.Dati, "referto.pdf")
+    IO.File.WriteAllBytes(file, PdfSemplice("Esame nella norma"))
+    Esegui(
+      Sub(inizio)
+        Dim importa = Apri(Of XfrmImportaReferto)(inizio)
+        For Each campo In {importa.txtMedico, importa.txtPaziente, importa.txtModalita, importa.txtClassificazione, importa.txtTipologiaAttivita, importa.txtConfidenzialita}
+          campo.PerformButtonClick(campo.Properties.Buttons(0))
+        Next
+        importa.txtFileReferto.Text = file
+        importa.chkFirma.Checked = True
+        importa.btnEsegui.PerformClick()
+        If Not importa.IsDisposed Then importa.Close()
+      End Sub)
+    Dim referto As DataRow = srv.Leggi("Select * From Referti").Rows(0)
+    Assert.Equal("RSSMRA80A01F839W", referto("CFPaziente"))
+    Assert.False(CBool(referto("Inviato")))
+    Dim pdf As String = Text.Encoding.ASCII.GetString(CType(referto("FileRefertoPdf"), Byte()))
+    Assert.Contains("Esame nella norma", pdf)
+    Assert.Contains("/ByteRange", pdf)
+  End Sub
+
   Private Shared Function Radice() As String
     Radice = Path.GetDirectoryName(GetType(ServicesTests).Assembly.Location)
     Do Until File.Exists(Path.Combine(Radice, "GesLab.sln"))
