@@ -436,6 +436,32 @@ Public Class ServicesTests
     Assert.Contains("/ByteRange", pdf)
   End Sub
 
+  <Fact>
+  Public Sub FileC_RicettaErogataNelGiorno_ScriveAnagraficaEPrestazioniESegnaIlDettaglio()
+    srv.Esegui("Delete From RicetteErogate;Delete From RicetteErogateDett")
+    srv.Esegui("Insert Into RicetteErogate(IdErogatore,Nre,CfAssistito,CognomeMedico,NomeMedico,CfMedico,CodAsl,statoProcesso,prescrizioneFruita,tipoErogazioneSpec,quotaFissa,Franchigia," &
+               "dataCompilazione,dataSpedizione,codEsitoVisualizzazione,codEseNaz,NonACaricoSSN,IdMedicoEsecutore,codEsenzione,codMedicoASL,classePriorita,TipoRicetta,codISTAT,EmessaFattura,InviatoFileC,InviatoFileXML,EmessoReferto,CodiceIDC9) " &
+               "Values(1,'1500A0000000501','RSSMRA80A01F839W','Verdi','Luca','VRDLCU70A01F839G','201',8,1,'','1','1',@p0,@p0,'0000','',0,1,'','1234567','P','E','063049',0,0,0,0,'')", Date.Today)
+    srv.Esegui("Insert Into RicetteErogateDett(Nre,statoPresc,codProdPrestErog,descrProdPrestErog,codBranca,prezzo,qtaDaErogare,qtaErogata,codCatalogoErog,CodiceIDC9,GrpEsa,TipoVisita,InviatoFileC) " &
+               "Values('1500A0000000501',2,'89.7','Visita generale','26',25.5,1,1,'89.7','','','A',0)")
+    Dim mese As String = Date.Today.ToString("yyyy_MM")
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmCreaFileC)(inizio)
+        frm.txtAzienda.PerformButtonClick(frm.txtAzienda.Properties.Buttons(0))
+        frm.txtDataFile.DateTime = Date.Today
+        frm.btnCreaFile.PerformClick()
+        frm.Close()
+      End Sub)
+    Dim anagrafica As String() = File.ReadAllLines(FileProgramma("Export", "C_ANA_" & mese & "_201.txt"))
+    Dim prestazioni As String() = File.ReadAllLines(FileProgramma("Export", "C_SAN_" & mese & "_201.txt"))
+    Assert.Equal(265, anagrafica(0).Length)
+    Assert.Equal("150201123456", anagrafica(0).Substring(0, 12))
+    Assert.Contains("VRDLCU70A01F839G", anagrafica(0))
+    Assert.Contains("89.7", prestazioni(0))
+    Assert.True(CBool(srv.Leggi("Select InviatoFileC From RicetteErogateDett Where Nre='1500A0000000501'").Rows(0)(0)))
+  End Sub
+
   Private Shared Function Radice() As String
     Radice = Path.GetDirectoryName(GetType(ServicesTests).Assembly.Location)
     Do Until File.Exists(Path.Combine(Radice, "GesLab.sln"))
