@@ -462,6 +462,45 @@ Public Class ServicesTests
     Assert.True(CBool(srv.Leggi("Select InviatoFileC From RicetteErogateDett Where Nre='1500A0000000501'").Rows(0)(0)))
   End Sub
 
+  <Fact>
+  Public Sub Ricetta_InCaricoAdAltroErogatoreEInvioParziale_RifiutoSenzaScrittureEStatoErogataInParte()
+    servizi.Prescrivi("1500A0000000601", "RSSMRA80A01F839W", "89.7|Visita generale|25.50")
+    Dim altra As String = Path.Combine(servizi.Dati, "dem", "ricette", "1500A0000000601.json")
+    File.WriteAllText(altra, File.ReadAllText(altra).Replace("""prestazioni""", """statoProcesso"":""5"",""erogatore"":""150-201-999999"",""prestazioni"""))
+    servizi.Prescrivi("1500A0000000602", "RSSMRA80A01F839W", "89.7|Visita generale|25.50", "90.62|Emocromo|4.50")
+    Esegui(
+      Sub(inizio)
+        Dim rifiutata = Apri(Of XfrmPresaInCarico)(inizio)
+        rifiutata.txtPrecodiceRicetta.Text = "1500A"
+        rifiutata.txtNumRicetta.Text = "0000000601"
+        rifiutata.txtCodFiscPaziente.Text = "RSSMRA80A01F839W"
+        rifiutata.cmdPresaIncarico.PerformClick()
+        If Not rifiutata.IsDisposed Then rifiutata.Close()
+        dialoghi(GetType(XfrmPresaInCarico)) =
+          Sub(f)
+            Dim presa As XfrmPresaInCarico = CType(f, XfrmPresaInCarico)
+            presa.txtPrecodiceRicetta.Text = "1500A"
+            presa.txtNumRicetta.Text = "0000000602"
+            presa.txtCodFiscPaziente.Text = "RSSMRA80A01F839W"
+            presa.cmdPresaIncarico.PerformClick()
+          End Sub
+        Dim frm = Apri(Of XfrmGestioneRicetta)(inizio)
+        frm.btnNuovaRicetta.PerformClick()
+        frm.txtDataSpedizione.DateTime = Date.Today
+        frm.grdVista.FocusedRowHandle = 0
+        frm.mnuErogaOggi.PerformClick()
+        frm.btnInviaParzialeErogato.PerformClick()
+        Assert.False(frm.btnInviaParzialeErogato.Enabled)
+        frm.Close()
+      End Sub)
+    Assert.Contains(Messaggi, Function(m) m = "Ricetta in carico ad altro erogatore")
+    Assert.Equal(0, CInt(srv.Leggi("Select count(*) From RicetteErogate Where Nre='1500A0000000601'").Rows(0)(0)))
+    Dim parziale As String = servizi.Ricetta("1500A0000000602")
+    Assert.Contains("""statoProcesso"": ""7""", parziale)
+    Assert.Equal(1, parziale.Split({"""quantitaErogata"": ""1"""}, StringSplitOptions.None).Length - 1)
+    Assert.Equal(7, CInt(srv.Leggi("Select statoProcesso From RicetteErogate Where Nre='1500A0000000602'").Rows(0)(0)))
+  End Sub
+
   Private Shared Function Radice() As String
     Radice = Path.GetDirectoryName(GetType(ServicesTests).Assembly.Location)
     Do Until File.Exists(Path.Combine(Radice, "GesLab.sln"))
