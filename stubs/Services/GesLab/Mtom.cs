@@ -67,6 +67,9 @@ public static class Mtom
     public static void Reply(HttpListenerContext ctx, XElement bodyContent)
     {
         if (radiceSenzaNamespace) bodyContent.Name = bodyContent.Name.LocalName;
+        // streamed clients may leave the reply unread to its end: closing the connection keeps them from
+        // running out of pooled connections (two per host)
+        ctx.Response.KeepAlive = false;
         string env = new XElement(Env + "Envelope", new XAttribute(XNamespace.Xmlns + "soapenv", Env.NamespaceName),
             new XElement(Env + "Body", bodyContent)).ToString(SaveOptions.DisableFormatting);
         if (!(ctx.Request.ContentType ?? "").StartsWith("multipart/related", StringComparison.OrdinalIgnoreCase))
