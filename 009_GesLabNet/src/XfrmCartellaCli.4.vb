@@ -542,7 +542,7 @@ Partial Public Class XfrmCartellaCli
                 If Not cert.HasPrivateKey AndAlso ValoreCampo(Of String).Value(dr("ChiavePrivata"), "") <> "" Then
                     Dim RSA As New RSACryptoServiceProvider
                     RSA.FromXmlString(dr("ChiavePrivata").ToString)
-                    cert.PrivateKey = RSA
+                    cert = cert.CopyWithPrivateKey(RSA)
                 End If
             End If
             dr.Close()
