@@ -10,18 +10,28 @@ mkdir -p TestResults
 rm -rf TestResults/runner && cp -r ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net452 TestResults/runner
 runner=TestResults/runner/xunit.console.exe
 passed=0; failed=0; rc=0
-for dll in tests/*.Tests/bin/Release/net48/*.Tests.dll; do
-  [ -f "$dll" ] || continue
-  name=$(basename "$dll" .dll)
-  echo "== $name"
-  timeout 1500 xvfb-run -a -s "-screen 0 1600x1000x24" mono "$runner" "$dll" -noshadow -xml "TestResults/$name.xml" || rc=1
-  if [ -f "TestResults/$name.xml" ]; then
-    p=$(grep -o '<assembly [^>]*' "TestResults/$name.xml" | grep -o ' passed="[0-9]*"' | grep -o '[0-9]*' | paste -sd+ | bc)
-    f=$(grep -o '<assembly [^>]*' "TestResults/$name.xml" | grep -o ' failed="[0-9]*"' | grep -o '[0-9]*' | paste -sd+ | bc)
+run() {  # run <dll> <xml> [filters...]
+  timeout 1500 xvfb-run -a -s "-screen 0 1600x1000x24" mono "$runner" "$1" -noshadow -xml "$2" "${@:3}" || rc=1
+  if [ -f "$2" ]; then
+    p=$(grep -o '<assembly [^>]*' "$2" | grep -o ' passed="[0-9]*"' | grep -o '[0-9]*' | paste -sd+ | bc)
+    f=$(grep -o '<assembly [^>]*' "$2" | grep -o ' failed="[0-9]*"' | grep -o '[0-9]*' | paste -sd+ | bc)
     passed=$((passed + ${p:-0})); failed=$((failed + ${f:-0}))
   else
     failed=$((failed + 1))
   fi
+}
+for dll in tests/*.Tests/bin/Release/net48/*.Tests.dll; do
+  [ -f "$dll" ] || continue
+  name=$(basename "$dll" .dll)
+  echo "== $name"
+  # each test class in a process of its own: the programs keep their settings in modules (shared state)
+  classes=$(monodis --typedef "$dll" 2>/dev/null | sed -n 's/^[0-9]*: \([A-Za-z0-9_.]*Tests\) (.*/\1/p')
+  others=()
+  for c in $classes; do
+    run "$dll" "TestResults/$name.$c.xml" -class "$c"
+    others+=(-noclass "$c")
+  done
+  run "$dll" "TestResults/$name.xml" "${others[@]}"
 done
 echo "$passed passed, $failed failed"
 [ "$failed" -eq 0 ] && [ "$rc" -eq 0 ]

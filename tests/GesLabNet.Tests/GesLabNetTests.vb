@@ -58,6 +58,8 @@ Public Class GesLabNetTests
 
   <Fact>
   Public Sub ImpostazioneConfigurazione_XfrmIniFileSalvaGesLabIni()
+    ' i percorsi letti da GesLab.Ini restano nel modulo per i test che seguono: alla fine tornano com'erano
+    Dim reportPrecedente As String = PercorsoReport
     Using srv As New ServerSql
       Dim avvio = New Avvio({"Admin", "admin"})
       avvio.AzionePrincipale =
@@ -74,6 +76,7 @@ Public Class GesLabNetTests
       Assert.Contains("Salvataggio file ini eseguito con successo", avvio.Messaggi)
       Assert.Equal("/tmp/ReportGesLab", PercorsoReport)
     End Using
+    PercorsoReport = reportPrecedente
   End Sub
 
 End Class
