@@ -88,7 +88,8 @@ Friend Class SHRUtenti
 
 	Private Shared Sub _UtentiDispose(ByVal objUtentiInterface As Object)
 
-		If objUtentiInterface Is Nothing Then Exit Sub
+		' The stand-in class with the same ProgId is no COM object: there is nothing to release.
+		If objUtentiInterface Is Nothing OrElse Not System.Runtime.InteropServices.Marshal.IsComObject(objUtentiInterface) Then Exit Sub
 		' Only the local copy is cleared below; the caller's variable still refers to the
 		' released object.
 		System.Runtime.InteropServices.Marshal.ReleaseComObject(objUtentiInterface)
@@ -128,9 +129,9 @@ Friend Class SHRUtenti
 
 		End Try
 
-		' The drive is expected without a trailing backslash, e.g. D: gives D:\EVOL-STD\ and
-		' D:\EVOL-STD\UTENTI\GestioneUtenti.mdb.
-		Dim strAppPath As String = String.Format("{0}\EVOL-STD\", strDrive)
+		' The drive loses its closing separator: D: or D:\ give D:\EVOL-STD\ and
+		' D:\EVOL-STD\UTENTI\GestioneUtenti.mdb, the root / gives \EVOL-STD\.
+		Dim strAppPath As String = String.Format("{0}\EVOL-STD\", strDrive.TrimEnd("\"c, "/"c))
 		Dim strGestioneUtenti As String = String.Format("{0}UTENTI\GestioneUtenti.mdb", strAppPath)
 
 		If Not System.IO.File.Exists(strGestioneUtenti) Then

@@ -631,9 +631,9 @@ Friend Module mdlMain
 
         Dim strDriveEsercizio As String = System.IO.Directory.GetDirectoryRoot(strConfigFileName)
         Dim strPath As String = ""
-        ' Only the drive letter and colon are kept: a root of "D:\" gives "D:\EVOL-STD". A root
-        ' that is not a drive letter, such as a UNC share, does not fit this pattern.
-        strPath = String.Format("{0}\EVOL-STD", strDriveEsercizio.Substring(0, 2))
+        ' The root without its closing separator is the drive: "D:\" gives "D:\EVOL-STD", a share
+        ' "\\srv\share" gives "\\srv\share\EVOL-STD", the root "/" gives "\EVOL-STD".
+        strPath = String.Format("{0}\EVOL-STD", strDriveEsercizio.TrimEnd("\"c, "/"c))
 
         'Creo una classe dati
         Dim objDS As New Bridator.Framework.Base.Serv_Persistenza.dsS520Messaggi
@@ -681,7 +681,8 @@ Friend Module mdlMain
         Catch ex As System.Exception
             objResponse.success = False
             objResponse.Error = New RALNELIA.B2B.Library.InvoicingBaseTypes.ResponseAPIErr_Type
-            objResponse.Error.error_description = ex.Message
+            ' The method runs through reflection in another domain: its own exception is the innermost one.
+            objResponse.Error.error_description = ex.GetBaseException().Message
         End Try
 
         Return objResponse

@@ -199,10 +199,22 @@ Public Class ServiziB2BTests
     Assert.Contains("http://127.0.0.1:" & _f.Porta & "/b2b/web/#/silent?user=", strMessaggio)
     Assert.Contains("&page=home", strMessaggio)
     Assert.True(CBool(JObject.Parse(File.ReadAllText(strOut))("Data")))
+  End Sub
 
-    ' Le procedure installate si cercano su un'unità con lettera (D:\EVOL-STD): qui non c'è.
+  <Fact>
+  Public Sub SD_GetCredential_CredenzialiDallAnagrafica()
+    ' Le procedure installate in EVOL-STD sulla radice dell'unità del programma; l'anagrafica registra due soggetti.
+    _f.Installa({"IT01234567897", "laboratorio", "pw-lab"}, {"ITRSSMRA80A01H501U", "rossi", "pw-rossi"})
     Dim r As JObject = _f.Esegui("SD_GetCredential", "{""CountryCode"":""IT"",""TaxId"":""01234567897""}")
+    Assert.True(CBool(r("success")), r.ToString())
+    Assert.Equal("laboratorio", CStr(r("Data")("Username")))
+    Assert.Equal("pw-lab", CStr(r("Data")("Password")))
+    r = _f.Esegui("SD_GetCredential", "{""CountryCode"":""IT"",""TaxId"":""RSSMRA80A01H501U""}")
+    Assert.Equal("rossi", CStr(r("Data")("Username")))
+    Assert.Equal("pw-rossi", CStr(r("Data")("Password")))
+    r = _f.Esegui("SD_GetCredential", "{""CountryCode"":""IT"",""TaxId"":""99999999999""}")
     Assert.False(CBool(r("success")))
+    Assert.Contains("IT99999999999", Errore(r))
   End Sub
 
   <Fact>

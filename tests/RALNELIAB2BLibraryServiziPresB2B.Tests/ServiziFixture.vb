@@ -117,7 +117,64 @@ Public Class ServiziFixture
     Return objRisultato
   End Function
 
+  Private _strInstallazione As String
+
+  ''' <summary>
+  ''' Installa le procedure dove /SD_GetCredential le cerca (radice dell'unità dell'exe + EVOL-STD): drvArc.ini,
+  ''' ServerConfig.Ini, il registro della Gestione Utenti con ITALMENU e ANAGRAFICA, la configurazione del menu e,
+  ''' nella cartella dell'anagrafica, il sostituto di Doap_Anagrafica con il framework e le credenziali B2B
+  ''' (soggetto, utente, password) nel suo Application.config.
+  ''' </summary>
+  Public Sub Installa(ParamArray aastrSoggetti()() As String)
+    Dim strEvol As String = Path.Combine(Path.GetPathRoot(CartellaExe), "EVOL-STD")
+    If Not Directory.Exists(strEvol) Then _strInstallazione = strEvol
+    Dim strAna As String = Path.Combine(strEvol, "ANAGRAFICA")
+    Directory.CreateDirectory(Path.Combine(strEvol, "UTENTI"))
+    Directory.CreateDirectory(Path.Combine(strEvol, "ITALMENU"))
+    Directory.CreateDirectory(strAna)
+    ' I primi due caratteri di un percorso fanno da unità: "/E" + "VOL-STD/".
+    File.WriteAllText(Path.Combine(strEvol, "drvArc.ini"), "[Drive]" & vbCrLf & "ArchiviUNC=" & strEvol.Substring(0, 2) & vbCrLf)
+    File.WriteAllText(Path.Combine(strEvol, "ServerConfig.Ini"), "[Instance]" & vbCrLf & "Name=0" & vbCrLf & "[0]" & vbCrLf & "MachineName=127.0.0.1" & vbCrLf)
+    Dim xProgrammi As New XElement("GestioneUtenti")
+    For Each astr() As String In {({"1", "ITALMENU"}), ({"2", "ANAGRAFICA"})}
+      Dim x As New XElement("Programmi")
+      For Each strCampo As String In "ID,Key,Year,Name,Title,Path,CompletePath,Drive,ArchiveDrive,DatiDrive,DbPrefix,FileName,NetProcedure,CreateAppDomain,SystemDb,XmlFile,SectionID,Order,External,PathRoot,Old,Show,FamilyID,Icon16x16,Icon24x24,Parameters,CatLenght,LongRel,Rel,PermEnabled,KeyDrive".Split(","c)
+        Dim strValore As String = ""
+        Select Case strCampo
+          Case "ID", "Order" : strValore = astr(0)
+          Case "Key", "Name", "Title" : strValore = astr(1)
+          Case "Path", "CompletePath" : strValore = Path.Combine(strEvol, astr(1)) & "/"
+          Case "NetProcedure", "CreateAppDomain", "Show", "PermEnabled" : strValore = "true"
+          Case "External", "PathRoot", "Old" : strValore = "false"
+          Case "SectionID", "FamilyID", "CatLenght" : strValore = "0"
+        End Select
+        x.Add(New XElement(strCampo, strValore))
+      Next
+      xProgrammi.Add(x)
+    Next
+    xProgrammi.Save(Path.Combine(strEvol, "UTENTI", "GestioneUtenti.mdb"))
+    File.WriteAllText(Path.Combine(strEvol, "ITALMENU", "Bridator.ItalMenu.Base.Pres_ItalMenu.exe.config"),
+                      "<configuration><appSettings><add key=""Internal"" value=""True""/></appSettings></configuration>")
+    For Each strFile As String In Directory.GetFiles(CartellaExe, "*.dll")
+      File.Copy(strFile, Path.Combine(strAna, Path.GetFileName(strFile)), True)
+    Next
+    File.Copy(Path.Combine(Radice, "stubs", "DoapAnagrafica", "bin", "Release", "net48", "Bridator.Anagrafica.Base.Doap_Anagrafica.dll"),
+              Path.Combine(strAna, "Bridator.Anagrafica.Base.Doap_Anagrafica.dll"), True)
+    Dim xImpostazioni As New XElement("appSettings", New XElement("add", New XAttribute("key", "PrefNameSpace"), New XAttribute("value", "")))
+    For Each astr() As String In aastrSoggetti
+      xImpostazioni.Add(New XElement("add", New XAttribute("key", "B2BUser_" & astr(0)), New XAttribute("value", astr(1))),
+                        New XElement("add", New XAttribute("key", "B2BPassword_" & astr(0)), New XAttribute("value", astr(2))))
+    Next
+    Call New XElement("configuration", xImpostazioni).Save(Path.Combine(strAna, "Application.config"))
+  End Sub
+
   Public Sub Dispose() Implements IDisposable.Dispose
+    If _strInstallazione IsNot Nothing Then
+      Try
+        Directory.Delete(_strInstallazione, True)
+      Catch ex As Exception
+      End Try
+    End If
     Try
       _servizi.Kill()
       _servizi.WaitForExit(5000)
