@@ -61,7 +61,8 @@ case "$PROGRAM" in
     run "$BIN/LabAgenda.exe" "$@"
     ;;
   b2b)
-    DATA=${DATA:-/tmp/b2b-data}; mkdir -p "$DATA/hub/inbox"
+    DATA=${DATA:-/tmp/b2b-data}; mkdir -p "$DATA/hub/inbox" "$DATA/tmp"
+    export TMPDIR=$DATA/tmp   # the tool caches the hub login there: it belongs to this stand-in's data
     build 001_RALNELIAB2BLibraryServiziPresB2B/src/RALNELIAB2BLibraryServiziPresB2B.vbproj stubs/Services/ServicesStub.csproj stubs/DoapAnagrafica/DoapAnagrafica.vbproj
     BIN=$ROOT/001_RALNELIAB2BLibraryServiziPresB2B/src/bin/Release/net48
     CONFIG=$BIN/RALNELIA.B2B.Library.Servizi.Pres_B2BInterop.exe.config
