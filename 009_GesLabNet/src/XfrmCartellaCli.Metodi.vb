@@ -98,6 +98,10 @@ Partial Public Class XfrmCartellaCli
         For i As Integer = 0 To Pulsanti.Length - 1
             Pulsanti(i).Enabled = (Mid(Posizione, i + 1, 1) = "1")
         Next
+        ' prestazioni da ricette/preventivi, incassi ed estratto: con una cartella visualizzata, nuova o in modifica
+        Dim Scheda As Boolean = (Mid(Posizione, 2, 2) <> "00")
+        mnuAggiungiIncasso.Enabled = Scheda : mnuEliminaIncasso.Enabled = Scheda : btnStampaEstratto.Enabled = Scheda
+        btnLoadRicetta.Enabled = Scheda : btnLoadPreventivi.Enabled = Scheda
     End Sub
 
     ''' <summary>

@@ -495,6 +495,9 @@ Partial Public Class xfrmDocumentiFiscali
     Private Sub rdTipoDocumento_SelectedIndexChanged(sender As Object, e As EventArgs) Handles rdTipoDocumento.SelectedIndexChanged
         ' la nota di credito richiede il documento di riferimento
         Panel1.Enabled = (rdTipoDocumento.SelectedIndex = 1)
+        For Each c As Control In New Control() {btnCercaFatture, txtRifData, txtRifProg, txtRifReparto}
+            c.Enabled = Panel1.Enabled
+        Next
     End Sub
 
     Private Sub txtNominativo_ButtonClick(sender As Object, e As ButtonPressedEventArgs) Handles txtNominativo.ButtonClick
