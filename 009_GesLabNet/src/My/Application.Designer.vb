@@ -3,7 +3,7 @@ Option Explicit On
 
 Namespace My
 
-    'Avvio dell'applicazione: frmInizio è la finestra principale
+    'Avvio dell'applicazione: frmInizio è la finestra principale (frmEmail per il gestore posta)
     Partial Friend Class MyApplication
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
@@ -17,7 +17,12 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.GesLab.Net.frmInizio
+            ' con i tre argomenti del gestore posta (operatore, utente, database) la finestra principale è frmEmail
+            If Me.CommandLineArgs.Count = 3 Then
+                Me.MainForm = Global.GesLab.Net.frmEmail
+            Else
+                Me.MainForm = Global.GesLab.Net.frmInizio
+            End If
         End Sub
     End Class
 
