@@ -418,7 +418,7 @@ Partial Public Class xfrmDocumentiFiscali
         StampaDocumento()
     End Sub
 
-    Private Sub btnCercaFatture_Click(sender As Object, e As EventArgs) Handles btnCercaFatture.Click
+    Private Sub btnCerca_Click(sender As Object, e As EventArgs) Handles btnCerca.Click
         Dim querystr As String
         querystr = "SELECT DocumentiFiscali.idSpesa, DocumentiFiscali.TipoDocumento, DocumentiFiscali.dataEmissione, DocumentiFiscali.repartoDoc, DocumentiFiscali.numDocumento, Pazienti.Nominativo,"
         querystr &= " isnull(DocumentiFiscali.importoEsami,0)+isnull(DocumentiFiscali.importoTicket,0) as Importo"
@@ -436,6 +436,24 @@ Partial Public Class xfrmDocumentiFiscali
         frmGriglia.queryGriglia = querystr
         frmGriglia.ShowDialog()
         If Val(RigaGriglia(0)) <> 0 Then CaricaDocumento(CLng(RigaGriglia(0)))
+    End Sub
+
+    Private Sub btnCercaFatture_Click(sender As Object, e As EventArgs) Handles btnCercaFatture.Click
+        ' la fattura a cui si riferisce la nota di credito: ne riporta reparto, numero e data
+        AddColumnsGridRicerca(0, "Id", "idSpesa", 0, , , , False)
+        AddColumnsGridRicerca(1, "Reparto", "repartoDoc", 60)
+        AddColumnsGridRicerca(2, "Numero", "numDocumento", 70)
+        AddColumnsGridRicerca(3, "Data", "dataEmissione", 90, DevExpress.Utils.FormatType.DateTime)
+        AddColumnsGridRicerca(4, "Paziente", "Nominativo", 250)
+        frmGriglia.nomefileVisualizzazione = "lstFattureRiferimento"
+        frmGriglia.cnnGriglia = GetConnectionString()
+        frmGriglia.queryGriglia = "SELECT DocumentiFiscali.idSpesa, DocumentiFiscali.repartoDoc, DocumentiFiscali.numDocumento, DocumentiFiscali.dataEmissione, Pazienti.Nominativo FROM DocumentiFiscali LEFT JOIN Pazienti ON DocumentiFiscali.cfPaziente=Pazienti.CFPaziente" &
+            " WHERE DocumentiFiscali.TipoDocumento='F' And DocumentiFiscali.IdStruttura=" & Val(Struttura.IdStruttura) & " ORDER BY DocumentiFiscali.dataEmissione Desc"
+        frmGriglia.ShowDialog()
+        If Val(RigaGriglia(0)) = 0 Then Exit Sub
+        txtRifReparto.Text = RigaGriglia(1).ToString
+        txtRifProg.EditValue = CInt(RigaGriglia(2))
+        txtRifData.DateTime = CDate(RigaGriglia(3))
     End Sub
 
     Private Sub btnImportaRicetta_Click(sender As Object, e As EventArgs) Handles btnImportaRicetta.Click

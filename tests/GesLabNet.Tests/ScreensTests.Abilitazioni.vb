@@ -55,6 +55,7 @@ Partial Public Class ScreensTests
   Public Sub DocumentiFiscali_CercaFattureENotaCreditoSulRiferimento_SalvaLaNota()
     srv.Esegui("Delete From DocumentiFiscali")
     srv.Esegui("Insert Into DocumentiFiscali(TipoDocumento,IdStruttura,dataEmissione,repartoDoc,numDocumento,dataPagamento,cfPaziente,importoEsami,importoTicket,flagOperazione) Values('F',1,@p0,'A',7,@p0,'BNCNNA80A41F839X',25.5,0,'I')", Date.Today.AddDays(-3))
+    srv.Esegui("Insert Into DocumentiFiscali(TipoDocumento,IdStruttura,dataEmissione,repartoDoc,numDocumento,dataPagamento,cfPaziente,importoEsami,importoTicket,flagOperazione) Values('N',1,@p0,'B',2,@p0,'BNCNNA80A41F839X',5,0,'R')", Date.Today.AddDays(-1))
     Esegui(
       Sub(inizio)
         Dim frm = Apri(Of xfrmDocumentiFiscali)(inizio, "Documenti Fiscali")
@@ -62,21 +63,19 @@ Partial Public Class ScreensTests
         frm.rdTipoDocumento.SelectedIndex = 1
         Assert.True(frm.btnCercaFatture.Enabled)
         frm.btnCercaFatture.PerformClick()
-        Dim reparto As String = frm.txtReparto.Text, numero As Integer = CInt(frm.txtProgressivo.EditValue), data As Date = frm.txtData.DateTime
-        Assert.Equal(7, numero)
-        frm.btnNuovoDocumento.PerformClick()
-        frm.rdTipoDocumento.SelectedIndex = 1
-        Assert.True(frm.txtRifReparto.Enabled AndAlso frm.txtRifProg.Enabled AndAlso frm.txtRifData.Enabled)
-        frm.txtRifReparto.Text = reparto
-        frm.txtRifProg.EditValue = numero
-        frm.txtRifData.DateTime = data
+        Assert.Equal({"A", "7", Date.Today.AddDays(-3).ToString("d")}, {frm.txtRifReparto.Text, CStr(frm.txtRifProg.EditValue), frm.txtRifData.DateTime.ToString("d")})
+        Assert.Equal(1, frm.rdTipoDocumento.SelectedIndex)
         frm.txtNominativo.PerformButtonClick(frm.txtNominativo.Properties.Buttons(0))
         frm.txtCodiceEsame.Text = "89.7"
         frm.btnAddEsame.PerformClick()
         frm.btnSalvaDocumento.PerformClick()
         frm.Close()
       End Sub)
-    Dim nota As DataRow = srv.Leggi("Select * From DocumentiFiscali Where TipoDocumento='N'").Rows(0)
+    ' la fattura resta com'era, la nota è una riga nuova che vi si riferisce
+    Dim fattura As DataRow = srv.Leggi("Select * From DocumentiFiscali Where TipoDocumento='F'").Rows.Cast(Of DataRow).Single()
+    Assert.Equal(7, CInt(fattura("numDocumento")))
+    Assert.Equal("I", fattura("flagOperazione"))
+    Dim nota As DataRow = srv.Leggi("Select * From DocumentiFiscali Where TipoDocumento='N' And repartoDoc=''").Rows.Cast(Of DataRow).Single()
     Assert.Equal("A", nota("repDocRiferimento"))
     Assert.Equal(7, CInt(nota("numDocRiferimento")))
     Assert.Equal(Date.Today.AddDays(-3), CDate(nota("dataDocFattRiferimento")).Date)
