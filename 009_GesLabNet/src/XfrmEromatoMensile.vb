@@ -53,9 +53,8 @@ Public Class XfrmEromatoMensile
     End Sub
     Private Sub btnPrelevaCsv_Click(sender As Object, e As EventArgs) Handles btnPrelevaCsv.Click
 
-        ' This assumes Struttura is already loaded, either from the lookup or from Load for type 2
-        ' users.
-        If Struttura.PIvaStruttura.ToString = "" Then
+        ' Struttura comes from the lookup, from Load for type 2 users or from the ribbon; without it PIvaStruttura is Nothing.
+        If Struttura.PIvaStruttura = "" Then
             Critico("Nessuna struttura Selezionata", "Messaggio...")
             Exit Sub
         End If

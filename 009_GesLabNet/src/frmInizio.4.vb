@@ -26,18 +26,25 @@ Partial Public Class frmInizio
         End If
         Adegua_Archivi()
         If Not Accesso() Then ChiudiProcedura() : Exit Sub
-        ' l'utente senza struttura (amministratore) la sceglie; gli altri lavorano sulla propria
+        CaricaStruttura()
+        stsPrg.Text = "GesLab.Net " & Application.ProductVersion
+        stsUtente.Text = Utente.User
+        stsServer.Text = Serverdb
+        stsAnnoGestione.Text = AnnoGestione
+    End Sub
+
+    ''' <summary>
+    ''' Struttura di lavoro, all'avvio e dal ribbon quando la chiusura dell'ultima maschera l'ha svuotata:
+    ''' l'utente senza struttura (amministratore) la sceglie; gli altri lavorano sulla propria.
+    ''' </summary>
+    Private Sub CaricaStruttura()
         If Utente.IdAzienda = 0 Then
             frmSelezionaStruttura.SceltaMenu = 1
             frmSelezionaStruttura.ShowDialog(Me)
         Else
             Leggi_Struttura(Utente.IdAzienda)
         End If
-        stsPrg.Text = "GesLab.Net " & Application.ProductVersion
         stsAzienda.Text = Struttura.NomeStruttura
-        stsUtente.Text = Utente.User
-        stsServer.Text = Serverdb
-        stsAnnoGestione.Text = AnnoGestione
     End Sub
 
     ''' <summary>

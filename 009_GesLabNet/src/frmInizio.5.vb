@@ -18,6 +18,7 @@ Partial Public Class frmInizio
             Application.OpenForms(GetType(T).Name)?.Activate()
             Exit Sub
         End If
+        If Struttura.IdStruttura = 0 Then CaricaStruttura()
         Dim frm As New T
         If Conta Then m_ChildFormNumber += 1
         frm.MdiParent = Me
@@ -41,6 +42,7 @@ Partial Public Class frmInizio
     End Sub
 
     Private Function FiltroStruttura(ByVal Campo As String) As String
+        If Struttura.IdStruttura = 0 Then CaricaStruttura()
         Return IIf(Struttura.IdStruttura <> 0, " Where " & Campo & "=" & Val(Struttura.IdStruttura), "")
     End Function
 

@@ -327,8 +327,9 @@ Public Class XfrmAppuntamentoCUP
             Else
                 Messaggi.Errore("Attenzione!Agenda " & modPrivato.Notifica._externalDiaryId & " non collegata.Impossibile continuare", "Errore...")
                 Me.DialogResult = Windows.Forms.DialogResult.Cancel
-                ' Close is requested, but the rest of Load still runs after this returns.
-                Me.Close()
+                ' The close waits until Show has ended (a close inside Load ends the program under Mono);
+                ' the rest of Load still runs after this returns.
+                BeginInvoke(New MethodInvoker(AddressOf Close))
             End If
         Catch ex As Exception
             Messaggi.Errore("Errore in fase di lettura notifica: " & ex.Message, "Errore...")

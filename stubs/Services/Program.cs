@@ -21,7 +21,7 @@ public static class Program
     {
         new BulkImportService(), new B2BHub(), new SicurezzaService(), new LicensingService(),
         new DelegaAdEService(), new ContributoFondoPerdutoService(), new ComunicazioneAmbientiSanificazioneService(),
-        new DemVisualizzaErogatoService(), new DemInvioErogatoService(), new DemAnnullaErogatoService(), new DemReportErogatoMensileService(), new DemRicevuteSacService(), new FseComunicazioneMetadatiService(), new FseEsitoCaricamentoDocumentoService(), new FseCancellazioneMetadatiService(), new InvioTelematico730Service(), new RicevutaPdf730Service(), new DettaglioErrori730Service(), new CupApiService(), new SmtpService(),
+        new DemVisualizzaErogatoService(), new DemInvioErogatoService(), new DemAnnullaErogatoService(), new DemReportErogatoMensileService(), new DemRicevuteSacService(), new FseComunicazioneMetadatiService(), new FseEsitoCaricamentoDocumentoService(), new FseCancellazioneMetadatiService(), new InvioTelematico730Service(), new RicevutaPdf730Service(), new DettaglioErrori730Service(), new CupApiService(), new SmtpService(), new DownloadService(),
     };
 
     public static int Main(string[] args)

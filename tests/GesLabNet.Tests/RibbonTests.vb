@@ -56,6 +56,53 @@ Partial Public Class ScreensTests
   End Sub
 
   <Fact>
+  Public Sub Ribbon_MascheraRiapertaDopoLUltimaChiusa_LavoraSullaStrutturaDellUtente()
+    srv.Esegui("Delete From Utenti Where Utente='Luisa'")
+    srv.Esegui("Insert Into Utenti(Utente,Password,IdStruttura,IdMedico,TipoUtente) Values('Luisa','pw',1,0,1)")
+    Dim avvio = New Avvio({"Luisa", "pw"})
+    avvio.AzionePrincipale =
+      Sub(inizio)
+        m_ChildFormNumber = 0
+        Apri(Of XfrmBudgetAnnuali)(inizio, "Budget Annuali").Close()
+        Dim frm = Apri(Of XfrmBudgetAnnuali)(inizio, "Budget Annuali")
+        Assert.Equal("Centro Prova", frm.lblStruttura.Text)
+        frm.Close()
+      End Sub
+    avvio.Esegui()
+  End Sub
+
+  <Fact>
+  Public Sub Ribbon_ScaricaListaErogatoSenzaStruttura_AvvisaELaProceduraContinua()
+    Dim avvio = New Avvio({"Admin", "admin"})
+    avvio.AzionePrincipale =
+      Sub(inizio)
+        Struttura = Nothing
+        Dim frm = Apri(Of XfrmEromatoMensile)(inizio, "Scarica Lista Erogato ")
+        frm.btnPrelevaCsv.PerformClick()
+        frm.Close()
+      End Sub
+    avvio.Esegui()
+    Assert.Contains("Nessuna struttura Selezionata", avvio.Messaggi)
+    Assert.Equal(2, avvio.Finestre.Where(Function(f) f = "frmSelezionaStruttura").Count())
+  End Sub
+
+  <Fact>
+  Public Sub Ribbon_NotificaCUPConAgendaNonCollegata_AvvisaELaProceduraContinua()
+    srv.Esegui("Delete From NotificheCUPTestata;Delete From NotificheCUPCorpo")
+    srv.Esegui("Insert Into NotificheCUPTestata(TipoMovimento,bookingCode,externalDiaryId,personIdentifier,DataNotifica) Values(1,'PR9','AGX','BNCNNA80A41F839X',@p0)", Date.Now)
+    srv.Esegui("Insert Into NotificheCUPCorpo(idTestata,bookingCode,admissionCode,curCode,prescriptionNumber,scheduledDateTime) " &
+               "Values((Select max(idProg) From NotificheCUPTestata),'PR9','ACC9','89.7','1500A0000000309',@p0)", Date.Today.AddDays(1))
+    Dim esito As Avvio = Esegui(
+      Sub(inizio)
+        Avvio.PremiPulsante(inizio, "Notifiche CUP")
+        Attendi(Function() Not Application.OpenForms.OfType(Of XfrmAppuntamentoCUP)().Any())
+        Avvio.PremiPulsante(inizio, "Pazienti")
+        Assert.Equal("Bianchi Anna", RigaGriglia(1))
+      End Sub)
+    Assert.Contains(esito.Messaggi, Function(m) m.Contains("Agenda AGX non collegata"))
+  End Sub
+
+  <Fact>
   Public Sub Ribbon_TemiAggiornamentoEChiudiProcedura()
     Dim cartella As String = IO.Path.Combine(IO.Path.GetTempPath(), "geslab_agg_" & Guid.NewGuid.ToString("N"))
     IO.Directory.CreateDirectory(cartella)

@@ -28,7 +28,7 @@ Partial Public Class ScreensTests
   End Sub
 
   ''' <summary>Avvia la procedura e lavora sulla struttura 1.</summary>
-  Private Sub Esegui(azione As Action(Of frmInizio))
+  Private Function Esegui(azione As Action(Of frmInizio)) As Avvio
     Dim avvio = New Avvio({"Admin", "admin"})
     avvio.AzionePrincipale =
       Sub(inizio)
@@ -38,8 +38,8 @@ Partial Public Class ScreensTests
           azione(inizio)
         End Using
       End Sub
-    avvio.Esegui()
-  End Sub
+    Return avvio.Esegui()
+  End Function
 
   Private Sub RispondiDialoghi(stato As Object)
     Dim forms As Form()

@@ -305,6 +305,20 @@ Public Class ServicesTests
   End Sub
 
   <Fact>
+  Public Sub Aggiornamento_VersionePubblicataSulSito_MostraLAvviso()
+    Dim cartella As String = Path.Combine(servizi.Dati, "download", "geslab.net")
+    Directory.CreateDirectory(cartella)
+    File.WriteAllText(Path.Combine(cartella, "Versione.txt"), "9.9.0.0")
+    Esegui(
+      Sub(inizio)
+        Avvio.PremiPulsante(inizio, "Aggiornamento Procedura")
+        Dim avviso As Form = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Text = "Aggiornamento Procedura")
+        Assert.Contains("9.9.0.0", avviso.Controls.OfType(Of Label)().Single().Text)
+        avviso.Close()
+      End Sub)
+  End Sub
+
+  <Fact>
   Public Sub NotificaCUP_AppuntamentoSalvato_PrendeInCaricoLaRicettaSulServizio()
     servizi.Prescrivi("1500A0000000301", "RSSMRA80A01F839W", "89.7|Visita generale|25.50")
     srv.Esegui("Delete From NotificheCUPTestata;Delete From NotificheCUPCorpo;Delete From Appuntamenti;Delete From RicetteErogate Where Nre='1500A0000000301'")
