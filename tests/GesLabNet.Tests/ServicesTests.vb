@@ -309,13 +309,19 @@ Public Class ServicesTests
     Dim cartella As String = Path.Combine(servizi.Dati, "download", "geslab.net")
     Directory.CreateDirectory(cartella)
     File.WriteAllText(Path.Combine(cartella, "Versione.txt"), "9.9.0.0")
+    ' il browser del desktop: registra l'indirizzo che riceve
+    File.WriteAllText(Path.Combine(servizi.Dati, "xdg-open"), $"#!/bin/sh{vbLf}echo ""$1"" > ""{servizi.Dati}/aperto.txt""{vbLf}")
+    Process.Start("chmod", $"+x ""{servizi.Dati}/xdg-open""").WaitForExit()
+    Environment.SetEnvironmentVariable("PATH", servizi.Dati & ":" & Environment.GetEnvironmentVariable("PATH"))
     Esegui(
       Sub(inizio)
         Avvio.PremiPulsante(inizio, "Aggiornamento Procedura")
         Dim avviso As Form = Application.OpenForms.Cast(Of Form).Single(Function(f) f.Text = "Aggiornamento Procedura")
         Assert.Contains("9.9.0.0", avviso.Controls.OfType(Of Label)().Single().Text)
-        avviso.Close()
+        avviso.Controls.OfType(Of FlowLayoutPanel)().Single().Controls.OfType(Of Button)().Single().PerformClick()
+        Attendi(Function() File.Exists(Path.Combine(servizi.Dati, "aperto.txt")))
       End Sub)
+    Assert.Equal($"http://127.0.0.1:{servizi.Porta}/download/geslab.net/", File.ReadAllText(Path.Combine(servizi.Dati, "aperto.txt")).Trim())
   End Sub
 
   <Fact>
