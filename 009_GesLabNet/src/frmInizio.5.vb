@@ -18,6 +18,7 @@ Partial Public Class frmInizio
             Application.OpenForms(GetType(T).Name)?.Activate()
             Exit Sub
         End If
+        If Struttura.IdStruttura = 0 Then CaricaStruttura()
         Dim frm As New T
         If Conta Then m_ChildFormNumber += 1
         frm.MdiParent = Me
@@ -41,6 +42,7 @@ Partial Public Class frmInizio
     End Sub
 
     Private Function FiltroStruttura(ByVal Campo As String) As String
+        If Struttura.IdStruttura = 0 Then CaricaStruttura()
         Return IIf(Struttura.IdStruttura <> 0, " Where " & Campo & "=" & Val(Struttura.IdStruttura), "")
     End Function
 
@@ -317,7 +319,8 @@ Partial Public Class frmInizio
     Private Sub notificaAggiornamento_ButtonClick(sender As Object, e As DevExpress.XtraBars.Alerter.AlertButtonClickEventArgs) Handles notificaAggiornamento.ButtonClick
         If e.ButtonName <> "download" Then Exit Sub
         Try
-            Process.Start(New ProcessStartInfo(HttpDownload) With {.UseShellExecute = True})
+            ' Mono's shell execute does not pass an address on to the desktop's opener: xdg-open is called directly
+            If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", HttpDownload) Else Process.Start(New ProcessStartInfo(HttpDownload) With {.UseShellExecute = True})
         Catch ex As System.ComponentModel.Win32Exception
             Errore(ex.Message, "Attenzione")
         End Try
