@@ -432,7 +432,7 @@ public sealed class Session
         using var cmd = Command(sql, tr.Variables);
         if (st is SelectStatement)
         {
-            Run(() => { Select(cmd, tr.ResultHints); return 0; }, sql);
+            Run(() => { Select(cmd, tr.ResultHints, tr.ResultTail); return 0; }, sql);
             return;
         }
         int n = Run(() => cmd.ExecuteNonQuery(), sql);
@@ -445,7 +445,7 @@ public sealed class Session
         Done(curCmd, n);
     }
 
-    void Select(SqliteCommand cmd, List<SqlType> hints)
+    void Select(SqliteCommand cmd, List<SqlType> hints, List<SqlType> tail)
     {
         using var r = cmd.ExecuteReader();
         int n = r.FieldCount;
@@ -474,7 +474,7 @@ public sealed class Session
         var types = new SqlType[n];
         for (int i = 0; i < n; i++)
         {
-            SqlType t = hints != null && i < hints.Count ? hints[i] : null;
+            SqlType t = hints != null && i < hints.Count ? hints[i] : tail != null && i >= n - tail.Count ? tail[i - n + tail.Count] : null;
             t ??= origin[i];
             if (t == null && decl[i] != null && decl[i] != "BLOB" && decl[i] != "TEXT" && decl[i] != "REAL" && decl[i] != "INTEGER" && decl[i] != "NUMERIC") t = SqlType.Parse(decl[i]);
             if (t == null && decl[i] == "INTEGER") t = rows.Any(row => row[i] is long l && (l > int.MaxValue || l < int.MinValue)) ? SqlType.BigInt : rows.All(row => row[i] == null || row[i] is long) ? SqlType.Int : null;

@@ -14,8 +14,11 @@ public sealed class Translator : TSqlFragmentVisitor
     readonly TSqlFragment root;
     // table references of the statement: alias or name (lower case) -> table name
     readonly Dictionary<string, string> tables = new(StringComparer.OrdinalIgnoreCase);
+    // derived tables of the statement: alias -> its query
+    readonly Dictionary<string, QueryDerivedTable> derived = new(StringComparer.OrdinalIgnoreCase);
+    readonly HashSet<SelectScalarExpression> typing = new();
     public readonly HashSet<string> Variables = new(StringComparer.OrdinalIgnoreCase);
-    public List<SqlType> ResultHints;
+    public List<SqlType> ResultHints, ResultTail;   // types of the result columns before the first * and after the last *
     readonly List<Action> post = new();   // edits that move rendered text, run after every other edit
 
     public Translator(TSqlFragment fragment, Session session)
@@ -53,6 +56,7 @@ public sealed class Translator : TSqlFragmentVisitor
             t.tables[name] = name;
             if (n.Alias != null) t.tables[n.Alias.Value] = name;
         }
+        public override void Visit(QueryDerivedTable d) { if (d.Alias != null) t.derived[d.Alias.Value] = d; }
     }
 
     /// <summary>Runs the rewrite and returns the SQLite text of the fragment.</summary>
@@ -151,7 +155,7 @@ public sealed class Translator : TSqlFragmentVisitor
         int i = 0;
         foreach (var e in q.SelectElements)
         {
-            if (e is SelectStarExpression) { ResultHints = ResultHints.Take(i).ToList(); return; }
+            if (e is SelectStarExpression) { ResultTail = new List<SqlType>(); i++; continue; }
             if (e is SelectScalarExpression se)
             {
                 if (se.ColumnName != null && se.ColumnName.FirstTokenIndex < se.Expression.FirstTokenIndex)
@@ -160,7 +164,7 @@ public sealed class Translator : TSqlFragmentVisitor
                     Blank(se.FirstTokenIndex, se.Expression.FirstTokenIndex - 1);
                     After(se.LastTokenIndex, " AS " + Quote("[" + alias.Replace("]", "]]") + "]"));
                 }
-                ResultHints.Add(se.Expression is ColumnReferenceExpression ? null : TypeOf(se.Expression));
+                (ResultTail ?? ResultHints).Add(se.Expression is ColumnReferenceExpression c0 && ResolveColumn(c0) != null ? null : TypeOf(se.Expression));
                 if (se.ColumnName == null && se.Expression is ColumnReferenceExpression cr && cr.MultiPartIdentifier != null)
                     After(se.LastTokenIndex, " AS " + Quote("[" + cr.MultiPartIdentifier.Identifiers.Last().Value.Replace("]", "]]") + "]"));
                 else if (se.ColumnName == null)
@@ -451,6 +455,23 @@ public sealed class Translator : TSqlFragmentVisitor
         return null;
     }
 
+    /// <summary>The type of a column of a derived table: the type of its expression in the derived table's query.</summary>
+    SqlType DerivedColumnType(ColumnReferenceExpression c)
+    {
+        if (c.ColumnType != ColumnType.Regular) return null;
+        var ids = c.MultiPartIdentifier.Identifiers;
+        string col = ids[ids.Count - 1].Value;
+        foreach (var d in derived)
+        {
+            if (ids.Count >= 2 && !d.Key.Equals(ids[ids.Count - 2].Value, StringComparison.OrdinalIgnoreCase)) continue;
+            var se = FirstSpec(d.Value.QueryExpression)?.SelectElements.OfType<SelectScalarExpression>().FirstOrDefault(e =>
+                col.Equals(e.ColumnName?.Value ?? (e.Expression as ColumnReferenceExpression)?.MultiPartIdentifier?.Identifiers.Last().Value, StringComparison.OrdinalIgnoreCase));
+            if (se == null || !typing.Add(se)) continue;
+            try { return TypeOf(se.Expression); } finally { typing.Remove(se); }
+        }
+        return null;
+    }
+
     bool IsDateColumn(ScalarExpression e) =>
         e is ColumnReferenceExpression c && (ResolveColumn(c)?.Type.IsDate ?? false);
 
@@ -464,7 +485,7 @@ public sealed class Translator : TSqlFragmentVisitor
     {
         switch (e)
         {
-            case ColumnReferenceExpression c: return ResolveColumn(c)?.Type;
+            case ColumnReferenceExpression c: return ResolveColumn(c)?.Type ?? DerivedColumnType(c);
             case StringLiteral sl: var st = SqlType.Text(Math.Max(1, sl.Value.Length)); st.Ansi = !sl.IsNational; return st;
             case IntegerLiteral: return SqlType.Int;
             case NumericLiteral nl:
