@@ -138,6 +138,9 @@ namespace DevExpress.XtraScheduler
         public string Caption { get; internal set; }
         public object ParentId { get; internal set; }
         public override string ToString() { return Caption; }
+        // Items reads the resources anew on each call: two reads of the same row are the same resource
+        public override bool Equals(object obj) { return obj is Resource r && Id != null && Convert.ToString(Id) == Convert.ToString(r.Id); }
+        public override int GetHashCode() { return Convert.ToString(Id)?.GetHashCode() ?? 0; }
     }
 
     public class PersistentObjectsEventArgs : EventArgs
