@@ -196,6 +196,31 @@ Partial Public Class ScreensTests
   End Sub
 
   <Fact>
+  Public Sub CartellaClinica_PrestazioniDellaRicetta_TotaliConIDecimali()
+    srv.Esegui("Delete From RicetteErogate;Delete From RicetteErogateDett")
+    SeminaRicetta("1500A0000000003")
+    srv.Esegui("Update RicetteErogateDett Set prezzo=22.5, qtaErogata=1 Where codProdPrestErog='89.7';Update RicetteErogateDett Set prezzo=45, qtaErogata=1 Where codProdPrestErog='90.62'")
+    Dim totali As New List(Of Object)
+    Dim piede As String = ""
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmCartellaCli)(inizio, "Cartella Clinica")
+        frm.btnNuovo.PerformClick()
+        frm.txtPaziente.PerformButtonClick(frm.txtPaziente.Properties.Buttons(0))
+        frm.tabPanel.SelectedPage = frm.TabPage4
+        frm.btnCaricaRicette.PerformClick()
+        For i As Integer = 0 To frm.gridPrestazioni.RowCount - 1
+          totali.Add(frm.gridPrestazioni.GetRowCellValue(i, "TotaleRigo"))
+        Next
+        piede = String.Join("|", frm.grdPrestazioni.Parent.Controls.OfType(Of Label).Select(Function(l) l.Text))
+        frm.Close()
+      End Sub)
+    srv.Esegui("Delete From RicetteErogate;Delete From RicetteErogateDett")
+    Assert.Equal(New Object() {45D, 22.5D}, totali.ToArray)
+    Assert.Contains("Totale: 67,50", piede)
+  End Sub
+
+  <Fact>
   Public Sub Giornata_AppuntamentiDelGiornoAvanzaStanzaEApreLaCartella()
     srv.Esegui("Delete From Appuntamenti;Delete From EC_Configurazione;Delete From EC_Numerazione")
     srv.Esegui("Insert Into EC_Configurazione(Stanza1,Stanza1Frase1,TipoNumerazione) Values(1,'Ambulatorio A',0)")
