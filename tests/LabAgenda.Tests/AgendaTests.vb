@@ -128,6 +128,38 @@ Public Class AgendaTests
     End Try
   End Sub
 
+  ' la finestra di modifica dello scheduler: cambiato solo l'oggetto, l'appuntamento resta del suo medico
+  <Fact>
+  Public Sub ModificaDallaFinestra_TieneIlMedicoDopoIlRiavvio()
+    Dim risorsa As String = Nothing
+    Dim frm As frmAgenda = ApriAgenda()
+    Try
+      Dim elenco As DataGridView = Controlli(frm.schedulerControl).OfType(Of DataGridView).Single
+      elenco.CurrentCell = elenco.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(2).Value) = "ESPOSITO CIRO").Cells(0)
+      QuandoAperto(Function(f) f.Text = "Appuntamento",
+                   Sub(f)
+                     risorsa = Controlli(f).OfType(Of ComboBox).First.Text
+                     Controlli(f).OfType(Of TextBox).First.Text = "ESPOSITO CIRO CONTROLLO"
+                     CType(f.AcceptButton, Button).PerformClick()
+                   End Sub)
+      Controlli(frm.schedulerControl).OfType(Of Button).Single(Function(b) b.Text = "Modifica").PerformClick()
+    Finally
+      frm.Close()
+    End Try
+    Assert.Equal("BIANCHI ANNA", risorsa)
+    frm = ApriAgenda()
+    Try
+      Dim letto As Appointment = frm.schedulerStorage.Appointments.Items.Single(Function(a) a.Subject = "ESPOSITO CIRO CONTROLLO")
+      Assert.Equal(db.IdMedico("BIANCHI ANNA"), CInt(letto.ResourceId))
+    Finally
+      frm.Close()
+    End Try
+  End Sub
+
+  Private Shared Function Controlli(ByVal c As Control) As IEnumerable(Of Control)
+    Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controlli(x)))
+  End Function
+
   <Fact>
   Public Sub AggiungiPaziente_ControllaCampiECodiceDoppio()
     Dim messaggi As New List(Of String)

@@ -143,7 +143,7 @@ Public Module Dialoghi
                  End Sub)
   End Sub
 
-  Private Sub QuandoAperto(ByVal trova As Func(Of Form, Boolean), ByVal azione As Action(Of Form))
+  Public Sub QuandoAperto(ByVal trova As Func(Of Form, Boolean), ByVal azione As Action(Of Form))
     Dim timer As New Timer With {.Interval = 100}
     AddHandler timer.Tick, Sub()
                              Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Visible AndAlso trova(x))
