@@ -197,7 +197,7 @@ Partial Public Class ScreensTests
 
   <Fact>
   Public Sub CartellaClinica_PrestazioniDellaRicetta_TotaliConIDecimali()
-    srv.Esegui("Delete From RicetteErogate;Delete From RicetteErogateDett")
+    srv.Esegui("Delete From CartellaClinica_Anagrafica;Delete From CartellaClinica_Prestazioni;Delete From RicetteErogate;Delete From RicetteErogateDett")
     SeminaRicetta("1500A0000000003")
     srv.Esegui("Update RicetteErogateDett Set prezzo=22.5, qtaErogata=1 Where codProdPrestErog='89.7';Update RicetteErogateDett Set prezzo=45, qtaErogata=1 Where codProdPrestErog='90.62'")
     Dim totali As New List(Of Object)
