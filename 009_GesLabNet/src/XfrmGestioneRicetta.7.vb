@@ -38,6 +38,10 @@ Partial Public Class XfrmGestioneRicetta
 
     ''' <summary>Imposta statoPresc (e, per l'erogazione, le date e la quantità) sulle righe del dettaglio di lavoro.</summary>
     Private Sub ImpostaErogazione(ByVal Where As String, ByVal Stato As Integer, ByVal DataErog As Date, Optional ByVal Qta As Integer = 0)
+        If Stato = 2 AndAlso DataErog = Date.MinValue Then
+            Messaggi.Avviso("Inserire la Data Fine Erogazione.", "Messaggio...")
+            Exit Sub
+        End If
         Dim cn As New SqlConnection(GetConnectionString)
         Dim cmd As New SqlCommand
         Dim sql As String = "Update [" & NomeTabellaTmp & "] Set statoPresc=@statoPresc"

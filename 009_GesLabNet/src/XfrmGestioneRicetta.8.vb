@@ -9,7 +9,8 @@ Partial Public Class XfrmGestioneRicetta
   ''' <summary>
   ''' Invio dell'erogato al DEM (invioErogato) con le righe erogate della tabella di lavoro (statoPresc 2). L'invio totale
   ''' chiude la ricetta (stato 8, prescrizione fruita), il parziale la lascia erogata in parte (stato 7); il codice di
-  ''' autenticazione ricevuto va in codAutenticazioneErogatore, che l'annullamento restituisce al DEM.
+  ''' autenticazione ricevuto va in codAutenticazioneErogatore, che l'annullamento restituisce al DEM; data e operatore
+  ''' dell'invio vanno in DataErogazione e IdOperatoreErogato (l'annullamento li toglie).
   ''' </summary>
   Private Sub InviaErogato(ByVal Totale As Boolean)
     If sRicetta.Nre Is Nothing OrElse sRicetta.Nre = "" Then Exit Sub
@@ -93,8 +94,9 @@ Partial Public Class XfrmGestioneRicetta
 
   Private Sub AggiornaStatoRicetta(ByVal Stato As Integer, ByVal CodAutenticazione As String)
     Dim parametri As SqlParameter() = {New SqlParameter("@Stato", Stato), New SqlParameter("@Cod", If(CodAutenticazione, "")),
-      New SqlParameter("@Fruita", IIf(Stato = 8, "1", "0")), New SqlParameter("@nre", sRicetta.Nre), New SqlParameter("@IdErogatore", Struttura.IdStruttura)}
-    SqlHelper.ExecCommand(GetConnectionString, "Update RicetteErogate Set statoProcesso=@Stato,codAutenticazioneErogatore=@Cod,prescrizioneFruita=@Fruita Where nre=@nre And IdErogatore=@IdErogatore",
+      New SqlParameter("@Fruita", IIf(Stato = 8, "1", "0")), New SqlParameter("@nre", sRicetta.Nre), New SqlParameter("@IdErogatore", Struttura.IdStruttura),
+      New SqlParameter("@DataErog", IIf(Stato = 5, DBNull.Value, Date.Now)), New SqlParameter("@Operatore", IIf(Stato = 5, 0, Utente.idUtente))}
+    SqlHelper.ExecCommand(GetConnectionString, "Update RicetteErogate Set statoProcesso=@Stato,codAutenticazioneErogatore=@Cod,prescrizioneFruita=@Fruita,DataErogazione=@DataErog,IdOperatoreErogato=@Operatore Where nre=@nre And IdErogatore=@IdErogatore",
                           CommandType.Text, parametri)
     CaricaRicetta()
   End Sub

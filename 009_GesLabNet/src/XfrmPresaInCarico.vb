@@ -446,9 +446,9 @@ Public Class XfrmPresaInCarico
                         strSql = strSql & "'" & TestoSql(sRicetta.TipoRicetta) & "',"
                         strSql = strSql & "'" & TestoSql(sRicetta.CodIstat) & "',"
                         strSql = strSql & "'" & TestoSql(sRicetta.CodiceDiagnosiPrincipale) & "',"
-                        ' InviatoFileC is written as 0 above, and DataPresaInCarico is left Null
-                        ' here.
-                        strSql = strSql & Utente.idUtente.ToString & ",NULL)"
+                        ' InviatoFileC is written as 0 above; the operator and the time of the take-in
+                        ' close the row.
+                        strSql = strSql & Utente.idUtente.ToString & ",CURRENT_TIMESTAMP)"
                         EseguiComandoSql(cn, strSql, tr)
                         ' The patient's tax code comes from the screen, not from the reply.
                         Paziente.CodFisc = txtCodFiscPaziente.Text
