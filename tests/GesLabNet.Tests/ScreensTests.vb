@@ -63,7 +63,7 @@ Partial Public Class ScreensTests
                         End If
                         risposti.Remove(g)
                       End Sub)
-      ElseIf f.Text = "Anteprima di stampa" AndAlso f.Visible AndAlso f.IsHandleCreated Then
+      ElseIf f.Text.StartsWith("Anteprima") AndAlso f.Visible AndAlso f.IsHandleCreated Then
         risposti.Add(f)
         anteprime.Add(f.Text)
         f.BeginInvoke(Sub() f.Close())
@@ -193,6 +193,27 @@ Partial Public Class ScreensTests
     Assert.Equal("89.7", prestazione("codPrestazione"))
     Assert.Equal(1, CInt(prestazione("TipoPrestazione")))
     Assert.False(IsDBNull(prestazione("dataErog")))
+  End Sub
+
+  <Fact>
+  Public Sub ElencoRicette_StampaPerPresaInCarico_ColLayoutDistribuito()
+    SeminaRicetta("1500A0000000003")
+    ' spedita ieri, perché la ricerca delle ricette degli altri test (prima la più recente) non la scelga
+    srv.Esegui("Update RicetteErogate Set DataPresaInCarico=@p0, IdOperatorePresaInCarico=1, dataSpedizione=@p1 Where Nre='1500A0000000003'", Date.Now, Date.Today.AddDays(-1))
+    ' il layout come la compilazione lo mette in Report\ accanto al programma
+    Dim layout As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(ScreensTests).Assembly.Location), "Report", "rptElencoRicette.repx")
+    IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, "Report"))
+    IO.File.Copy(layout, IO.Path.Combine(Application.StartupPath, "Report", "rptElencoRicette.repx"), True)
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmElencoRicette)(inizio, "Elenco Ricette")
+        frm.rdTipoStampa.SelectedIndex = 0
+        frm.dtPresaDA.DateTime = Date.Today
+        frm.dtPresaA.DateTime = Date.Today
+        frm.btnStampa.PerformClick()
+        frm.Close()
+      End Sub)
+    Assert.Contains(anteprime, Function(t) t.StartsWith("Anteprima - Elenco Ricette per il periodo di presa in carico"))
   End Sub
 
   <Fact>

@@ -245,8 +245,8 @@ Public Class ServicesTests
     Next
     Directory.CreateDirectory(FileProgramma("XMLSchema", ""))
     File.Copy(Path.Combine(Radice(), "009_GesLabNet", "src", "XMLSchema", "730_precompilata.xsd"), FileProgramma("XMLSchema", "730_precompilata.xsd"), True)
-    File.WriteAllText(FileProgramma("Report", "rptRicevutaInvio.repx"),
-      "<XtraReportsLayoutSerializer Name=""rptRicevutaInvio""><Parameters><Item1 Name=""NumProtocollo"" /><Item2 Name=""EsitoInvio"" /></Parameters></XtraReportsLayoutSerializer>")
+    ' la ricevuta si stampa col layout che la compilazione mette in Report\ accanto al programma
+    File.Copy(Path.Combine(Path.GetDirectoryName(GetType(ServicesTests).Assembly.Location), "Report", "rptRicevutaInvio.repx"), FileProgramma("Report", "rptRicevutaInvio.repx"), True)
     Dim protocollo As String = Nothing
     Esegui(
       Sub(inizio)
@@ -344,16 +344,19 @@ Public Class ServicesTests
         presa.txtCodFiscPaziente.Text = "RSSMRA80A01F839W"
         presa.cmdPresaIncarico.PerformClick()
       End Sub
-    Dim erogata As String = Nothing, statoErogata As Object = Nothing
+    Dim erogata As String = Nothing, statoErogata As Object = Nothing, registrata As DataRow = Nothing
     Esegui(
       Sub(inizio)
         Dim frm = Apri(Of XfrmGestioneRicetta)(inizio)
         frm.btnNuovaRicetta.PerformClick()
+        frm.txtDataSpedizione.EditValue = Nothing
+        frm.mnuErogaTuttoOggi.PerformClick()
         frm.txtDataSpedizione.DateTime = Date.Today
         frm.mnuErogaTuttoOggi.PerformClick()
         frm.btnInviaTotaleErogato.PerformClick()
         erogata = servizi.Ricetta("1500A0000000401")
         statoErogata = srv.Leggi("Select statoProcesso From RicetteErogate Where Nre='1500A0000000401'").Rows(0)(0)
+        registrata = srv.Leggi("Select DataPresaInCarico, IdOperatorePresaInCarico, DataErogazione, IdOperatoreErogato From RicetteErogate Where Nre='1500A0000000401'").Rows(0)
         Assert.False(frm.btnInviaTotaleErogato.Enabled)
         frm.btnAnnullaErogato.PerformClick()
         frm.Close()
@@ -361,6 +364,11 @@ Public Class ServicesTests
     Assert.Contains("""statoProcesso"": ""8""", erogata)
     Assert.Contains("""quantitaErogata"": ""1""", erogata)
     Assert.Equal(8, CInt(statoErogata))
+    Assert.Contains("Inserire la Data Fine Erogazione.", Messaggi)
+    Assert.Equal(Date.Today, CDate(registrata("DataPresaInCarico")).Date)
+    Assert.Equal(Date.Today, CDate(registrata("DataErogazione")).Date)
+    Assert.Equal(Utente.idUtente, CLng(registrata("IdOperatorePresaInCarico")))
+    Assert.Equal(Utente.idUtente, CLng(registrata("IdOperatoreErogato")))
     Assert.Contains("""statoProcesso"": ""5""", servizi.Ricetta("1500A0000000401"))
     Assert.Equal(5, CInt(srv.Leggi("Select statoProcesso From RicetteErogate Where Nre='1500A0000000401'").Rows(0)(0)))
   End Sub
