@@ -217,6 +217,24 @@ Partial Public Class ScreensTests
   End Sub
 
   <Fact>
+  Public Sub Backup_NellaCartellaCheLaCompilazioneMetteAccantoAlProgramma()
+    Dim cartella As String = IO.Path.GetDirectoryName(GetType(ScreensTests).Assembly.Location)
+    Do Until IO.File.Exists(IO.Path.Combine(cartella, "GesLab.sln"))
+      cartella = IO.Path.GetDirectoryName(cartella)
+    Loop
+    cartella = IO.Path.Combine(cartella, "009_GesLabNet", "src", "bin", "Release", "net48", "Backup")
+    Esegui(
+      Sub(inizio)
+        PercorsoBackup = cartella & "\"
+        Dim frm = Apri(Of frmBackup)(inizio, "Backup/Ripristino Database")
+        frm.btnOk.PerformClick()
+        frm.Close()
+      End Sub)
+    Dim copia As String = IO.Directory.GetFiles(cartella, "dbGesLab_*.DAT").Single()
+    IO.File.Delete(copia)
+  End Sub
+
+  <Fact>
   Public Sub Giornata_AppuntamentiDelGiornoAvanzaStanzaEApreLaCartella()
     srv.Esegui("Delete From Appuntamenti;Delete From EC_Configurazione;Delete From EC_Numerazione")
     srv.Esegui("Insert Into EC_Configurazione(Stanza1,Stanza1Frase1,TipoNumerazione) Values(1,'Ambulatorio A',0)")
