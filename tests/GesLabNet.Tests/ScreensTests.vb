@@ -63,7 +63,7 @@ Partial Public Class ScreensTests
                         End If
                         risposti.Remove(g)
                       End Sub)
-      ElseIf f.Text = "Anteprima di stampa" AndAlso f.Visible AndAlso f.IsHandleCreated Then
+      ElseIf f.Text.StartsWith("Anteprima") AndAlso f.Visible AndAlso f.IsHandleCreated Then
         risposti.Add(f)
         anteprime.Add(f.Text)
         f.BeginInvoke(Sub() f.Close())
@@ -218,6 +218,45 @@ Partial Public Class ScreensTests
     srv.Esegui("Delete From RicetteErogate;Delete From RicetteErogateDett")
     Assert.Equal(New Object() {45D, 22.5D}, totali.ToArray)
     Assert.Contains("Totale: 67,50", piede)
+  End Sub
+
+  <Fact>
+  Public Sub ElencoRicette_StampaPerPresaInCarico_ColLayoutDistribuito()
+    SeminaRicetta("1500A0000000003")
+    ' spedita ieri, perché la ricerca delle ricette degli altri test (prima la più recente) non la scelga
+    srv.Esegui("Update RicetteErogate Set DataPresaInCarico=@p0, IdOperatorePresaInCarico=1, dataSpedizione=@p1 Where Nre='1500A0000000003'", Date.Now, Date.Today.AddDays(-1))
+    ' il layout come la compilazione lo mette in Report\ accanto al programma
+    Dim layout As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(ScreensTests).Assembly.Location), "Report", "rptElencoRicette.repx")
+    IO.Directory.CreateDirectory(IO.Path.Combine(Application.StartupPath, "Report"))
+    IO.File.Copy(layout, IO.Path.Combine(Application.StartupPath, "Report", "rptElencoRicette.repx"), True)
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmElencoRicette)(inizio, "Elenco Ricette")
+        frm.rdTipoStampa.SelectedIndex = 0
+        frm.dtPresaDA.DateTime = Date.Today
+        frm.dtPresaA.DateTime = Date.Today
+        frm.btnStampa.PerformClick()
+        frm.Close()
+      End Sub)
+    Assert.Contains(anteprime, Function(t) t.StartsWith("Anteprima - Elenco Ricette per il periodo di presa in carico"))
+  End Sub
+
+  <Fact>
+  Public Sub Backup_NellaCartellaCheLaCompilazioneMetteAccantoAlProgramma()
+    Dim cartella As String = IO.Path.GetDirectoryName(GetType(ScreensTests).Assembly.Location)
+    Do Until IO.File.Exists(IO.Path.Combine(cartella, "GesLab.sln"))
+      cartella = IO.Path.GetDirectoryName(cartella)
+    Loop
+    cartella = IO.Path.Combine(cartella, "009_GesLabNet", "src", "bin", "Release", "net48", "Backup")
+    Esegui(
+      Sub(inizio)
+        PercorsoBackup = cartella & "\"
+        Dim frm = Apri(Of frmBackup)(inizio, "Backup/Ripristino Database")
+        frm.btnOk.PerformClick()
+        frm.Close()
+      End Sub)
+    Dim copia As String = IO.Directory.GetFiles(cartella, "dbGesLab_*.DAT").Single()
+    IO.File.Delete(copia)
   End Sub
 
   <Fact>
