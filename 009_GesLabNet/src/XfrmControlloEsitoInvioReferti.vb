@@ -224,7 +224,7 @@ Public Class XfrmControlloEsitoInvioReferti
         store.Open(System.Security.Cryptography.X509Certificates.OpenFlags.OpenExistingOnly)
 
         Dim collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection = _
-             System.Security.Cryptography.X509Certificates.X509Certificate2UI.SelectFromCollection(store.Certificates, Nothing, Nothing, System.Security.Cryptography.X509Certificates.X509SelectionFlag.SingleSelection)
+             X509Certificate2UI.SelectFromCollection(store.Certificates, Nothing, Nothing, System.Security.Cryptography.X509Certificates.X509SelectionFlag.SingleSelection)
 
         Dim enumerator As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator = collection.GetEnumerator()
         While enumerator.MoveNext()

@@ -194,6 +194,7 @@ Partial Public Class XfrmReferto
             Do While dbrd.Read
                 With Paziente
                     .IdPaziente = dbrd.Item("IdPaziente")
+                    _IdPaziente = .IdPaziente
                     ' A null column leaves the matching Paziente field as it was, not blank.
                     If Not IsDBNull(dbrd.Item("Nominativo")) Then .Nominativo = dbrd.Item("Nominativo").ToString
                     If Not IsDBNull(dbrd.Item("CFPaziente")) Then .CodFisc = dbrd.Item("CFPaziente").ToString
@@ -255,6 +256,7 @@ Partial Public Class XfrmReferto
                 ' values.
                 With Paziente
                     .IdPaziente = 0
+                    _IdPaziente = 0
                     .Nominativo = ""
                     .CodFisc = ""
                     txtPaziente.Text = ""

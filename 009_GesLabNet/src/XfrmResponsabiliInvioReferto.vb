@@ -178,6 +178,10 @@ Public Class XfrmResponsabiliInvioReferto
             Cmd.Connection = Conn
             Cmd.CommandText = strsql
             Cmd.ExecuteNonQuery()
+            If CLng(Val(lblId.Text)) = 0 Then
+                Cmd.CommandText = "SELECT @@IDENTITY"
+                lblId.Text = Cmd.ExecuteScalar.ToString
+            End If
             Conn.Close()
             Media.Base.Framework.Messaggi.Info("Dati Responsabile salvati con successo", "Messaggio...")
 

@@ -838,6 +838,7 @@ Partial Class frmInizio
         Me.ribFSE.ItemLinks.Add(Me.btnInviaReferto)
         Me.ribFSE.ItemLinks.Add(Me.btnControlloEsitoInvio)
         Me.ribFSE.ItemLinks.Add(Me.btnManutenzioneReferti)
+        Me.ribFSE.ItemLinks.Add(Me.btnImportaReferto)
         Me.ribFSE.Name = "ribFSE"
         Me.ribFSE.Text = "Fascicolo Sanitario (FSE)"
         '
