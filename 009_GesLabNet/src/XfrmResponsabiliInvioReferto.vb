@@ -143,8 +143,9 @@ Public Class XfrmResponsabiliInvioReferto
                 If CertificatoMedico IsNot Nothing Then
                     strsql = strsql & "@Certificato,"
                     strsql = strsql & "@ChiavePrivata)"
-                    ' The PFX export is stored as Base64 text.
-                    Cmd.Parameters.AddWithValue("@Certificato", Convert.ToBase64String(CertificatoMedico.Export(X509ContentType.Pfx)))
+                    ' The PFX export is stored as Base64 text, with an empty password: Mono cannot read back a PFX
+                    ' exported without one.
+                    Cmd.Parameters.AddWithValue("@Certificato", Convert.ToBase64String(CertificatoMedico.Export(X509ContentType.Pfx, "")))
                     Cmd.Parameters.AddWithValue("@ChiavePrivata", CertificatoMedico.PrivateKey.ToXmlString(False))
                 Else
                     strsql = strsql & "'','')"
@@ -158,7 +159,7 @@ Public Class XfrmResponsabiliInvioReferto
                 If Not IsNothing(CertificatoMedico) Then
                     strsql = strsql & " [Certificato]=@Certificato,"
                     strsql = strsql & " [ChiavePrivata]=@ChiavePrivata"
-                    Cmd.Parameters.AddWithValue("@Certificato", Convert.ToBase64String(CertificatoMedico.Export(X509ContentType.Pfx)))
+                    Cmd.Parameters.AddWithValue("@Certificato", Convert.ToBase64String(CertificatoMedico.Export(X509ContentType.Pfx, "")))
                     Cmd.Parameters.AddWithValue("@ChiavePrivata", CertificatoMedico.PrivateKey.ToXmlString(False))
                 Else
                     strsql = strsql & " [Certificato]='',[ChiavePrivata]=''"
