@@ -31,6 +31,17 @@ Public Class ServerServizi
     OpenSsl($"req -x509 -newkey rsa:2048 -nodes -days 2 -subj /CN=VRDLCU70A01F839G -keyout ""{Path.Combine(Dati, "k.pem")}"" -out ""{Path.Combine(Dati, "c.pem")}""")
     OpenSsl($"pkcs12 -export -in ""{Path.Combine(Dati, "c.pem")}"" -inkey ""{Path.Combine(Dati, "k.pem")}"" -out ""{Path.Combine(Dati, "c.pfx")}"" -passout pass: -certpbe PBE-SHA1-3DES -keypbe PBE-SHA1-3DES -macalg sha1")
     CertificatoPfx = Convert.ToBase64String(File.ReadAllBytes(Path.Combine(Dati, "c.pfx")))
+    ' l'archivio dei certificati dell'utente (CurrentUser\My di Mono, sotto XDG_CONFIG_HOME) è del test: il certificato del
+    ' responsabile d'invio con la sua chiave, messo con certmgr come dice il README (cartella MY, il nome che il programma apre)
+    Dim profilo As String = Path.Combine(Dati, "config")
+    Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", profilo)
+    Dim certmgr As New ProcessStartInfo("certmgr", $"-add -c -p """" My ""{Path.Combine(Dati, "c.pfx")}""") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+    certmgr.EnvironmentVariables("XDG_CONFIG_HOME") = profilo
+    Using p As Process = Process.Start(certmgr)
+      p.StandardOutput.ReadToEnd()
+      p.WaitForExit()
+    End Using
+    Directory.Move(Path.Combine(profilo, ".mono", "certs", "My"), Path.Combine(profilo, ".mono", "certs", "MY"))
     Dim dll As String = Path.Combine(radice, "stubs", "Services", "bin", "Release", "net10.0", "ServicesStub.dll")
     server = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --port {Porta} --data ""{Dati}"" --smtp {PortaSmtp}") With {.UseShellExecute = False})
     Dim inizio As Date = Now
@@ -164,6 +175,13 @@ Public Class ServicesTests
       Application.DoEvents()
       Thread.Sleep(20)
     Loop
+  End Sub
+
+  ''' <summary>Nell'elenco dei certificati dell'utente si sceglie il primo, quello del responsabile d'invio.</summary>
+  Private Shared Sub ScegliCertificato(f As Form)
+    Dim scelta As GesLab.Net.X509Certificate2UI = CType(f, GesLab.Net.X509Certificate2UI)
+    scelta.lstCertificati.Items(0).Selected = True
+    scelta.btnOk.PerformClick()
   End Sub
 
   Private Shared Function Apri(Of T As {Form, New})(inizio As frmInizio) As T
@@ -419,7 +437,8 @@ Public Class ServicesTests
     IO.File.WriteAllBytes(file, PdfSemplice("Esame nella norma"))
     Esegui(
       Sub(inizio)
-        Dim importa = Apri(Of XfrmImportaReferto)(inizio)
+        Avvio.PremiPulsante(inizio, "Importa Referto")
+        Dim importa = Application.OpenForms.OfType(Of XfrmImportaReferto)().Single()
         For Each campo In {importa.txtMedico, importa.txtPaziente, importa.txtModalita, importa.txtClassificazione, importa.txtTipologiaAttivita, importa.txtConfidenzialita}
           campo.PerformButtonClick(campo.Properties.Buttons(0))
         Next
@@ -499,6 +518,117 @@ Public Class ServicesTests
     Assert.Contains("""statoProcesso"": ""7""", parziale)
     Assert.Equal(1, parziale.Split({"""quantitaErogata"": ""1"""}, StringSplitOptions.None).Length - 1)
     Assert.Equal(7, CInt(srv.Leggi("Select statoProcesso From RicetteErogate Where Nre='1500A0000000602'").Rows(0)(0)))
+  End Sub
+
+  <Fact>
+  Public Sub ResponsabileInvio_CertificatoSceltoDallArchivioDellUtente_SalvatoEPoiModificatoNellaStessaRiga()
+    srv.Esegui("Delete From ResponsabiliInvioReferto")
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmResponsabiliInvioReferto)(inizio)
+        frm.btnNuovo.PerformClick()
+        frm.txtNominativo.Text = "Dott. Verdi"
+        frm.txtCodFisc.Text = "VRDLCU70A01F839G"
+        frm.txtRuolo.PerformButtonClick(frm.txtRuolo.Properties.Buttons(0))
+        dialoghi(GetType(GesLab.Net.X509Certificate2UI)) = AddressOf ScegliCertificato
+        frm.txtCertificato.PerformButtonClick(frm.txtCertificato.Properties.Buttons(0))
+        frm.btnSalva.PerformClick()
+        frm.btnModifica.PerformClick()
+        frm.txtPinCode.Text = "1234"
+        frm.btnSalva.PerformClick()
+        frm.Close()
+      End Sub)
+    Dim righe As DataTable = srv.Leggi("Select PinCode, Certificato From ResponsabiliInvioReferto")
+    Assert.Equal(1, righe.Rows.Count)
+    Assert.Equal("1234", righe.Rows(0)("PinCode"))
+    Dim certificato As New System.Security.Cryptography.X509Certificates.X509Certificate2(Convert.FromBase64String(CStr(righe.Rows(0)("Certificato"))))
+    Assert.Equal("CN=VRDLCU70A01F839G", certificato.Subject)
+    Assert.True(certificato.HasPrivateKey)
+  End Sub
+
+  <Fact>
+  Public Sub FirmaMassiva_RefertoScartatoPerFirma_FirmatoColCertificatoDellUtenteETornaDaInviare()
+    srv.Esegui("Delete From Referti;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
+    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
+    srv.Esegui("Update MediciStruttura Set CodiceFiscale='VRDLCU70A01F839G'")
+    srv.Esegui("Insert Into Referti(IdStruttura,IdMedicoRefertante,DataReferto,Oscuramento,CFPaziente,FileRefertoPdf,Inviato,EsitoInvio,EsitoControllo,Cancellato) " &
+               "Values(1,(Select min(idMedico) From MediciStruttura),@p0,0,'RSSMRA80A01F839W',@p1,1,2,'Firma non presente',0)", Date.Today, PdfSemplice("Esame nella norma"))
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmFirmaMassiva)(inizio)
+        frm.txtMedicoRefertante.PerformButtonClick(frm.txtMedicoRefertante.Properties.Buttons(0))
+        frm.rdFiltro.SelectedIndex = 1
+        frm.btnFiltra.PerformClick()
+        frm.grdVista.FocusedRowHandle = 0
+        dialoghi(GetType(GesLab.Net.X509Certificate2UI)) = AddressOf ScegliCertificato
+        frm.btnFirma.PerformClick()
+        frm.Close()
+      End Sub)
+    Dim referto As DataRow = srv.Leggi("Select Inviato, FileRefertoPdf From Referti").Rows(0)
+    Assert.False(CBool(referto("Inviato")))
+    Dim pdf As String = Text.Encoding.ASCII.GetString(CType(referto("FileRefertoPdf"), Byte()))
+    Assert.Contains("Esame nella norma", pdf)
+    Assert.Contains("/ByteRange", pdf)
+  End Sub
+
+  <Fact>
+  Public Sub Referto_CaricatoSulFascicolo_CancellatoDallaPiattaformaColCertificatoDellUtente()
+    srv.Esegui("Delete From Referti;Delete From ResponsabiliInvioReferto;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
+    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
+    srv.Esegui("Update MediciStruttura Set CodiceFiscale='VRDLCU70A01F839G', IdRuolo=(Select IdRuolo From FSE_Ruoli Where Valore='AAS')")
+    srv.Esegui("Insert Into ResponsabiliInvioReferto(IdStruttura,Nominativo,CodiceFiscale,PinCode,IdRuolo,Obsoleto,Certificato) Values(1,'Dott. Verdi','VRDLCU70A01F839G','1234',(Select IdRuolo From FSE_Ruoli Where Valore='AAS'),0,@p0)", servizi.CertificatoPfx)
+    Dim firmato As Byte() = Text.Encoding.ASCII.GetBytes("%PDF-1.4" & vbLf & "<</Type /Sig /Filter /Adobe.PPKLite /SubFilter /adbe.pkcs7.detached /ByteRange [0 10 20 30] /Contents <00>>>" & vbLf & "%%EOF")
+    srv.Esegui("Insert Into Referti(IdStruttura,IdMedicoRefertante,DataReferto,Oscuramento,CFPaziente,FileRefertoPdf,Inviato,Cancellato,TipologiaStrutturaProdDoc,ClassificazionePratica,TipologiaAttivitaStruttura,LivelloConfidenzialita) " &
+               "Values(1,(Select min(idMedico) From MediciStruttura),@p0,0,'RSSMRA80A01F839W',@p1,0,0,'Ospedale','AD_PSC001','CON','N')", Date.Today, firmato)
+    Esegui(
+      Sub(inizio)
+        Dim invio = Apri(Of XfrmInvioReferto)(inizio)
+        invio.txtResponsabileInvio.PerformButtonClick(invio.txtResponsabileInvio.Properties.Buttons(0))
+        invio.btnFiltra.PerformClick()
+        invio.grdVista.FocusedRowHandle = 0
+        invio.btnInvia.PerformClick()
+        Dim controllo = Apri(Of XfrmControlloEsitoInvioReferti)(inizio)
+        controllo.txtResponsabileInvio.PerformButtonClick(controllo.txtResponsabileInvio.Properties.Buttons(0))
+        controllo.btnEsegui.PerformClick()
+        controllo.Close()
+        invio.Close()
+        Dim visualizza As New XfrmVisualizzaReferto(CInt(srv.Leggi("Select IdReferto From Referti").Rows(0)(0)))
+        visualizza.Show()
+        Attendi(Function() visualizza.Visible)
+        dialoghi(GetType(GesLab.Net.X509Certificate2UI)) = AddressOf ScegliCertificato
+        visualizza.btnElimina.PerformClick()
+        If Not visualizza.IsDisposed Then visualizza.Close()
+      End Sub)
+    Dim referto As DataRow = srv.Leggi("Select Cancellato, TMP_RiferimentoDocumento From Referti").Rows(0)
+    Assert.True(CBool(referto("Cancellato")))
+    Assert.Contains("Stato=""CANCELLATO""", File.ReadAllText(Path.Combine(servizi.Dati, "fse", CStr(referto("TMP_RiferimentoDocumento")), "metadati.xml")))
+  End Sub
+
+  <Fact>
+  Public Sub Referto_PazienteSceltoNellaMaschera_SalvatoEFirmatoColCertificatoDelMedico()
+    srv.Esegui("Delete From Referti;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
+    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
+    Dim certificato As New System.Security.Cryptography.X509Certificates.X509Certificate2(Convert.FromBase64String(servizi.CertificatoPfx), "", System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.Exportable)
+    srv.Esegui("Update MediciStruttura Set CodiceFiscale='VRDLCU70A01F839G', Certificato=@p0, ChiavePrivata=@p1",
+               Convert.ToBase64String(certificato.RawData), CType(certificato.PrivateKey, System.Security.Cryptography.RSA).ToXmlString(True))
+    dialoghi(GetType(XfrmEditReferto)) = Sub(f) CType(f, XfrmEditReferto).btnConferma.PerformClick()
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmReferto)(inizio)
+        For Each campo In {frm.txtMedico, frm.txtPaziente, frm.txtModalita, frm.txtClassificazione, frm.txtTipologiaAttivita, frm.txtConfidenzialita}
+          campo.PerformButtonClick(campo.Properties.Buttons(0))
+        Next
+        frm.txtReferto.Text = "Emocromo nella norma"
+        frm.chkFirma.Checked = True
+        frm.btnEsegui.PerformClick()
+        If Not frm.IsDisposed Then frm.Close()
+      End Sub)
+    Dim referto As DataRow = srv.Leggi("Select * From Referti").Rows(0)
+    Assert.Equal("RSSMRA80A01F839W", referto("CFPaziente"))
+    Assert.Equal("Emocromo nella norma", referto("Referto"))
+    Dim pdf As String = Text.Encoding.ASCII.GetString(CType(referto("FileRefertoPdf"), Byte()))
+    Assert.Contains("RSSMRA80A01F839W", pdf)
+    Assert.Contains("/ByteRange", pdf)
   End Sub
 
   Private Shared Function Radice() As String
