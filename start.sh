@@ -2,6 +2,7 @@
 # Starts one program with the stand-ins it needs (see README "Start the programs"):
 #   ./start.sh geslab            main program 009 with the SQL Server and services stand-ins
 #   ./start.sh agenda            agenda 014 with the SQL Server stand-in
+#   ./start.sh mail <operator> <user> <database>   the mail sender of 009 (frmEmail) with the SMTP stand-in on port 25
 #   ./start.sh b2b /Method //in.json //out.json [/User /Password]   command-line tool 001 with the services stand-in
 # Builds what the program needs, starts the stand-ins on the data folder (kept between runs), runs the program
 # (under xvfb-run when no DISPLAY is set) and stops the stand-ins it started when the program ends.
@@ -60,6 +61,13 @@ case "$PROGRAM" in
     sql
     run "$BIN/LabAgenda.exe" "$@"
     ;;
+  mail)
+    DATA=${DATA:-/tmp/geslab-data}; mkdir -p "$DATA/servizi" "$DATA/Temp"
+    build 009_GesLabNet/src/GesLabNet.vbproj stubs/Services/ServicesStub.csproj
+    start posta 25 dotnet stubs/Services/bin/Release/net10.0/ServicesStub.dll --port "$SERVICES_PORT" --data "$DATA/servizi" --smtp 25
+    cd "$DATA"   # frmEmail reads the caller's Temp\<operator>_FileEmail.txt from the current folder
+    run "$ROOT/009_GesLabNet/src/bin/Release/net48/GesLab.Net.exe" "$@"
+    ;;
   b2b)
     DATA=${DATA:-/tmp/b2b-data}; mkdir -p "$DATA/hub/inbox" "$DATA/tmp"
     export TMPDIR=$DATA/tmp   # the tool caches the hub login there: it belongs to this stand-in's data
@@ -84,5 +92,5 @@ case "$PROGRAM" in
     run "$BIN/RALNELIA.B2B.Library.Servizi.Pres_B2BInterop.exe" "$@"
     ;;
   *)
-    echo "usage: $0 geslab|agenda|b2b [program arguments]" >&2; exit 2 ;;
+    echo "usage: $0 geslab|agenda|mail|b2b [program arguments]" >&2; exit 2 ;;
 esac
