@@ -170,6 +170,7 @@ Public Class XfrmControlloEsitoInvioReferti
         Dim CtrClient As fseEsitoCaricamentoDocumento.esitoCaricamentoDocumentoPTClient = New fseEsitoCaricamentoDocumento.esitoCaricamentoDocumentoPTClient(HttpsBinding, fseEndPoint)
         CtrClient.ClientCredentials.ClientCertificate.Certificate = m_CNS_Cert
         CtrClient.Endpoint.Contract.ProtectionLevel = System.Net.Security.ProtectionLevel.Sign
+        CtrClient.Endpoint.Behaviors.Add(New ClasseBasicAut.SenzaContestoBehavior)
 
         'Elaboro Richiesta
         Dim Ricevuta As fseEsitoCaricamentoDocumento.EsitoCaricamentoDocumentoRicevuta

@@ -352,6 +352,7 @@ Public Class XfrmInvioReferto
         ' the call fails and the catch returns False.
         clientComunicazioneMetadati.ClientCredentials.ClientCertificate.Certificate = m_CNS_Cert
         clientComunicazioneMetadati.Endpoint.Contract.ProtectionLevel = System.Net.Security.ProtectionLevel.Sign
+        clientComunicazioneMetadati.Endpoint.Behaviors.Add(New ClasseBasicAut.SenzaContestoBehavior)
 
 
         '4) invocation

@@ -212,6 +212,7 @@ Public Class XfrmVisualizzaReferto
         ' private key, which GetCertificate checks.
         sampleClient.ClientCredentials.ClientCertificate.Certificate = m_CNS_Cert
         sampleClient.Endpoint.Contract.ProtectionLevel = ProtectionLevel.Sign
+        sampleClient.Endpoint.Behaviors.Add(New ClasseBasicAut.SenzaContestoBehavior)
         Try
             Response = sampleClient.cancellazioneMetadati(Request)
         Catch exDispatch As Exception

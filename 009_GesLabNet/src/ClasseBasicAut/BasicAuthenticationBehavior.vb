@@ -19,6 +19,7 @@ Namespace ClasseBasicAut
 
         Public Sub ApplyClientBehavior(endpoint As ServiceEndpoint, clientRuntime As ClientRuntime) Implements IEndpointBehavior.ApplyClientBehavior
             clientRuntime.MessageInspectors.Add(Me)
+            clientRuntime.MessageInspectors.Add(New SenzaContestoBehavior)
         End Sub
 
         Public Function BeforeSendRequest(ByRef request As Message, channel As IClientChannel) As Object Implements IClientMessageInspector.BeforeSendRequest
