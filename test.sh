@@ -10,10 +10,14 @@ mkdir -p TestResults
 rm -rf TestResults/runner && cp -r ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net452 TestResults/runner
 runner=TestResults/runner/xunit.console.exe
 passed=0; failed=0; rc=0
+# each run starts its Xvfb on a display number of its own (-n, -a skips those in use): a server that is still closing
+# removes its socket when it ends, which would cut off a new server on the same number
+display=100
+xvfb() { display=$((display + 1)); timeout 1500 xvfb-run -a -n "$display" -s "-screen 0 1600x1000x24" "$@"; }
 run() {  # run <dll> <xml> [filters...]; a class whose run fails is run once more (the GUI tests depend on timing)
-  if ! timeout 1500 xvfb-run -a -s "-screen 0 1600x1000x24" mono "$runner" "$1" -noshadow -xml "$2" "${@:3}"; then
+  if ! xvfb mono "$runner" "$1" -noshadow -xml "$2" "${@:3}"; then
     echo "-- failed, running once more: ${*:3}"
-    timeout 1500 xvfb-run -a -s "-screen 0 1600x1000x24" mono "$runner" "$1" -noshadow -xml "$2" "${@:3}" || rc=1
+    xvfb mono "$runner" "$1" -noshadow -xml "$2" "${@:3}" || rc=1
   fi
   if [ -f "$2" ]; then
     p=$(grep -o '<assembly [^>]*' "$2" | grep -o ' passed="[0-9]*"' | grep -o '[0-9]*' | paste -sd+ | bc)
