@@ -268,13 +268,7 @@ Partial Public Class frmInizio
             Me.Close()
             Exit Sub
         End If
-        If Utente.IdAzienda = 0 Then
-            frmSelezionaStruttura.SceltaMenu = 1
-            frmSelezionaStruttura.ShowDialog(Me)
-        Else
-            Leggi_Struttura(Utente.IdAzienda)
-        End If
-        stsAzienda.Text = Struttura.NomeStruttura
+        CaricaStruttura()
         stsUtente.Text = Utente.User
     End Sub
 
