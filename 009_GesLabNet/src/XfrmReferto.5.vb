@@ -251,6 +251,7 @@ Partial Public Class XfrmReferto
                     txtMedico.Text = Result("Nominativo").ToString
                 End If
 
+                CertificatoMedico = Nothing
                 If IsDBNull(Result("Certificato")) = False Then
                     If Result("Certificato").ToString <> "" Then
                         ' The certificate column holds base64 DER data. The matching RSA private

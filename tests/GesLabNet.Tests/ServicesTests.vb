@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
+Imports System.Security.Cryptography.X509Certificates
 Imports System.Threading
 Imports GesLab.Net
 
@@ -657,6 +658,31 @@ Public Class ServicesTests
     Dim pdf As String = Text.Encoding.ASCII.GetString(CType(referto("FileRefertoPdf"), Byte()))
     Assert.Contains("RSSMRA80A01F839W", pdf)
     Assert.Contains("/ByteRange", pdf)
+  End Sub
+
+  <Fact>
+  Public Sub Referto_MedicoSenzaCertificatoDopoUnoCheLoHa_FirmatoColCertificatoSceltoDallUtente()
+    srv.Esegui("Delete From Referti;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
+    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
+    Dim certificato As New X509Certificate2(Convert.FromBase64String(servizi.CertificatoPfx), "", X509KeyStorageFlags.Exportable)
+    srv.Esegui("Update MediciStruttura Set Certificato=@p0, ChiavePrivata=@p1", Convert.ToBase64String(certificato.RawData), CType(certificato.PrivateKey, System.Security.Cryptography.RSA).ToXmlString(True))
+    dialoghi(GetType(XfrmEditReferto)) = Sub(f) CType(f, XfrmEditReferto).btnConferma.PerformClick()
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmReferto)(inizio)
+        frm.txtMedico.PerformButtonClick(frm.txtMedico.Properties.Buttons(0))
+        srv.Esegui("Update MediciStruttura Set Certificato=NULL, ChiavePrivata=NULL")
+        For Each campo In {frm.txtMedico, frm.txtPaziente, frm.txtModalita, frm.txtClassificazione, frm.txtTipologiaAttivita, frm.txtConfidenzialita}
+          campo.PerformButtonClick(campo.Properties.Buttons(0))
+        Next
+        frm.txtReferto.Text = "Emocromo nella norma"
+        frm.chkFirma.Checked = True
+        dialoghi(GetType(GesLab.Net.X509Certificate2UI)) = AddressOf ScegliCertificato
+        frm.btnEsegui.PerformClick()
+        If Not frm.IsDisposed Then frm.Close()
+      End Sub)
+    Assert.False(dialoghi.ContainsKey(GetType(GesLab.Net.X509Certificate2UI)))
+    Assert.Contains("/ByteRange", Text.Encoding.ASCII.GetString(CType(srv.Leggi("Select FileRefertoPdf From Referti").Rows(0)(0), Byte())))
   End Sub
 
   Private Shared Function Radice() As String
