@@ -75,6 +75,7 @@ Public Class XfrmResponsabiliInvioReferto
         If Not IsDBNull(drtmp.Item("Certificato")) Then
             If drtmp.Item("Certificato").ToString <> "" Then
                 txtCertificato.Text = "Presente"
+                CertificatoMedico = New X509Certificate2(Convert.FromBase64String(drtmp.Item("Certificato").ToString), "", X509KeyStorageFlags.Exportable)
             Else
                 txtCertificato.Text = "Non Presente"
             End If
@@ -137,9 +138,9 @@ Public Class XfrmResponsabiliInvioReferto
                 ' text, which covers both cleared states.
                 strsql = strsql & txtRuolo.Tag.ToString
                 strsql = strsql & ",0,"
-                ' CertificatoMedico is set only by the certificate buttons, never when a record is
-                ' loaded. When it is Nothing, both certificate columns are written as empty
-                ' strings, on UPDATE as well as on INSERT.
+                ' CertificatoMedico is the shown record's own certificate (Cerca_Record) or the one
+                ' picked with the certificate buttons. When it is Nothing, both certificate columns
+                ' are written as empty strings, on UPDATE as well as on INSERT.
                 If CertificatoMedico IsNot Nothing Then
                     strsql = strsql & "@Certificato,"
                     strsql = strsql & "@ChiavePrivata)"
@@ -207,6 +208,7 @@ Public Class XfrmResponsabiliInvioReferto
         txtRuolo.Tag = "0"
 
         txtCertificato.Text = ""
+        CertificatoMedico = Nothing
 
 
     End Sub

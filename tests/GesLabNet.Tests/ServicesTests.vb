@@ -685,6 +685,28 @@ Public Class ServicesTests
     Assert.Contains("/ByteRange", Text.Encoding.ASCII.GetString(CType(srv.Leggi("Select FileRefertoPdf From Referti").Rows(0)(0), Byte())))
   End Sub
 
+  <Fact>
+  Public Sub ResponsabiliInvio_ModificatiUnoColCertificatoEUnoSenza_OgnunoTieneIlSuo()
+    srv.Esegui("Delete From ResponsabiliInvioReferto")
+    srv.Esegui("Insert Into ResponsabiliInvioReferto(IdStruttura,Nominativo,CodiceFiscale,PinCode,IdRuolo,Obsoleto,Certificato) Values(1,'Dott. Verdi','VRDLCU70A01F839G','1234',(Select IdRuolo From FSE_Ruoli Where Valore='AAS'),0,@p0)", servizi.CertificatoPfx)
+    srv.Esegui("Insert Into ResponsabiliInvioReferto(IdStruttura,Nominativo,CodiceFiscale,PinCode,IdRuolo,Obsoleto,Certificato) Values(1,'Dott. Bianchi','BNCGNN70A01F839K','5678',(Select IdRuolo From FSE_Ruoli Where Valore='AAS'),0,'')")
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmResponsabiliInvioReferto)(inizio)
+        frm.btnModifica.PerformClick()
+        frm.btnSalva.PerformClick()
+        frm.btnScorriAvanti.PerformClick()
+        frm.btnModifica.PerformClick()
+        frm.btnSalva.PerformClick()
+        frm.Close()
+      End Sub)
+    Dim righe As DataTable = srv.Leggi("Select Certificato From ResponsabiliInvioReferto Order By IdResponsabile")
+    Dim certificato As New X509Certificate2(Convert.FromBase64String(CStr(righe.Rows(0)(0))))
+    Assert.Equal("CN=VRDLCU70A01F839G", certificato.Subject)
+    Assert.True(certificato.HasPrivateKey)
+    Assert.Equal("", righe.Rows(1)(0))
+  End Sub
+
   Private Shared Function Radice() As String
     Radice = Path.GetDirectoryName(GetType(ServicesTests).Assembly.Location)
     Do Until File.Exists(Path.Combine(Radice, "GesLab.sln"))
