@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
+Imports System.Security.Cryptography.X509Certificates
 Imports System.Threading
 Imports GesLab.Net
 
@@ -657,6 +658,53 @@ Public Class ServicesTests
     Dim pdf As String = Text.Encoding.ASCII.GetString(CType(referto("FileRefertoPdf"), Byte()))
     Assert.Contains("RSSMRA80A01F839W", pdf)
     Assert.Contains("/ByteRange", pdf)
+  End Sub
+
+  <Fact>
+  Public Sub Referto_MedicoSenzaCertificatoDopoUnoCheLoHa_FirmatoColCertificatoSceltoDallUtente()
+    srv.Esegui("Delete From Referti;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
+    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
+    Dim certificato As New X509Certificate2(Convert.FromBase64String(servizi.CertificatoPfx), "", X509KeyStorageFlags.Exportable)
+    srv.Esegui("Update MediciStruttura Set Certificato=@p0, ChiavePrivata=@p1", Convert.ToBase64String(certificato.RawData), CType(certificato.PrivateKey, System.Security.Cryptography.RSA).ToXmlString(True))
+    dialoghi(GetType(XfrmEditReferto)) = Sub(f) CType(f, XfrmEditReferto).btnConferma.PerformClick()
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmReferto)(inizio)
+        frm.txtMedico.PerformButtonClick(frm.txtMedico.Properties.Buttons(0))
+        srv.Esegui("Update MediciStruttura Set Certificato=NULL, ChiavePrivata=NULL")
+        For Each campo In {frm.txtMedico, frm.txtPaziente, frm.txtModalita, frm.txtClassificazione, frm.txtTipologiaAttivita, frm.txtConfidenzialita}
+          campo.PerformButtonClick(campo.Properties.Buttons(0))
+        Next
+        frm.txtReferto.Text = "Emocromo nella norma"
+        frm.chkFirma.Checked = True
+        dialoghi(GetType(GesLab.Net.X509Certificate2UI)) = AddressOf ScegliCertificato
+        frm.btnEsegui.PerformClick()
+        If Not frm.IsDisposed Then frm.Close()
+      End Sub)
+    Assert.False(dialoghi.ContainsKey(GetType(GesLab.Net.X509Certificate2UI)))
+    Assert.Contains("/ByteRange", Text.Encoding.ASCII.GetString(CType(srv.Leggi("Select FileRefertoPdf From Referti").Rows(0)(0), Byte())))
+  End Sub
+
+  <Fact>
+  Public Sub ResponsabiliInvio_ModificatiUnoColCertificatoEUnoSenza_OgnunoTieneIlSuo()
+    srv.Esegui("Delete From ResponsabiliInvioReferto")
+    srv.Esegui("Insert Into ResponsabiliInvioReferto(IdStruttura,Nominativo,CodiceFiscale,PinCode,IdRuolo,Obsoleto,Certificato) Values(1,'Dott. Verdi','VRDLCU70A01F839G','1234',(Select IdRuolo From FSE_Ruoli Where Valore='AAS'),0,@p0)", servizi.CertificatoPfx)
+    srv.Esegui("Insert Into ResponsabiliInvioReferto(IdStruttura,Nominativo,CodiceFiscale,PinCode,IdRuolo,Obsoleto,Certificato) Values(1,'Dott. Bianchi','BNCGNN70A01F839K','5678',(Select IdRuolo From FSE_Ruoli Where Valore='AAS'),0,'')")
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmResponsabiliInvioReferto)(inizio)
+        frm.btnModifica.PerformClick()
+        frm.btnSalva.PerformClick()
+        frm.btnScorriAvanti.PerformClick()
+        frm.btnModifica.PerformClick()
+        frm.btnSalva.PerformClick()
+        frm.Close()
+      End Sub)
+    Dim righe As DataTable = srv.Leggi("Select Certificato From ResponsabiliInvioReferto Order By IdResponsabile")
+    Dim certificato As New X509Certificate2(Convert.FromBase64String(CStr(righe.Rows(0)(0))))
+    Assert.Equal("CN=VRDLCU70A01F839G", certificato.Subject)
+    Assert.True(certificato.HasPrivateKey)
+    Assert.Equal("", righe.Rows(1)(0))
   End Sub
 
   Private Shared Function Radice() As String
