@@ -372,6 +372,33 @@ Public Class ServicesTests
   End Sub
 
   <Fact>
+  Public Sub NotificaCUP_AgendaDellaStruttura_IlMedicoSceltoNellaGrigliaDiventaAppuntamento()
+    servizi.Prescrivi("1500A0000000302", "RSSMRA80A01F839W", "89.7|Visita generale|25.50")
+    srv.Esegui("Delete From NotificheCUPTestata;Delete From NotificheCUPCorpo;Delete From Appuntamenti;Update Proprietari Set IdAgendaCUP1='AGS'")
+    srv.Esegui("Insert Into MediciStruttura(idStruttura,Nominativo) Values(1,'Dott.ssa Bianchi')")
+    srv.Esegui("Insert Into NotificheCUPTestata(TipoMovimento,bookingCode,externalDiaryId,personIdentifier,supplyModeId,DataNotifica) Values(1,'PR302','AGS','RSSMRA80A01F839W','1',@p0)", Date.Now)
+    srv.Esegui("Insert Into NotificheCUPCorpo(idTestata,bookingCode,admissionCode,curCode,prescriptionNumber,scheduledDateTime) " &
+               "Values((Select max(idProg) From NotificheCUPTestata),'PR302','ACC302','89.7','1500A0000000302',@p0)", Date.Today.AddDays(1).AddHours(10))
+    Esegui(
+      Sub(inizio)
+        Dim frm As New XfrmAppuntamentoCUP
+        frm.impostaIdNotifica = CInt(srv.Leggi("Select max(idProg) From NotificheCUPTestata").Rows(0)(0))
+        m_ChildFormNumber += 1
+        frm.MdiParent = inizio
+        frm.Show()
+        Attendi(Function() frm.Visible)
+        ' il medico si sceglie dall'elenco della colonna, come con il mouse
+        frm.gridVista.CurrentCell = frm.gridVista.Rows(0).Cells("dettMedico")
+        frm.gridVista.BeginEdit(True)
+        Dim medici As ComboBox = CType(frm.gridVista.EditingControl, ComboBox)
+        medici.SelectedIndex = medici.FindStringExact("Dott.ssa Bianchi")
+        frm.btnSalva.PerformClick()
+        If Not frm.IsDisposed Then frm.Close()
+      End Sub)
+    Assert.Equal(srv.Leggi("Select idMedico From MediciStruttura Where Nominativo='Dott.ssa Bianchi'").Rows(0)(0), srv.Leggi("Select UserId From Appuntamenti Where CodicePrenotazione='PR302'").Rows(0)(0))
+  End Sub
+
+  <Fact>
   Public Sub Ricetta_InvioTotaleErogatoEAnnullamento_SulServizioEInArchivio()
     servizi.Prescrivi("1500A0000000401", "RSSMRA80A01F839W", "89.7|Visita generale|25.50", "90.62|Emocromo|4.50")
     dialoghi(GetType(XfrmPresaInCarico)) =

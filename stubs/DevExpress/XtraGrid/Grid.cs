@@ -453,6 +453,23 @@ namespace DevExpress.XtraGrid.Views.Grid
     public bool ShowGroupPanel { get; set; } = true;
   }
 
+  /// <summary>A lookup column's cell: it shows the name of its key, and the item chosen is stored as its key (Mono's
+  /// combo cell shows the key and parses the shown name as the key).</summary>
+  class LookUpCell : DataGridViewComboBoxCell
+  {
+    protected override object GetFormattedValue(object value, int rowIndex, ref DataGridViewCellStyle cellStyle, TypeConverter valueTypeConverter, TypeConverter formattedValueTypeConverter, DataGridViewDataErrorContexts context)
+    {
+      foreach (var item in ListBindingHelper.GetList(DataSource) as System.Collections.IEnumerable ?? new object[0])
+        if (Convert.ToString(TypeDescriptor.GetProperties(item)[ValueMember]?.GetValue(item)) == Convert.ToString(value)) return TypeDescriptor.GetProperties(item)[DisplayMember]?.GetValue(item);
+      return base.GetFormattedValue(value, rowIndex, ref cellStyle, valueTypeConverter, formattedValueTypeConverter, context);
+    }
+
+    public override object ParseFormattedValue(object formattedValue, DataGridViewCellStyle cellStyle, TypeConverter formattedValueTypeConverter, TypeConverter valueTypeConverter)
+    {
+      return (DataGridView?.EditingControl as ComboBox)?.SelectedValue ?? base.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter);
+    }
+  }
+
   public class GridViewAppearances
   {
     public AppearanceObject FocusedRow { get; } = new AppearanceObject();
@@ -547,7 +564,7 @@ namespace DevExpress.XtraGrid.Views.Grid
           DataGridViewColumn col;
           var lookup = c.ColumnEdit as RepositoryItemLookUpEdit;
           if (lookup != null)
-            col = new DataGridViewComboBoxColumn { DataSource = lookup.DataSource, DisplayMember = lookup.DisplayMember, ValueMember = lookup.ValueMember, DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing };
+            col = new DataGridViewComboBoxColumn { CellTemplate = new LookUpCell(), DataSource = lookup.DataSource, DisplayMember = lookup.DisplayMember, ValueMember = lookup.ValueMember, DisplayStyle = DataGridViewComboBoxDisplayStyle.Nothing };
           else if (c.ColumnEdit is RepositoryItemCheckEdit || FieldType(c) == typeof(bool))
             col = new DataGridViewCheckBoxColumn();
           else
