@@ -39,8 +39,9 @@ Partial Public Class frmInizio
     ''' </summary>
     Private Sub CaricaStruttura()
         If Utente.IdAzienda = 0 Then
-            frmSelezionaStruttura.SceltaMenu = 1
-            frmSelezionaStruttura.ShowDialog(Me)
+            Using Scelta As New frmSelezionaStruttura With {.SceltaMenu = 1}
+                Scelta.ShowDialog(Me)
+            End Using
         Else
             Leggi_Struttura(Utente.IdAzienda)
         End If

@@ -93,12 +93,13 @@ End Class
 ''' <summary>
 ''' Avvia la procedura come My.Application (frmInizio su un thread STA con il suo ciclo di messaggi) e
 ''' risponde alle finestre che si aprono: accesso con le credenziali date (poi Esci), nuova password,
-''' struttura (Esci), messaggi (primo pulsante, testo registrato). Mostrata la finestra principale
+''' struttura (Esci, o SceltaStruttura), messaggi (primo pulsante, testo registrato). Mostrata la finestra principale
 ''' esegue l'azione del test e la chiude.
 ''' </summary>
 Public Class Avvio
   Public ReadOnly Credenziali As New Queue(Of String())
   Public NuovaPassword As String = ""
+  Public SceltaStruttura As Action(Of frmSelezionaStruttura) = Sub(s) s.btnEsci.PerformClick()
   Public AzionePrincipale As Action(Of frmInizio)
   Public ReadOnly Finestre As New List(Of String)
   Public ReadOnly Messaggi As New List(Of String)
@@ -200,7 +201,7 @@ Public Class Avvio
           nuova.txtNewPwd2.Text = NuovaPassword
           nuova.BeginInvoke(New MethodInvoker(AddressOf nuova.btnSalva.PerformClick))
         Case TypeOf f Is frmSelezionaStruttura
-          CType(f, frmSelezionaStruttura).btnEsci.PerformClick()
+          SceltaStruttura(CType(f, frmSelezionaStruttura))
         Case f.GetType().Name = "MessageBoxForm"
           Dim testo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
           Messaggi.Add(If(testo Is Nothing, f.Text, CStr(testo.GetValue(f))))

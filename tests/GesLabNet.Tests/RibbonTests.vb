@@ -72,6 +72,29 @@ Partial Public Class ScreensTests
   End Sub
 
   <Fact>
+  Public Sub Ribbon_StrutturaDaScegliereDiNuovo_IlDialogoMostraQuellaCaricata()
+    Dim mostrate As New List(Of String)
+    Dim avvio = New Avvio({"Admin", "admin"})
+    ' all'avvio si sceglie la struttura dall'elenco; la seconda volta si preme solo OK
+    avvio.SceltaStruttura =
+      Sub(s)
+        If mostrate.Count = 0 Then s.txtAzienda.PerformButtonClick(s.txtAzienda.Properties.Buttons(0))
+        s.btnOk.PerformClick()
+        mostrate.Add(s.txtAzienda.Text & "|" & Struttura.NomeStruttura)
+      End Sub
+    avvio.AzionePrincipale =
+      Sub(inizio)
+        m_ChildFormNumber = 0
+        Apri(Of XfrmBudgetAnnuali)(inizio, "Budget Annuali").Close()
+        Apri(Of XfrmBudgetAnnuali)(inizio, "Budget Annuali").Close()
+      End Sub
+    Using risposte As New Threading.Timer(AddressOf RispondiDialoghi, Nothing, 200, 200)
+      avvio.Esegui()
+    End Using
+    Assert.Equal({"Centro Prova|Centro Prova", "|"}, mostrate)
+  End Sub
+
+  <Fact>
   Public Sub Ribbon_ScaricaListaErogatoSenzaStruttura_AvvisaELaProceduraContinua()
     Dim avvio = New Avvio({"Admin", "admin"})
     avvio.AzionePrincipale =
