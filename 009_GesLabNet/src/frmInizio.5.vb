@@ -264,6 +264,7 @@ Partial Public Class frmInizio
             Figlio.Close()
         Next
         Utente = New strUtente
+        Struttura = New strStruttura
         If Not Accesso() Then
             Me.Close()
             Exit Sub

@@ -42,7 +42,7 @@ Partial Public Class ScreensTests
   Public Sub Ribbon_Login_RientraConUnAltroUtenteESullaSuaStruttura()
     srv.Esegui("Delete From Utenti Where Utente='Mario'")
     srv.Esegui("Insert Into Utenti(Utente,Password,IdStruttura,IdMedico,TipoUtente) Values('Mario','pw',1,1,2)")
-    Dim avvio = New Avvio({"Admin", "admin"}, {"Mario", "pw"})
+    Dim avvio = New Avvio({"Admin", "admin"}, {"Mario", "pw"}, {"Admin", "admin"})
     avvio.AzionePrincipale =
       Sub(inizio)
         Avvio.PremiPulsante(inizio, "Anagrafica Utenti")
@@ -51,6 +51,9 @@ Partial Public Class ScreensTests
         Assert.Equal("Mario", inizio.stsUtente.Text)
         Assert.Equal("Centro Prova", inizio.stsAzienda.Text)
         Assert.Equal(1, CInt(Utente.IdMedico))
+        ' l'amministratore che esce dalla scelta resta senza struttura, non con quella di Mario
+        Avvio.PremiPulsante(inizio, "Login")
+        Assert.True(String.IsNullOrEmpty(inizio.stsAzienda.Text))
       End Sub
     avvio.Esegui()
   End Sub
