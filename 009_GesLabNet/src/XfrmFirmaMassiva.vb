@@ -67,17 +67,6 @@ Public Class XfrmFirmaMassiva
 
     End Sub
 
-    Private Sub XfrmInvioReferto_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        ' A close caused by the MDI parent leaves the child counter alone. When the last child
-        ' closes, Struttura is cleared.
-        If e.CloseReason = CloseReason.MdiFormClosing Then Exit Sub
-        m_ChildFormNumber -= 1
-        If m_ChildFormNumber = 0 Then
-            Struttura = (New strStruttura)
-        End If
-
-    End Sub
-
     Private Sub btnFiltra_Click(sender As Object, e As EventArgs) Handles btnFiltra.Click
         CaricaGriglia()
 

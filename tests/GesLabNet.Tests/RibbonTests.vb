@@ -98,6 +98,16 @@ Partial Public Class ScreensTests
   End Sub
 
   <Fact>
+  Public Sub Ribbon_FirmaRefertoMassiva_LaChiusuraScalaUnaMaschera()
+    Esegui(
+      Sub(inizio)
+        Dim aperte As Integer = m_ChildFormNumber
+        Apri(Of XfrmFirmaMassiva)(inizio, "Firma Referto Massiva").btnEsci.PerformClick()
+        Assert.Equal(aperte, m_ChildFormNumber)
+      End Sub)
+  End Sub
+
+  <Fact>
   Public Sub Ribbon_ScaricaListaErogatoSenzaStruttura_AvvisaELaProceduraContinua()
     Dim avvio = New Avvio({"Admin", "admin"})
     avvio.AzionePrincipale =
