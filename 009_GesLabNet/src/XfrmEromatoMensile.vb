@@ -230,6 +230,10 @@ Public Class XfrmEromatoMensile
     ''' </summary>
     Private Sub Preleva_Ricevuta(TipoRicevuta As Integer)
         Dim AllegatoZippato As Byte()
+        If Struttura.PIvaStruttura = "" Then
+            Critico("Nessuna struttura Selezionata", "Messaggio...")
+            Exit Sub
+        End If
 
         ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
         ServicePointManager.ServerCertificateValidationCallback = Function(se As Object, cert As X509Certificate, chain As X509Chain, sslerror As SslPolicyErrors) sslerror = SslPolicyErrors.None

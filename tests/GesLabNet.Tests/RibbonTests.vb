@@ -115,10 +115,11 @@ Partial Public Class ScreensTests
         Struttura = Nothing
         Dim frm = Apri(Of XfrmEromatoMensile)(inizio, "Scarica Lista Erogato ")
         frm.btnPrelevaCsv.PerformClick()
+        frm.btnPdfTransazioni.PerformClick()
         frm.Close()
       End Sub
     avvio.Esegui()
-    Assert.Contains("Nessuna struttura Selezionata", avvio.Messaggi)
+    Assert.Equal(2, avvio.Messaggi.Where(Function(m) m = "Nessuna struttura Selezionata").Count())
     Assert.Equal(2, avvio.Finestre.Where(Function(f) f = "frmSelezionaStruttura").Count())
   End Sub
 
