@@ -42,6 +42,10 @@ Public Class ServerServizi
       p.WaitForExit()
     End Using
     Directory.Move(Path.Combine(profilo, ".mono", "certs", "My"), Path.Combine(profilo, ".mono", "certs", "MY"))
+    ' l'apertura del desktop (xdg-open): registra l'indirizzo o la cartella che riceve
+    File.WriteAllText(Path.Combine(Dati, "xdg-open"), $"#!/bin/sh{vbLf}echo ""$1"" > ""{Dati}/aperto.txt""{vbLf}")
+    Process.Start("chmod", $"+x ""{Dati}/xdg-open""").WaitForExit()
+    Environment.SetEnvironmentVariable("PATH", Dati & ":" & Environment.GetEnvironmentVariable("PATH"))
     Dim dll As String = Path.Combine(radice, "stubs", "Services", "bin", "Release", "net10.0", "ServicesStub.dll")
     server = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --port {Porta} --data ""{Dati}"" --smtp {PortaSmtp}") With {.UseShellExecute = False})
     Dim inizio As Date = Now
@@ -233,6 +237,7 @@ Public Class ServicesTests
     For Each nome As String In {"ReportErogato_" & mese & ".csv", "RicevutaTransazioni_" & mese & ".pdf", "RicevutaOperazioni_" & mese & ".pdf"}
       File.Delete(FileProgramma("Temp", nome))
     Next
+    File.Delete(Path.Combine(servizi.Dati, "aperto.txt"))
     Esegui(
       Sub(inizio)
         Dim presa = Apri(Of XfrmPresaInCarico)(inizio)
@@ -246,8 +251,10 @@ Public Class ServicesTests
         frm.btnPrelevaCsv.PerformClick()
         frm.btnPdfTransazioni.PerformClick()
         frm.btnPdfOperazioni.PerformClick()
+        Attendi(Function() File.Exists(Path.Combine(servizi.Dati, "aperto.txt")))
         frm.Close()
       End Sub)
+    Assert.Equal(Application.StartupPath & "/Temp/", File.ReadAllText(Path.Combine(servizi.Dati, "aperto.txt")).Trim())
     Assert.Contains("1500A0000000201;RSSMRA80A01F839W;5;", File.ReadAllText(FileProgramma("Temp", "ReportErogato_" & mese & ".csv")))
     Assert.StartsWith("%PDF", File.ReadAllText(FileProgramma("Temp", "RicevutaTransazioni_" & mese & ".pdf")))
     Assert.Contains("1500A0000000201;89.7;1;25.50", File.ReadAllText(FileProgramma("Temp", "RicevutaOperazioni_" & mese & ".pdf")))
@@ -327,10 +334,7 @@ Public Class ServicesTests
     Dim cartella As String = Path.Combine(servizi.Dati, "download", "geslab.net")
     Directory.CreateDirectory(cartella)
     File.WriteAllText(Path.Combine(cartella, "Versione.txt"), "9.9.0.0")
-    ' il browser del desktop: registra l'indirizzo che riceve
-    File.WriteAllText(Path.Combine(servizi.Dati, "xdg-open"), $"#!/bin/sh{vbLf}echo ""$1"" > ""{servizi.Dati}/aperto.txt""{vbLf}")
-    Process.Start("chmod", $"+x ""{servizi.Dati}/xdg-open""").WaitForExit()
-    Environment.SetEnvironmentVariable("PATH", servizi.Dati & ":" & Environment.GetEnvironmentVariable("PATH"))
+    File.Delete(Path.Combine(servizi.Dati, "aperto.txt"))
     Esegui(
       Sub(inizio)
         Avvio.PremiPulsante(inizio, "Aggiornamento Procedura")
