@@ -159,7 +159,7 @@ Public Class XfrmEromatoMensile
                             ' ExtractFile catches and shows bridator own errors, so the work folder
                             ' still opens even when extraction fails.
                             ExtractFile(NomeFileZip)
-                            Process.Start(PercorsoTmp)
+                            If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & PercorsoTmp.Replace("\", "/") & """") Else Process.Start(PercorsoTmp)
                         Catch ex As Exception
                             Me.Cursor = Cursors.Default
                             SplashScreenManager.CloseForm(False)
@@ -230,6 +230,10 @@ Public Class XfrmEromatoMensile
     ''' </summary>
     Private Sub Preleva_Ricevuta(TipoRicevuta As Integer)
         Dim AllegatoZippato As Byte()
+        If Struttura.PIvaStruttura = "" Then
+            Critico("Nessuna struttura Selezionata", "Messaggio...")
+            Exit Sub
+        End If
 
         ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
         ServicePointManager.ServerCertificateValidationCallback = Function(se As Object, cert As X509Certificate, chain As X509Chain, sslerror As SslPolicyErrors) sslerror = SslPolicyErrors.None
@@ -299,7 +303,7 @@ Public Class XfrmEromatoMensile
                             Me.Cursor = Cursors.Default
                             SplashScreenManager.CloseForm(False)
                             ExtractFile(NomeFileZip)
-                            Process.Start(PercorsoTmp)
+                            If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & PercorsoTmp.Replace("\", "/") & """") Else Process.Start(PercorsoTmp)
                         Catch ex As Exception
                             Me.Cursor = Cursors.Default
                             SplashScreenManager.CloseForm(False)

@@ -42,7 +42,7 @@ Partial Public Class ScreensTests
   Public Sub Ribbon_Login_RientraConUnAltroUtenteESullaSuaStruttura()
     srv.Esegui("Delete From Utenti Where Utente='Mario'")
     srv.Esegui("Insert Into Utenti(Utente,Password,IdStruttura,IdMedico,TipoUtente) Values('Mario','pw',1,1,2)")
-    Dim avvio = New Avvio({"Admin", "admin"}, {"Mario", "pw"})
+    Dim avvio = New Avvio({"Admin", "admin"}, {"Mario", "pw"}, {"Admin", "admin"})
     avvio.AzionePrincipale =
       Sub(inizio)
         Avvio.PremiPulsante(inizio, "Anagrafica Utenti")
@@ -51,6 +51,9 @@ Partial Public Class ScreensTests
         Assert.Equal("Mario", inizio.stsUtente.Text)
         Assert.Equal("Centro Prova", inizio.stsAzienda.Text)
         Assert.Equal(1, CInt(Utente.IdMedico))
+        ' l'amministratore che esce dalla scelta resta senza struttura, non con quella di Mario
+        Avvio.PremiPulsante(inizio, "Login")
+        Assert.True(String.IsNullOrEmpty(inizio.stsAzienda.Text))
       End Sub
     avvio.Esegui()
   End Sub
@@ -72,6 +75,39 @@ Partial Public Class ScreensTests
   End Sub
 
   <Fact>
+  Public Sub Ribbon_StrutturaDaScegliereDiNuovo_IlDialogoMostraQuellaCaricata()
+    Dim mostrate As New List(Of String)
+    Dim avvio = New Avvio({"Admin", "admin"})
+    ' all'avvio si sceglie la struttura dall'elenco; la seconda volta si preme solo OK
+    avvio.SceltaStruttura =
+      Sub(s)
+        If mostrate.Count = 0 Then s.txtAzienda.PerformButtonClick(s.txtAzienda.Properties.Buttons(0))
+        s.btnOk.PerformClick()
+        mostrate.Add(s.txtAzienda.Text & "|" & Struttura.NomeStruttura)
+      End Sub
+    avvio.AzionePrincipale =
+      Sub(inizio)
+        m_ChildFormNumber = 0
+        Apri(Of XfrmBudgetAnnuali)(inizio, "Budget Annuali").Close()
+        Apri(Of XfrmBudgetAnnuali)(inizio, "Budget Annuali").Close()
+      End Sub
+    Using risposte As New Threading.Timer(AddressOf RispondiDialoghi, Nothing, 200, 200)
+      avvio.Esegui()
+    End Using
+    Assert.Equal({"Centro Prova|Centro Prova", "|"}, mostrate)
+  End Sub
+
+  <Fact>
+  Public Sub Ribbon_FirmaRefertoMassiva_LaChiusuraScalaUnaMaschera()
+    Esegui(
+      Sub(inizio)
+        Dim aperte As Integer = m_ChildFormNumber
+        Apri(Of XfrmFirmaMassiva)(inizio, "Firma Referto Massiva").btnEsci.PerformClick()
+        Assert.Equal(aperte, m_ChildFormNumber)
+      End Sub)
+  End Sub
+
+  <Fact>
   Public Sub Ribbon_ScaricaListaErogatoSenzaStruttura_AvvisaELaProceduraContinua()
     Dim avvio = New Avvio({"Admin", "admin"})
     avvio.AzionePrincipale =
@@ -79,10 +115,11 @@ Partial Public Class ScreensTests
         Struttura = Nothing
         Dim frm = Apri(Of XfrmEromatoMensile)(inizio, "Scarica Lista Erogato ")
         frm.btnPrelevaCsv.PerformClick()
+        frm.btnPdfTransazioni.PerformClick()
         frm.Close()
       End Sub
     avvio.Esegui()
-    Assert.Contains("Nessuna struttura Selezionata", avvio.Messaggi)
+    Assert.Equal(2, avvio.Messaggi.Where(Function(m) m = "Nessuna struttura Selezionata").Count())
     Assert.Equal(2, avvio.Finestre.Where(Function(f) f = "frmSelezionaStruttura").Count())
   End Sub
 
