@@ -66,6 +66,12 @@ Partial Public Class XfrmGestioneRicetta
         CaricaGrigliaPrestazioni()
     End Sub
 
+    ''' <summary>Il dettaglio (@nre) prende stato, quantità, date e medico dalla tabella di lavoro: lo scrivono Salva e l'invio dell'erogato.</summary>
+    Private Function SqlDettaglioDaLavoro() As String
+        Return "Update RicetteErogateDett Set statoPresc=t.statoPresc,qtaErogata=t.qtaErogata,dataIniErog=t.dataIniErog,dataFineErog=t.dataFineErog,IdMedicoEsecutore=t.IdMedicoEsecutore" &
+            " From RicetteErogateDett INNER JOIN [" & NomeTabellaTmp & "] as t ON RicetteErogateDett.idDettaglio=t.idDettaglio Where RicetteErogateDett.nre=@nre"
+    End Function
+
     Private Function RigaSelezionata() As Long
         If grdVista.GetFocusedDataRow Is Nothing Then Return 0
         Return CLng(grdVista.GetFocusedDataRow.Item("idDettaglio"))
@@ -88,9 +94,7 @@ Partial Public Class XfrmGestioneRicetta
         sql = "Update RicetteErogate Set IdMedicoEsecutore=@IdMedico,CodiceIDC9=@CodiceIDC9,codMedicoASL=@codMedicoASL,CodIstat=@CodIstat,NonACaricoSSN=@NonACaricoSSN,"
         sql &= "tipoErogazioneSpec=@tipoErogazioneSpec,classePriorita=@classePriorita,dataSpedizione=@dataSpedizione,statoProcesso=@statoProcesso"
         sql &= " Where nre=@nre And IdErogatore=@IdErogatore;"
-        ' il dettaglio prende stato, quantità, date e medico dalla tabella di lavoro
-        sql &= "Update RicetteErogateDett Set statoPresc=t.statoPresc,qtaErogata=t.qtaErogata,dataIniErog=t.dataIniErog,dataFineErog=t.dataFineErog,IdMedicoEsecutore=t.IdMedicoEsecutore"
-        sql &= " From RicetteErogateDett INNER JOIN [" & NomeTabellaTmp & "] as t ON RicetteErogateDett.idDettaglio=t.idDettaglio Where RicetteErogateDett.nre=@nre"
+        sql &= SqlDettaglioDaLavoro()
         With cmd.Parameters
             .AddWithValue("@IdMedico", IIf(cmbMedici.SelectedIndex >= 0, Val(cmbMedici.SelectedValue), sRicetta.IdMedicoEsecutore))
             .AddWithValue("@CodiceIDC9", txtCodDiagnosiPrincipale.Text)

@@ -10,7 +10,8 @@ Partial Public Class XfrmGestioneRicetta
   ''' Invio dell'erogato al DEM (invioErogato) con le righe erogate della tabella di lavoro (statoPresc 2). L'invio totale
   ''' chiude la ricetta (stato 8, prescrizione fruita), il parziale la lascia erogata in parte (stato 7); il codice di
   ''' autenticazione ricevuto va in codAutenticazioneErogatore, che l'annullamento restituisce al DEM; data e operatore
-  ''' dell'invio vanno in DataErogazione e IdOperatoreErogato (l'annullamento li toglie).
+  ''' dell'invio vanno in DataErogazione e IdOperatoreErogato (l'annullamento li toglie). Le righe e la data di spedizione
+  ''' inviate vanno in archivio come le scrive Salva.
   ''' </summary>
   Private Sub InviaErogato(ByVal Totale As Boolean)
     If sRicetta.Nre Is Nothing OrElse sRicetta.Nre = "" Then Exit Sub
@@ -53,6 +54,8 @@ Partial Public Class XfrmGestioneRicetta
       Messaggi.Critico(ricevuta.ElencoErroriRicette(0).esito, "Messaggio...")
       Exit Sub
     End If
+    SqlHelper.ExecCommand(GetConnectionString, "Update RicetteErogate Set dataSpedizione=@dataSpedizione Where nre=@nre And IdErogatore=@IdErogatore;" & SqlDettaglioDaLavoro(), CommandType.Text,
+      {New SqlParameter("@dataSpedizione", txtDataSpedizione.DateTime), New SqlParameter("@nre", sRicetta.Nre), New SqlParameter("@IdErogatore", Struttura.IdStruttura)})
     AggiornaStatoRicetta(IIf(Totale, 8, 7), ricevuta.codAutenticazione)
     Messaggi.Info("Erogato inviato. Codice autenticazione: " & ricevuta.codAutenticazione, "Messaggio...")
   End Sub

@@ -382,7 +382,7 @@ Public Class ServicesTests
         presa.txtCodFiscPaziente.Text = "RSSMRA80A01F839W"
         presa.cmdPresaIncarico.PerformClick()
       End Sub
-    Dim erogata As String = Nothing, statoErogata As Object = Nothing, registrata As DataRow = Nothing
+    Dim erogata As String = Nothing, statoErogata As Object = Nothing, registrata As DataRow = Nothing, totale As String = Nothing
     Esegui(
       Sub(inizio)
         Dim frm = Apri(Of XfrmGestioneRicetta)(inizio)
@@ -394,7 +394,8 @@ Public Class ServicesTests
         frm.btnInviaTotaleErogato.PerformClick()
         erogata = servizi.Ricetta("1500A0000000401")
         statoErogata = srv.Leggi("Select statoProcesso From RicetteErogate Where Nre='1500A0000000401'").Rows(0)(0)
-        registrata = srv.Leggi("Select DataPresaInCarico, IdOperatorePresaInCarico, DataErogazione, IdOperatoreErogato From RicetteErogate Where Nre='1500A0000000401'").Rows(0)
+        registrata = srv.Leggi("Select DataPresaInCarico, IdOperatorePresaInCarico, DataErogazione, IdOperatoreErogato, dataSpedizione From RicetteErogate Where Nre='1500A0000000401'").Rows(0)
+        totale = frm.txtTotErogato.Text
         Assert.False(frm.btnInviaTotaleErogato.Enabled)
         frm.btnAnnullaErogato.PerformClick()
         frm.Close()
@@ -407,6 +408,10 @@ Public Class ServicesTests
     Assert.Equal(Date.Today, CDate(registrata("DataErogazione")).Date)
     Assert.Equal(Utente.idUtente, CLng(registrata("IdOperatorePresaInCarico")))
     Assert.Equal(Utente.idUtente, CLng(registrata("IdOperatoreErogato")))
+    ' senza Salva: l'archivio tiene le righe e la data di spedizione inviate, la ricetta ricaricata le mostra
+    Assert.Equal(Date.Today, CDate(registrata("dataSpedizione")).Date)
+    Assert.All(srv.Leggi("Select statoPresc From RicetteErogateDett Where Nre='1500A0000000401'").Rows.Cast(Of DataRow), Sub(r) Assert.Equal(2, CInt(r("statoPresc"))))
+    Assert.Equal("30", totale)
     Assert.Contains("""statoProcesso"": ""5""", servizi.Ricetta("1500A0000000401"))
     Assert.Equal(5, CInt(srv.Leggi("Select statoProcesso From RicetteErogate Where Nre='1500A0000000401'").Rows(0)(0)))
   End Sub
