@@ -322,10 +322,10 @@ Partial Public Class XfrmGestioneRicetta
             txtClassePriorita.Text = .classePriorita
             chkNonACarico.Checked = .ACaricoSSN
             lblTipoRicetta.Text = .TipoRicetta
-            ' Val turns the stored state into a number so it matches the combo's numeric
-            ' SelectedValue. A non-numeric state becomes 0.
-            cmbprocesso.SelectedValue = Val(.statoProcesso)
-            cmbMedici.SelectedValue = Val(.IdMedicoEsecutore)
+            ' CInt gives the Integer of the combos' keys (CodProcesso, IdMedico); a Double does not
+            ' match them under Mono.
+            cmbprocesso.SelectedValue = CInt(.statoProcesso)
+            cmbMedici.SelectedValue = CInt(.IdMedicoEsecutore)
             chkEmessaFattura.Checked = .EmessaFattura
             chkFileC.Checked = .InviatoFileC
             chkFileXML.Checked = .InviatoFileXML

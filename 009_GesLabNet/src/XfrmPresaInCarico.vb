@@ -479,9 +479,9 @@ Public Class XfrmPresaInCarico
                         End If
 
                         SalvaPaziente(cn, tr)
-                        ' Val turns the process state into the combo's numeric value, so "02"
+                        ' CInt turns the process state into the combo's Integer key, so "02"
                         ' selects 2.
-                        cmbprocesso.SelectedValue = IIf(Not IsNothing(ris.statoProcesso) = True, Val(ris.statoProcesso), 0)
+                        cmbprocesso.SelectedValue = IIf(Not IsNothing(ris.statoProcesso) = True, CInt(ris.statoProcesso), 0)
                         ' Deleting this NRE's lines inside the same transaction makes a repeated
                         ' take-in replace the lines rather than duplicate them.
                         EseguiComandoSql(cn, "Delete from [RicetteErogateDett] Where nre='" & sRicetta.Nre.Replace("'", "''") & "'", tr)

@@ -126,6 +126,7 @@ Partial Public Class ScreensTests
         frm.btnCercaRicette.PerformClick()
         Assert.Equal("BNCNNA80A41F839X", frm.txtCodFiscPaziente.Text)
         Assert.Equal(2, frm.grdVista.RowCount)
+        Assert.Equal(New Object() {3, 1}, {frm.cmbprocesso.SelectedValue, frm.cmbMedici.SelectedValue})
         frm.txtDataSpedizione.DateTime = Date.Today
         frm.mnuErogaTuttoOggi.PerformClick()
         frm.btnSalvaRicetta.PerformClick()
