@@ -188,7 +188,7 @@ Partial Public Class XfrmCartellaCli
                       New SqlParameter("@IdTesta", CLng(Val(lblId.Text))), New SqlParameter("@TipoDocumento", Tipo),
                       New SqlParameter("@dataPagamento", frm.txtData.DateTime), New SqlParameter("@NotaPagamento", frm.txtNote.Text),
                       New SqlParameter("@importo", CDec(Val(frm.txtImporto.EditValue))),
-                      New SqlParameter("@TipoPagamento", IIf(frm.rdBancomat.Checked, 1, IIf(frm.rdAssegno.Checked, 2, IIf(frm.rdBonifico.Checked, 3, 0)))),
+                      New SqlParameter("@TipoPagamento", IIf(frm.rdBancomat.Checked, 1, IIf(frm.rdBonifico.Checked, 2, IIf(frm.rdAssegno.Checked, 3, 0)))),
                       New SqlParameter("@Num", CInt(Val(frm.txtNumDocumento.Text))), New SqlParameter("@Anno", CInt(Val(frm.txtAnnoDocumento.Text))),
                       New SqlParameter("@IdMedico", CInt(Val(frm.txtMedico.Tag))))
             ' le prestazioni del documento incassato risultano pagate

@@ -234,8 +234,8 @@ Partial Public Class xfrmDocumentiFiscali
             If Bollo <> 0 Then txtBollo.EditValue = Bollo
             Select Case ValoreCampo(Of Integer).Value(dr("TipoPagamento"), 0)
                 Case 1 : rdBancomat.Checked = True
-                Case 2 : rdAssegno.Checked = True
-                Case 3 : rdBonifico.Checked = True
+                Case 2 : rdBonifico.Checked = True
+                Case 3 : rdAssegno.Checked = True
                 Case Else : rdContanti.Checked = True
             End Select
             Dim CodFisc As String = ValoreCampo(Of String).Value(dr("cfPaziente"), "")
@@ -378,7 +378,7 @@ Partial Public Class xfrmDocumentiFiscali
                 .AddWithValue("@Trasferito", False)
                 .AddWithValue("@Note", txtNote.Text)
                 .AddWithValue("@Bollo", CDec(IIf(chkBollo.Checked, Val(txtBollo.EditValue), 0)))
-                .AddWithValue("@TipoPagamento", IIf(rdBancomat.Checked, 1, IIf(rdAssegno.Checked, 2, IIf(rdBonifico.Checked, 3, 0))))
+                .AddWithValue("@TipoPagamento", IIf(rdBancomat.Checked, 1, IIf(rdBonifico.Checked, 2, IIf(rdAssegno.Checked, 3, 0))))
                 For i As Integer = 1 To 9
                     .AddWithValue("@CodiceEsame" & i, If(i <= dt.Rows.Count, Mid(dt.Rows(i - 1)(0).ToString, 1, 10), ""))
                     .AddWithValue("@DescEsame" & i, If(i <= dt.Rows.Count, Mid(dt.Rows(i - 1)(1).ToString, 1, 120), ""))

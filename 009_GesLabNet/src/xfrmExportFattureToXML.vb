@@ -619,13 +619,13 @@ Public Class xfrmExportFattureToXML
                         ' MP01 = Contante
                         .ModalitaPagamento = "MP01"
                     Case 1
-                        ' MP08 = Assegno
+                        ' MP08 = Carta di pagamento (Bancomat)
                         .ModalitaPagamento = "MP08"
                     Case 2
                         ' MP05 = Bonifico
                         .ModalitaPagamento = "MP05"
                     Case 3
-                        ' MP02 = Assegno circolare
+                        ' MP02 = Assegno
                         .ModalitaPagamento = "MP02"
                 End Select
                 .ImportoPagamento = Formattazione.ReplaceVirgolaDecimali(Formattazione.EliminaPuntiMigliaia(Formattazione.Formatta(Fattura.TotaleDocumento, Formattazione.TipoFor.Generico_2D, "", 2)))

@@ -151,7 +151,7 @@ Partial Public Class ScreensTests
         frm.btnImportaRicetta.PerformClick()
         Assert.Equal("BNCNNA80A41F839X", frm.txtCodFiscPaziente.Text)
         Assert.Equal(30D, CDec(frm.txtTotDocumento.EditValue))
-        frm.rdBancomat.Checked = True
+        frm.rdBonifico.Checked = True
         frm.btnSalvaDocumento.PerformClick()
         frm.Close()
       End Sub)
@@ -160,7 +160,7 @@ Partial Public Class ScreensTests
     Assert.Equal(1, CInt(doc("numDocumento")))
     Assert.Equal("BNCNNA80A41F839X", doc("cfPaziente"))
     Assert.Equal(30D, CDec(doc("importoTicket")))
-    Assert.Equal(1, CInt(doc("TipoPagamento")))
+    Assert.Equal(2, CInt(doc("TipoPagamento")))
     Assert.Equal("89.7", doc("CodiceEsame1"))
     Assert.Equal("Emocromo", doc("DescEsame2"))
     Assert.True(CBool(srv.Leggi("Select EmessaFattura From RicetteErogate Where Nre='1500A0000000002'").Rows(0)(0)))
