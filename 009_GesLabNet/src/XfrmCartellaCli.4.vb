@@ -179,8 +179,10 @@ Partial Public Class XfrmCartellaCli
         CaricaGrigliaPrestazioni()
     End Sub
 
-    Private Sub AggiungiIncasso(ByVal TipoDocumento As Integer, ByVal NumDocumento As Integer, ByVal AnnoDocumento As Integer)
-        Dim frm As New XfrmIncassoPazienti(TipoDocumento, NumDocumento, AnnoDocumento, txtCF.Text)
+    Private Sub AggiungiIncasso(ByVal TipoDocumento As Integer, ByVal NumDocumento As String, ByVal AnnoDocumento As Integer)
+        ' il numero va nel dialogo come testo (l'NRE di una ricetta non è un numero); NumRifPreventivo, intero, tiene solo quello del preventivo
+        Dim frm As New XfrmIncassoPazienti(TipoDocumento, 0, AnnoDocumento, txtCF.Text)
+        frm.txtNumDocumento.Text = NumDocumento
         If frm.ShowDialog() = DialogResult.OK Then
             Dim Tipo As Integer = IIf(frm.rdTipoDocumentoPreventivo.Checked, 2, IIf(frm.rdTipoDocumentoRicetta.Checked, 1, 0))
             EseguiTmp("Insert Into [" & _nomeTabellaIncassiTmp & "]([IdTesta],[TipoDocumento],[dataPagamento],[NotaPagamento],[importo],[TipoPagamento],[NumRifPreventivo],[AnnoRifPreventivo],[IdMedicoEsecutore])" &
@@ -189,7 +191,7 @@ Partial Public Class XfrmCartellaCli
                       New SqlParameter("@dataPagamento", frm.txtData.DateTime), New SqlParameter("@NotaPagamento", frm.txtNote.Text),
                       New SqlParameter("@importo", CDec(Val(frm.txtImporto.EditValue))),
                       New SqlParameter("@TipoPagamento", IIf(frm.rdBancomat.Checked, 1, IIf(frm.rdBonifico.Checked, 2, IIf(frm.rdAssegno.Checked, 3, 0)))),
-                      New SqlParameter("@Num", CInt(Val(frm.txtNumDocumento.Text))), New SqlParameter("@Anno", CInt(Val(frm.txtAnnoDocumento.Text))),
+                      New SqlParameter("@Num", IIf(Tipo = 2, CInt(Val(frm.txtNumDocumento.Text)), 0)), New SqlParameter("@Anno", CInt(Val(frm.txtAnnoDocumento.Text))),
                       New SqlParameter("@IdMedico", CInt(Val(frm.txtMedico.Tag))))
             ' le prestazioni del documento incassato risultano pagate
             EseguiTmp("Update [" & _nomeTabellaPrestazioniTmp & "] Set Pagata=1 Where TipoDocumento=@TipoDocumento And (Nre=@Nre Or isnull(@Nre,'')='')",
@@ -428,14 +430,14 @@ Partial Public Class XfrmCartellaCli
     Private Sub mnuIncasso_Click(sender As Object, e As EventArgs) Handles mnuIncasso.Click
         Dim r As DataRow = RigaPrestazione()
         If r Is Nothing Then
-            AggiungiIncasso(0, 0, 0)
+            AggiungiIncasso(0, "", 0)
         Else
-            AggiungiIncasso(ValoreCampo(Of Integer).Value(r("TipoDocumento"), 0), CInt(Val(r("Nre").ToString)), ValoreCampo(Of Integer).Value(r("AnnoDocumento"), 0))
+            AggiungiIncasso(ValoreCampo(Of Integer).Value(r("TipoDocumento"), 0), r("Nre").ToString, ValoreCampo(Of Integer).Value(r("AnnoDocumento"), 0))
         End If
     End Sub
 
     Private Sub mnuAggiungiIncasso_Click(sender As Object, e As EventArgs) Handles mnuAggiungiIncasso.Click
-        AggiungiIncasso(0, 0, 0)
+        AggiungiIncasso(0, "", 0)
     End Sub
 
     Private Sub mnuEliminaIncasso_Click(sender As Object, e As EventArgs) Handles mnuEliminaIncasso.Click

@@ -21,20 +21,7 @@ Partial Public Class ScreensTests
         frm.btnLoadPreventivi.PerformClick()
         Assert.Equal(1, frm.gridPrestazioni.RowCount)
         frm.tabPanel.SelectedPage = frm.TabPage5
-        ' il dialogo dell'incasso: medico dalla griglia, importo, Salva
-        Using risposta As New Timer With {.Interval = 100}
-          AddHandler risposta.Tick,
-            Sub()
-              Dim incasso = Application.OpenForms.OfType(Of XfrmIncassoPazienti)().FirstOrDefault()
-              If incasso Is Nothing OrElse Not incasso.Visible Then Return
-              risposta.Stop()
-              incasso.txtMedico.PerformButtonClick(incasso.txtMedico.Properties.Buttons(0))
-              incasso.txtImporto.EditValue = 40D
-              incasso.btnSalva.PerformClick()
-            End Sub
-          risposta.Start()
-          frm.mnuAggiungiIncasso.PerformClick()
-        End Using
+        Incassa(AddressOf frm.mnuAggiungiIncasso.PerformClick, 40D)
         Assert.Equal(1, frm.gridPagamenti.RowCount)
         frm.btnStampaEstratto.PerformClick()
         Assert.Contains("Anteprima di stampa", anteprime)
@@ -49,6 +36,24 @@ Partial Public Class ScreensTests
     Assert.Equal(2, CInt(prestazione("TipoDocumento")))
     Assert.Equal("23.20", prestazione("codPrestazione"))
     Assert.Equal(0, srv.Leggi("Select * From CartellaClinica_Pagamenti").Rows.Count)
+  End Sub
+
+  ''' <summary>Il dialogo dell'incasso che il menu apre: medico dalla griglia, importo, bonifico, Salva.</summary>
+  Private Shared Sub Incassa(menu As Action, importo As Decimal)
+    Using risposta As New Timer With {.Interval = 100}
+      AddHandler risposta.Tick,
+        Sub()
+          Dim incasso = Application.OpenForms.OfType(Of XfrmIncassoPazienti)().FirstOrDefault()
+          If incasso Is Nothing OrElse Not incasso.Visible Then Return
+          risposta.Stop()
+          incasso.txtMedico.PerformButtonClick(incasso.txtMedico.Properties.Buttons(0))
+          incasso.txtImporto.EditValue = importo
+          incasso.rdBonifico.Checked = True
+          incasso.btnSalva.PerformClick()
+        End Sub
+      risposta.Start()
+      menu()
+    End Using
   End Sub
 
   <Fact>

@@ -201,8 +201,8 @@ Partial Public Class ScreensTests
     srv.Esegui("Delete From CartellaClinica_Anagrafica;Delete From CartellaClinica_Prestazioni;Delete From RicetteErogate;Delete From RicetteErogateDett")
     SeminaRicetta("1500A0000000003")
     srv.Esegui("Update RicetteErogateDett Set prezzo=22.5, qtaErogata=1 Where codProdPrestErog='89.7';Update RicetteErogateDett Set prezzo=45, qtaErogata=1 Where codProdPrestErog='90.62'")
-    Dim totali As New List(Of Object)
-    Dim piede As String = ""
+    Dim totali As New List(Of Object), pagate As New List(Of Object)
+    Dim piede As String = "", pagamento As DataRow = Nothing
     Esegui(
       Sub(inizio)
         Dim frm = Apri(Of XfrmCartellaCli)(inizio, "Cartella Clinica")
@@ -214,11 +214,20 @@ Partial Public Class ScreensTests
           totali.Add(frm.gridPrestazioni.GetRowCellValue(i, "TotaleRigo"))
         Next
         piede = String.Join("|", frm.grdPrestazioni.Parent.Controls.OfType(Of Label).Select(Function(l) l.Text))
+        ' l'incasso sulla riga della ricetta si riferisce alla ricetta e ne segna pagate le righe
+        frm.gridPrestazioni.FocusedRowHandle = 0
+        Incassa(AddressOf frm.mnuIncasso.PerformClick, 67.5D)
+        For i As Integer = 0 To frm.gridPrestazioni.RowCount - 1
+          pagate.Add(frm.gridPrestazioni.GetRowCellValue(i, "Pagata"))
+        Next
+        pagamento = CType(frm.grdPagamenti.DataSource, DataTable).Rows(0)
         frm.Close()
       End Sub)
     srv.Esegui("Delete From RicetteErogate;Delete From RicetteErogateDett")
     Assert.Equal(New Object() {45D, 22.5D}, totali.ToArray)
     Assert.Contains("Totale: 67,50", piede)
+    Assert.Equal(New Object() {1, 1}, pagate.ToArray)
+    Assert.Equal(New Object() {1, 0, 2}, {pagamento("TipoDocumento"), pagamento("NumRifPreventivo"), pagamento("TipoPagamento")})
   End Sub
 
   <Fact>
