@@ -130,11 +130,12 @@ Public Class XfrmImportaReferto
             While dr.Read()
                 txtMedico.Tag = dr("IdMedico")
                 If Not IsDBNull(dr("Nominativo")) Then txtMedico.Text = dr("Nominativo").ToString
+                CertificatoMedico = Nothing
                 If Not IsDBNull(dr("Certificato")) Then
                     If dr("Certificato").ToString <> "" Then
                         ' Certificato holds the certificate as Base64 text and ChiavePrivata the
                         ' RSA key as XML. The key is attached so the certificate can sign. An
-                        ' empty Certificato leaves CertificatoMedico unchanged.
+                        ' empty Certificato leaves CertificatoMedico Nothing: SalvaReferto then asks the user's store.
                         CertificatoMedico = New X509Certificate2(Convert.FromBase64String(dr("Certificato").ToString()))
                         Dim pk As New RSACryptoServiceProvider
                         pk.FromXmlString(dr("ChiavePrivata").ToString)

@@ -485,6 +485,33 @@ Public Class ServicesTests
   End Sub
 
   <Fact>
+  Public Sub Referto_ImportatoConMedicoSenzaCertificatoDopoUnoCheLoHa_FirmatoColCertificatoSceltoDallUtente()
+    srv.Esegui("Delete From Referti;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
+    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
+    Dim certificato As New X509Certificate2(Convert.FromBase64String(servizi.CertificatoPfx), "", X509KeyStorageFlags.Exportable)
+    srv.Esegui("Update MediciStruttura Set Certificato=@p0, ChiavePrivata=@p1", Convert.ToBase64String(certificato.RawData), CType(certificato.PrivateKey, System.Security.Cryptography.RSA).ToXmlString(True))
+    Dim file As String = Path.Combine(servizi.Dati, "referto.pdf")
+    IO.File.WriteAllBytes(file, PdfSemplice("Esame nella norma"))
+    Esegui(
+      Sub(inizio)
+        Avvio.PremiPulsante(inizio, "Importa Referto")
+        Dim importa = Application.OpenForms.OfType(Of XfrmImportaReferto)().Single()
+        importa.txtMedico.PerformButtonClick(importa.txtMedico.Properties.Buttons(0))
+        srv.Esegui("Update MediciStruttura Set Certificato=NULL, ChiavePrivata=NULL")
+        For Each campo In {importa.txtMedico, importa.txtPaziente, importa.txtModalita, importa.txtClassificazione, importa.txtTipologiaAttivita, importa.txtConfidenzialita}
+          campo.PerformButtonClick(campo.Properties.Buttons(0))
+        Next
+        importa.txtFileReferto.Text = file
+        importa.chkFirma.Checked = True
+        dialoghi(GetType(GesLab.Net.X509Certificate2UI)) = AddressOf ScegliCertificato
+        importa.btnEsegui.PerformClick()
+        If Not importa.IsDisposed Then importa.Close()
+      End Sub)
+    Assert.False(dialoghi.ContainsKey(GetType(GesLab.Net.X509Certificate2UI)))
+    Assert.Contains("/ByteRange", Text.Encoding.ASCII.GetString(CType(srv.Leggi("Select FileRefertoPdf From Referti").Rows(0)(0), Byte())))
+  End Sub
+
+  <Fact>
   Public Sub FileC_RicettaErogataNelGiorno_ScriveAnagraficaEPrestazioniESegnaIlDettaglio()
     srv.Esegui("Delete From RicetteErogate;Delete From RicetteErogateDett")
     srv.Esegui("Insert Into RicetteErogate(IdErogatore,Nre,CfAssistito,CognomeMedico,NomeMedico,CfMedico,CodAsl,statoProcesso,prescrizioneFruita,tipoErogazioneSpec,quotaFissa,Franchigia," &
