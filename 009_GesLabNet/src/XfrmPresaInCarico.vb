@@ -239,6 +239,7 @@ Public Class XfrmPresaInCarico
     ''' button.
     ''' </summary>
     Private Sub PresaInCarico(ByVal Modalita As Integer)
+        If Struttura.PIvaStruttura = "" Then Base.Framework.Messaggi.Critico("Nessuna struttura Selezionata", "Messaggio...") : Exit Sub
         Dim tr As SqlTransaction
         Dim cn As New SqlConnection(GetConnectionString)
         Dim cnLeggi As New SqlConnection(GetConnectionString)

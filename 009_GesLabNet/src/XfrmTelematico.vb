@@ -279,7 +279,7 @@ Public Class XfrmTelematico
     Private Sub btnPrelevaRic_Click(sender As Object, e As EventArgs) Handles btnPrelevaRic.Click
         ' The PIva check applies to both buttons. It is the guard that a facility, and with it bridator
         ' credentials and PIN, has been loaded.
-        If Struttura.PIvaStruttura.ToString = "" Then
+        If Struttura.PIvaStruttura = "" Then
             Messaggi.Critico("Nessuna struttura Selezionata", "Messaggio...")
             Exit Sub
         End If
@@ -291,7 +291,7 @@ Public Class XfrmTelematico
     End Sub
 
     Private Sub btnPrelevaCsv_Click(sender As Object, e As EventArgs) Handles btnPrelevaCsv.Click
-        If Struttura.PIvaStruttura.ToString = "" Then
+        If Struttura.PIvaStruttura = "" Then
             Messaggi.Critico("Nessuna struttura Selezionata", "Messaggio...")
             Exit Sub
         End If

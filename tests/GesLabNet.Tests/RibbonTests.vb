@@ -108,7 +108,7 @@ Partial Public Class ScreensTests
   End Sub
 
   <Fact>
-  Public Sub Ribbon_ScaricaListaErogatoSenzaStruttura_AvvisaELaProceduraContinua()
+  Public Sub Ribbon_ServiziSenzaStruttura_AvvisanoELaProceduraContinua()
     Dim avvio = New Avvio({"Admin", "admin"})
     avvio.AzionePrincipale =
       Sub(inizio)
@@ -117,10 +117,21 @@ Partial Public Class ScreensTests
         frm.btnPrelevaCsv.PerformClick()
         frm.btnPdfTransazioni.PerformClick()
         frm.Close()
+        Avvio.PremiPulsante(inizio, "Ricetta Elettronica")
+        Dim presa = Application.OpenForms.OfType(Of XfrmPresaInCarico)().Single()
+        presa.txtNumRicetta.Text = "0000000401"
+        presa.txtCodFiscPaziente.Text = "RSSMRA80A01F839W"
+        presa.cmdPresaIncarico.PerformClick()
+        presa.Close()
+        Dim telematico = Apri(Of XfrmTelematico)(inizio, "Preleva Ricevuta Invio Spese Sanitarie")
+        telematico.txtProtocollo.Text = "1"
+        telematico.btnPrelevaRic.PerformClick()
+        telematico.btnPrelevaCsv.PerformClick()
+        telematico.Close()
       End Sub
     avvio.Esegui()
-    Assert.Equal(2, avvio.Messaggi.Where(Function(m) m = "Nessuna struttura Selezionata").Count())
-    Assert.Equal(2, avvio.Finestre.Where(Function(f) f = "frmSelezionaStruttura").Count())
+    Assert.Equal(5, avvio.Messaggi.Where(Function(m) m = "Nessuna struttura Selezionata").Count())
+    Assert.Equal(4, avvio.Finestre.Where(Function(f) f = "frmSelezionaStruttura").Count())
   End Sub
 
   <Fact>
