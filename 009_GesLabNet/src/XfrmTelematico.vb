@@ -116,7 +116,7 @@ Public Class XfrmTelematico
 
                     Cursor = Cursors.Default
                     DevExpress.XtraSplashScreen.SplashScreenManager.CloseForm(False)
-                    Process.Start(PercorsoPdf & "Ric_" & txtProtocollo.Text & ".pdf")
+                    If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & (PercorsoPdf & "Ric_" & txtProtocollo.Text & ".pdf").Replace("\", "/") & """") Else Process.Start(PercorsoPdf & "Ric_" & txtProtocollo.Text & ".pdf")
                 Catch ex As Exception
                     Cursor = Cursors.Default
                     DevExpress.XtraSplashScreen.SplashScreenManager.CloseForm(False)
@@ -225,7 +225,7 @@ Public Class XfrmTelematico
                     ExtractFile(percorsoFile)
                     ' The zip is expected to hold a CSV named after the protocol. It is opened
                     ' from PercorsoPdf, where ExtractFile unpacks it, not from PercorsoZIP.
-                    Process.Start(PercorsoPdf & txtProtocollo.Text & ".csv")
+                    If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & (PercorsoPdf & txtProtocollo.Text & ".csv").Replace("\", "/") & """") Else Process.Start(PercorsoPdf & txtProtocollo.Text & ".csv")
                 Catch ex As Exception
                     Cursor = Cursors.Default
                     DevExpress.XtraSplashScreen.SplashScreenManager.CloseForm(False)

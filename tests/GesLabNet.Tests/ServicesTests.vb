@@ -273,7 +273,8 @@ Public Class ServicesTests
     File.Copy(Path.Combine(Radice(), "009_GesLabNet", "src", "XMLSchema", "730_precompilata.xsd"), FileProgramma("XMLSchema", "730_precompilata.xsd"), True)
     ' la ricevuta si stampa col layout che la compilazione mette in Report\ accanto al programma
     File.Copy(Path.Combine(Path.GetDirectoryName(GetType(ServicesTests).Assembly.Location), "Report", "rptRicevutaInvio.repx"), FileProgramma("Report", "rptRicevutaInvio.repx"), True)
-    Dim protocollo As String = Nothing
+    Dim protocollo As String = Nothing, ricevutaAperta As String = Nothing, aperto As String = Path.Combine(servizi.Dati, "aperto.txt")
+    File.Delete(aperto)
     Esegui(
       Sub(inizio)
         Dim frm = Apri(Of XfrmExport)(inizio)
@@ -284,12 +285,18 @@ Public Class ServicesTests
         Dim telematico = Apri(Of XfrmTelematico)(inizio)
         telematico.txtProtocollo.Text = protocollo
         telematico.btnPrelevaRic.PerformClick()
+        Attendi(Function() File.Exists(aperto))
+        ricevutaAperta = File.ReadAllText(aperto).Trim()
+        File.Delete(aperto)
         telematico.btnPrelevaCsv.PerformClick()
+        Attendi(Function() File.Exists(aperto))
         telematico.Close()
         frm.Close()
       End Sub)
     Assert.Equal(2, CInt(srv.Leggi("Select count(*) From DocumentiFiscali Where Trasferito=1 And ProtocolloInvio=@p0", protocollo).Rows(0)(0)))
     Assert.Contains("Documenti ricevuti 2", File.ReadAllText(FileProgramma("Pdf", "Ric_" & protocollo & ".pdf")))
+    Assert.Equal(FileProgramma("Pdf", "Ric_" & protocollo & ".pdf"), ricevutaAperta)
+    Assert.Equal(FileProgramma("Pdf", protocollo & ".csv"), File.ReadAllText(aperto).Trim())
     Dim errori As String() = File.ReadAllLines(FileProgramma("Pdf", protocollo & ".csv"))
     Assert.Equal(2, errori.Length)
     Assert.StartsWith("2;2;CF001;", errori(1))
