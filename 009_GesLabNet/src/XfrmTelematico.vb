@@ -116,7 +116,7 @@ Public Class XfrmTelematico
 
                     Cursor = Cursors.Default
                     DevExpress.XtraSplashScreen.SplashScreenManager.CloseForm(False)
-                    Process.Start(PercorsoPdf & "Ric_" & txtProtocollo.Text & ".pdf")
+                    If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & (PercorsoPdf & "Ric_" & txtProtocollo.Text & ".pdf").Replace("\", "/") & """") Else Process.Start(PercorsoPdf & "Ric_" & txtProtocollo.Text & ".pdf")
                 Catch ex As Exception
                     Cursor = Cursors.Default
                     DevExpress.XtraSplashScreen.SplashScreenManager.CloseForm(False)
@@ -225,7 +225,7 @@ Public Class XfrmTelematico
                     ExtractFile(percorsoFile)
                     ' The zip is expected to hold a CSV named after the protocol. It is opened
                     ' from PercorsoPdf, where ExtractFile unpacks it, not from PercorsoZIP.
-                    Process.Start(PercorsoPdf & txtProtocollo.Text & ".csv")
+                    If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & (PercorsoPdf & txtProtocollo.Text & ".csv").Replace("\", "/") & """") Else Process.Start(PercorsoPdf & txtProtocollo.Text & ".csv")
                 Catch ex As Exception
                     Cursor = Cursors.Default
                     DevExpress.XtraSplashScreen.SplashScreenManager.CloseForm(False)
@@ -279,7 +279,7 @@ Public Class XfrmTelematico
     Private Sub btnPrelevaRic_Click(sender As Object, e As EventArgs) Handles btnPrelevaRic.Click
         ' The PIva check applies to both buttons. It is the guard that a facility, and with it bridator
         ' credentials and PIN, has been loaded.
-        If Struttura.PIvaStruttura.ToString = "" Then
+        If Struttura.PIvaStruttura = "" Then
             Messaggi.Critico("Nessuna struttura Selezionata", "Messaggio...")
             Exit Sub
         End If
@@ -291,7 +291,7 @@ Public Class XfrmTelematico
     End Sub
 
     Private Sub btnPrelevaCsv_Click(sender As Object, e As EventArgs) Handles btnPrelevaCsv.Click
-        If Struttura.PIvaStruttura.ToString = "" Then
+        If Struttura.PIvaStruttura = "" Then
             Messaggi.Critico("Nessuna struttura Selezionata", "Messaggio...")
             Exit Sub
         End If
