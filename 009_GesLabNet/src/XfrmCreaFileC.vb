@@ -52,7 +52,7 @@ Public Class XfrmCreaFileC
     ''' branch code is required only when Utente.IdAzienda is not 0, and without it the form closes.
     ''' </summary>
     Private Sub btnCreaFile_Click(sender As Object, e As EventArgs) Handles btnCreaFile.Click
-        If Struttura.PIvaStruttura.ToString() = "" Then
+        If Struttura.PIvaStruttura = "" Then
             Messaggi.Avviso("Nessuna struttura Selezionata", "Messaggio...")
             Exit Sub
         End If

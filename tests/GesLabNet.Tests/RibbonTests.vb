@@ -128,10 +128,13 @@ Partial Public Class ScreensTests
         telematico.btnPrelevaRic.PerformClick()
         telematico.btnPrelevaCsv.PerformClick()
         telematico.Close()
+        Dim fileC = Apri(Of XfrmCreaFileC)(inizio, "Crea file x Sinfonia")
+        fileC.btnCreaFile.PerformClick()
+        fileC.Close()
       End Sub
     avvio.Esegui()
-    Assert.Equal(5, avvio.Messaggi.Where(Function(m) m = "Nessuna struttura Selezionata").Count())
-    Assert.Equal(4, avvio.Finestre.Where(Function(f) f = "frmSelezionaStruttura").Count())
+    Assert.Equal(6, avvio.Messaggi.Where(Function(m) m = "Nessuna struttura Selezionata").Count())
+    Assert.Equal(5, avvio.Finestre.Where(Function(f) f = "frmSelezionaStruttura").Count())
   End Sub
 
   <Fact>
