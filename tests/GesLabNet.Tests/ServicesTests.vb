@@ -354,6 +354,17 @@ Public Class ServicesTests
     Assert.Equal($"http://127.0.0.1:{servizi.Porta}/download/geslab.net/", File.ReadAllText(Path.Combine(servizi.Dati, "aperto.txt")).Trim())
   End Sub
 
+  ''' <summary>La maschera della notifica CUP più recente, figlia di frmInizio.</summary>
+  Private Function ApriNotificaCUP(inizio As frmInizio) As XfrmAppuntamentoCUP
+    Dim frm As New XfrmAppuntamentoCUP
+    frm.impostaIdNotifica = CInt(srv.Leggi("Select max(idProg) From NotificheCUPTestata").Rows(0)(0))
+    m_ChildFormNumber += 1
+    frm.MdiParent = inizio
+    frm.Show()
+    Attendi(Function() frm.Visible)
+    Return frm
+  End Function
+
   <Fact>
   Public Sub NotificaCUP_AppuntamentoSalvato_PrendeInCaricoLaRicettaSulServizio()
     servizi.Prescrivi("1500A0000000301", "RSSMRA80A01F839W", "89.7|Visita generale|25.50")
@@ -365,12 +376,7 @@ Public Class ServicesTests
                "Values((Select max(idProg) From NotificheCUPTestata),'PR123','ACC9','89.7','1500A0000000301',@p0)", Date.Today.AddDays(1).AddHours(9))
     Esegui(
       Sub(inizio)
-        Dim frm As New XfrmAppuntamentoCUP
-        frm.impostaIdNotifica = CInt(srv.Leggi("Select max(idProg) From NotificheCUPTestata").Rows(0)(0))
-        m_ChildFormNumber += 1
-        frm.MdiParent = inizio
-        frm.Show()
-        Attendi(Function() frm.Visible)
+        Dim frm = ApriNotificaCUP(inizio)
         Assert.Equal("PR123", frm.txtbookingCode.Text)
         frm.btnSalva.PerformClick()
         If Not frm.IsDisposed Then frm.Close()
@@ -393,12 +399,7 @@ Public Class ServicesTests
                "Values((Select max(idProg) From NotificheCUPTestata),'PR302','ACC302','89.7','1500A0000000302',@p0)", Date.Today.AddDays(1).AddHours(10))
     Esegui(
       Sub(inizio)
-        Dim frm As New XfrmAppuntamentoCUP
-        frm.impostaIdNotifica = CInt(srv.Leggi("Select max(idProg) From NotificheCUPTestata").Rows(0)(0))
-        m_ChildFormNumber += 1
-        frm.MdiParent = inizio
-        frm.Show()
-        Attendi(Function() frm.Visible)
+        Dim frm = ApriNotificaCUP(inizio)
         ' il medico si sceglie dall'elenco della colonna, come con il mouse
         frm.gridVista.CurrentCell = frm.gridVista.Rows(0).Cells("dettMedico")
         frm.gridVista.BeginEdit(True)
