@@ -8,6 +8,39 @@ Imports GesLab.Net
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
+''' Gli stand-in di stubs/ che i test avviano (dotnet sulla dll della build Release) su una porta libera;
+''' Avvia attende che la porta data risponda (30 s).
+''' </summary>
+Public Module StandIn
+  Public Function PortaLibera() As Integer
+    Dim l As New TcpListener(IPAddress.Loopback, 0)
+    l.Start()
+    PortaLibera = CType(l.LocalEndpoint, IPEndPoint).Port
+    l.Stop()
+  End Function
+
+  Public Function Avvia(cartella As String, dll As String, argomenti As String, porta As Integer) As Process
+    Dim radice As String = Path.GetDirectoryName(GetType(ServerSql).Assembly.Location)
+    Do Until File.Exists(Path.Combine(radice, "GesLab.sln"))
+      radice = Path.GetDirectoryName(radice)
+    Loop
+    Dim percorso As String = Path.Combine(radice, "stubs", cartella, "bin", "Release", "net10.0", dll)
+    Dim server As Process = Process.Start(New ProcessStartInfo("dotnet", $"""{percorso}"" {argomenti}") With {.UseShellExecute = False})
+    Dim inizio As Date = Now
+    Do
+      Try
+        Using c As New TcpClient("127.0.0.1", porta)
+        End Using
+        Return server
+      Catch ex As SocketException
+        If (Now - inizio).TotalSeconds > 30 Then server.Kill() : Throw
+        Thread.Sleep(200)
+      End Try
+    Loop
+  End Function
+End Module
+
+''' <summary>
 ''' Stand-in SQL Server vuoto su una porta libera; GesLab.Ini accanto al programma (Application.StartupPath)
 ''' punta a questo server. Alla fine il server si ferma e GesLab.Ini torna com'era.
 ''' </summary>
@@ -22,28 +55,9 @@ Public Class ServerSql
   Public ReadOnly Porta As Integer
 
   Public Sub New()
-    Dim l As New TcpListener(IPAddress.Loopback, 0)
-    l.Start()
-    Porta = CType(l.LocalEndpoint, IPEndPoint).Port
-    l.Stop()
+    Porta = StandIn.PortaLibera()
     Directory.CreateDirectory(cartellaDati)
-    Dim radice As String = Path.GetDirectoryName(GetType(ServerSql).Assembly.Location)
-    Do Until File.Exists(Path.Combine(radice, "GesLab.sln"))
-      radice = Path.GetDirectoryName(radice)
-    Loop
-    Dim dll As String = Path.Combine(radice, "stubs", "SqlServer", "bin", "Release", "net10.0", "SqlServerStub.dll")
-    server = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --port {Porta} --data ""{cartellaDati}""") With {.UseShellExecute = False})
-    Dim inizio As Date = Now
-    Do
-      Try
-        Using c As New TcpClient("127.0.0.1", Porta)
-        End Using
-        Exit Do
-      Catch ex As SocketException
-        If (Now - inizio).TotalSeconds > 30 Then Throw
-        Thread.Sleep(200)
-      End Try
-    Loop
+    server = StandIn.Avvia("SqlServer", "SqlServerStub.dll", $"--port {Porta} --data ""{cartellaDati}""", Porta)
     If File.Exists(fileIni) Then iniPrecedente = File.ReadAllText(fileIni)
     File.WriteAllText(fileIni, $"Server=127.0.0.1,{Porta}{vbCrLf}User=sa{vbCrLf}")
   End Sub

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Net.Sockets
 Imports System.Threading
 Imports GesLab.Net
 
@@ -14,31 +13,11 @@ Public Class EmailTests
   Public Sub Email_InviaConAllegato_ArrivaAlServerSmtp()
     Dim dati As String = Path.Combine(Path.GetTempPath(), "posta_" & Guid.NewGuid.ToString("N"))
     Directory.CreateDirectory(Path.Combine(dati, "Temp"))
-    Dim radice As String = Path.GetDirectoryName(GetType(EmailTests).Assembly.Location)
-    Do Until File.Exists(Path.Combine(radice, "GesLab.sln"))
-      radice = Path.GetDirectoryName(radice)
-    Loop
-    Dim dll As String = Path.Combine(radice, "stubs", "Services", "bin", "Release", "net10.0", "ServicesStub.dll")
-    Dim l As New TcpListener(Net.IPAddress.Loopback, 0)
-    l.Start()
-    Dim porta As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-    l.Stop()
-    Dim server As Process = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --port {porta} --data ""{dati}"" --smtp 25") With {.UseShellExecute = False})
+    Dim server As Process = StandIn.Avvia("Services", "ServicesStub.dll", $"--port {StandIn.PortaLibera()} --data ""{dati}"" --smtp 25", 25)
     Dim conf As String = Path.Combine(Application.StartupPath, "ConfEmail.Ini")
     Dim cartella As String = Environment.CurrentDirectory
     Dim messaggi As New List(Of String)
     Try
-      Dim inizio As Date = Now
-      Do
-        Try
-          Using c As New TcpClient("127.0.0.1", 25)
-          End Using
-          Exit Do
-        Catch ex As SocketException
-          If (Now - inizio).TotalSeconds > 30 Then Throw
-          Thread.Sleep(200)
-        End Try
-      Loop
       File.WriteAllText(conf, $"NOME=Laboratorio{vbCrLf}EMAIL=laboratorio@geslab.local{vbCrLf}SMTP=127.0.0.1{vbCrLf}")
       Dim allegato As String = Path.Combine(dati, "referto.txt")
       File.WriteAllText(allegato, "referto di prova")

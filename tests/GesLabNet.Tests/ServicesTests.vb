@@ -1,6 +1,5 @@
 Imports System.IO
 Imports System.Net
-Imports System.Net.Sockets
 Imports System.Security.Cryptography.X509Certificates
 Imports System.Threading
 Imports GesLab.Net
@@ -20,10 +19,6 @@ Public Class ServerServizi
   Public ReadOnly CertificatoPfx As String
 
   Public Sub New()
-    Dim radice As String = Path.GetDirectoryName(GetType(ServerServizi).Assembly.Location)
-    Do Until File.Exists(Path.Combine(radice, "GesLab.sln"))
-      radice = Path.GetDirectoryName(radice)
-    Loop
     Directory.CreateDirectory(Path.Combine(Dati, "dem"))
     Dim cer As String = Path.Combine(Application.StartupPath, "Cer")
     Directory.CreateDirectory(cer)
@@ -47,27 +42,8 @@ Public Class ServerServizi
     File.WriteAllText(Path.Combine(Dati, "xdg-open"), $"#!/bin/sh{vbLf}echo ""$1"" > ""{Dati}/aperto.txt""{vbLf}")
     Process.Start("chmod", $"+x ""{Dati}/xdg-open""").WaitForExit()
     Environment.SetEnvironmentVariable("PATH", Dati & ":" & Environment.GetEnvironmentVariable("PATH"))
-    Dim dll As String = Path.Combine(radice, "stubs", "Services", "bin", "Release", "net10.0", "ServicesStub.dll")
-    server = Process.Start(New ProcessStartInfo("dotnet", $"""{dll}"" --port {Porta} --data ""{Dati}"" --smtp {PortaSmtp}") With {.UseShellExecute = False})
-    Dim inizio As Date = Now
-    Do
-      Try
-        Using c As New TcpClient("127.0.0.1", PortaSmtp)
-        End Using
-        Exit Do
-      Catch ex As SocketException
-        If (Now - inizio).TotalSeconds > 30 Then Throw
-        Thread.Sleep(200)
-      End Try
-    Loop
+    server = StandIn.Avvia("Services", "ServicesStub.dll", $"--port {Porta} --data ""{Dati}"" --smtp {PortaSmtp}", PortaSmtp)
   End Sub
-
-  Private Shared Function PortaLibera() As Integer
-    Dim l As New TcpListener(IPAddress.Loopback, 0)
-    l.Start()
-    PortaLibera = CType(l.LocalEndpoint, IPEndPoint).Port
-    l.Stop()
-  End Function
 
   Private Shared Sub OpenSsl(argomenti As String)
     Using p As Process = Process.Start(New ProcessStartInfo("openssl", argomenti) With {.UseShellExecute = False, .RedirectStandardError = True})
@@ -499,13 +475,18 @@ Public Class ServicesTests
     Return Text.Encoding.ASCII.GetBytes(pdf.ToString())
   End Function
 
-  <Fact>
-  Public Sub Referto_ImportatoEFirmatoColCertificatoDelMedico_SalvatoDaInviare()
+  ''' <summary>Nessun referto, il paziente Rossi Mario e il medico col certificato del responsabile d'invio (Certificato, ChiavePrivata).</summary>
+  Private Sub MedicoColCertificato()
     srv.Esegui("Delete From Referti;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
     srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
-    Dim certificato As New System.Security.Cryptography.X509Certificates.X509Certificate2(Convert.FromBase64String(servizi.CertificatoPfx), "", System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.Exportable)
+    Dim certificato As New X509Certificate2(Convert.FromBase64String(servizi.CertificatoPfx), "", X509KeyStorageFlags.Exportable)
     srv.Esegui("Update MediciStruttura Set CodiceFiscale='VRDLCU70A01F839G', Certificato=@p0, ChiavePrivata=@p1",
                Convert.ToBase64String(certificato.RawData), CType(certificato.PrivateKey, System.Security.Cryptography.RSA).ToXmlString(True))
+  End Sub
+
+  <Fact>
+  Public Sub Referto_ImportatoEFirmatoColCertificatoDelMedico_SalvatoDaInviare()
+    MedicoColCertificato()
     Dim file As String = Path.Combine(servizi.Dati, "referto.pdf")
     IO.File.WriteAllBytes(file, PdfSemplice("Esame nella norma"))
     Esegui(
@@ -530,10 +511,7 @@ Public Class ServicesTests
 
   <Fact>
   Public Sub Referto_ImportatoConMedicoSenzaCertificatoDopoUnoCheLoHa_FirmatoColCertificatoSceltoDallUtente()
-    srv.Esegui("Delete From Referti;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
-    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
-    Dim certificato As New X509Certificate2(Convert.FromBase64String(servizi.CertificatoPfx), "", X509KeyStorageFlags.Exportable)
-    srv.Esegui("Update MediciStruttura Set Certificato=@p0, ChiavePrivata=@p1", Convert.ToBase64String(certificato.RawData), CType(certificato.PrivateKey, System.Security.Cryptography.RSA).ToXmlString(True))
+    MedicoColCertificato()
     Dim file As String = Path.Combine(servizi.Dati, "referto.pdf")
     IO.File.WriteAllBytes(file, PdfSemplice("Esame nella norma"))
     Esegui(
@@ -706,11 +684,7 @@ Public Class ServicesTests
 
   <Fact>
   Public Sub Referto_PazienteSceltoNellaMaschera_SalvatoEFirmatoColCertificatoDelMedico()
-    srv.Esegui("Delete From Referti;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
-    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
-    Dim certificato As New System.Security.Cryptography.X509Certificates.X509Certificate2(Convert.FromBase64String(servizi.CertificatoPfx), "", System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.Exportable)
-    srv.Esegui("Update MediciStruttura Set CodiceFiscale='VRDLCU70A01F839G', Certificato=@p0, ChiavePrivata=@p1",
-               Convert.ToBase64String(certificato.RawData), CType(certificato.PrivateKey, System.Security.Cryptography.RSA).ToXmlString(True))
+    MedicoColCertificato()
     dialoghi(GetType(XfrmEditReferto)) = Sub(f) CType(f, XfrmEditReferto).btnConferma.PerformClick()
     Esegui(
       Sub(inizio)
@@ -733,10 +707,7 @@ Public Class ServicesTests
 
   <Fact>
   Public Sub Referto_MedicoSenzaCertificatoDopoUnoCheLoHa_FirmatoColCertificatoSceltoDallUtente()
-    srv.Esegui("Delete From Referti;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
-    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
-    Dim certificato As New X509Certificate2(Convert.FromBase64String(servizi.CertificatoPfx), "", X509KeyStorageFlags.Exportable)
-    srv.Esegui("Update MediciStruttura Set Certificato=@p0, ChiavePrivata=@p1", Convert.ToBase64String(certificato.RawData), CType(certificato.PrivateKey, System.Security.Cryptography.RSA).ToXmlString(True))
+    MedicoColCertificato()
     dialoghi(GetType(XfrmEditReferto)) = Sub(f) CType(f, XfrmEditReferto).btnConferma.PerformClick()
     Esegui(
       Sub(inizio)
