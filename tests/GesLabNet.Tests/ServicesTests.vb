@@ -484,8 +484,11 @@ Public Class ServicesTests
                Convert.ToBase64String(certificato.RawData), CType(certificato.PrivateKey, System.Security.Cryptography.RSA).ToXmlString(True))
   End Sub
 
-  <Fact>
-  Public Sub Referto_ImportatoEFirmatoColCertificatoDelMedico_SalvatoDaInviare()
+  ''' <summary>
+  ''' Importa Referto dal ribbon sul medico col certificato: prima (se data) agisce sulla maschera aperta, poi i campi dai
+  ''' loro elenchi, il PDF, Firma e Procedi. Restituisce il referto salvato.
+  ''' </summary>
+  Private Function ImportaReferto(prima As Action(Of XfrmImportaReferto)) As DataRow
     MedicoColCertificato()
     Dim file As String = Path.Combine(servizi.Dati, "referto.pdf")
     IO.File.WriteAllBytes(file, PdfSemplice("Esame nella norma"))
@@ -493,6 +496,7 @@ Public Class ServicesTests
       Sub(inizio)
         Avvio.PremiPulsante(inizio, "Importa Referto")
         Dim importa = Application.OpenForms.OfType(Of XfrmImportaReferto)().Single()
+        prima?.Invoke(importa)
         For Each campo In {importa.txtMedico, importa.txtPaziente, importa.txtModalita, importa.txtClassificazione, importa.txtTipologiaAttivita, importa.txtConfidenzialita}
           campo.PerformButtonClick(campo.Properties.Buttons(0))
         Next
@@ -501,7 +505,12 @@ Public Class ServicesTests
         importa.btnEsegui.PerformClick()
         If Not importa.IsDisposed Then importa.Close()
       End Sub)
-    Dim referto As DataRow = srv.Leggi("Select * From Referti").Rows(0)
+    Return srv.Leggi("Select * From Referti").Rows(0)
+  End Function
+
+  <Fact>
+  Public Sub Referto_ImportatoEFirmatoColCertificatoDelMedico_SalvatoDaInviare()
+    Dim referto As DataRow = ImportaReferto(Nothing)
     Assert.Equal("RSSMRA80A01F839W", referto("CFPaziente"))
     Assert.False(CBool(referto("Inviato")))
     Dim pdf As String = Text.Encoding.ASCII.GetString(CType(referto("FileRefertoPdf"), Byte()))
@@ -511,26 +520,14 @@ Public Class ServicesTests
 
   <Fact>
   Public Sub Referto_ImportatoConMedicoSenzaCertificatoDopoUnoCheLoHa_FirmatoColCertificatoSceltoDallUtente()
-    MedicoColCertificato()
-    Dim file As String = Path.Combine(servizi.Dati, "referto.pdf")
-    IO.File.WriteAllBytes(file, PdfSemplice("Esame nella norma"))
-    Esegui(
-      Sub(inizio)
-        Avvio.PremiPulsante(inizio, "Importa Referto")
-        Dim importa = Application.OpenForms.OfType(Of XfrmImportaReferto)().Single()
+    Dim referto As DataRow = ImportaReferto(
+      Sub(importa)
         importa.txtMedico.PerformButtonClick(importa.txtMedico.Properties.Buttons(0))
         srv.Esegui("Update MediciStruttura Set Certificato=NULL, ChiavePrivata=NULL")
-        For Each campo In {importa.txtMedico, importa.txtPaziente, importa.txtModalita, importa.txtClassificazione, importa.txtTipologiaAttivita, importa.txtConfidenzialita}
-          campo.PerformButtonClick(campo.Properties.Buttons(0))
-        Next
-        importa.txtFileReferto.Text = file
-        importa.chkFirma.Checked = True
         dialoghi(GetType(GesLab.Net.X509Certificate2UI)) = AddressOf ScegliCertificato
-        importa.btnEsegui.PerformClick()
-        If Not importa.IsDisposed Then importa.Close()
       End Sub)
     Assert.False(dialoghi.ContainsKey(GetType(GesLab.Net.X509Certificate2UI)))
-    Assert.Contains("/ByteRange", Text.Encoding.ASCII.GetString(CType(srv.Leggi("Select FileRefertoPdf From Referti").Rows(0)(0), Byte())))
+    Assert.Contains("/ByteRange", Text.Encoding.ASCII.GetString(CType(referto("FileRefertoPdf"), Byte())))
   End Sub
 
   <Fact>
