@@ -323,9 +323,11 @@ Partial Public Class XfrmGestioneRicetta
             chkNonACarico.Checked = .ACaricoSSN
             lblTipoRicetta.Text = .TipoRicetta
             ' CInt gives the Integer of the combos' keys (CodProcesso, IdMedico); a Double does not
-            ' match them under Mono.
+            ' match them under Mono. A key that no item holds leaves no selection (Mono selects the first item).
             cmbprocesso.SelectedValue = CInt(.statoProcesso)
+            If cmbprocesso.SelectedValue <> CInt(.statoProcesso) Then cmbprocesso.SelectedIndex = -1
             cmbMedici.SelectedValue = CInt(.IdMedicoEsecutore)
+            If cmbMedici.SelectedValue <> CInt(.IdMedicoEsecutore) Then cmbMedici.SelectedIndex = -1
             chkEmessaFattura.Checked = .EmessaFattura
             chkFileC.Checked = .InviatoFileC
             chkFileXML.Checked = .InviatoFileXML

@@ -21,8 +21,9 @@ Partial Public Class XfrmGestioneRicetta
         chkFileC.Checked = False
         chkFileXML.Checked = False
         chkEmessoReferto.Checked = False
-        cmbprocesso.SelectedIndex = -1
-        cmbMedici.SelectedIndex = -1
+        ' twice: under Mono the first -1 moves a bound list back to its first item
+        cmbprocesso.SelectedIndex = -1 : cmbprocesso.SelectedIndex = -1
+        cmbMedici.SelectedIndex = -1 : cmbMedici.SelectedIndex = -1
         cmbTipoErogazione.SelectedIndex = -1
         lblPresaInCarico.Text = ""
         lblErogazione.Text = ""

@@ -139,6 +139,38 @@ Partial Public Class ScreensTests
   End Sub
 
   <Fact>
+  Public Sub GestioneRicetta_SenzaMedicoDopoUnaConMedico_NonNeMostraNeSalvaUnoEAzzeraSvuotaLeListe()
+    srv.Esegui("Insert Into MediciStruttura(idStruttura,Nominativo) Values(1,'Dott. Verdi')")
+    SeminaRicetta("1500A0000000004")
+    SeminaRicetta("1500A0000000005")
+    ' spedite un mese fa, perché le ricerche degli altri test non le scelgano; la seconda con stato e medico che le liste non hanno
+    srv.Esegui("Update RicetteErogate Set dataSpedizione=@p0, statoProcesso=0, IdMedicoEsecutore=0 Where Nre In ('1500A0000000004','1500A0000000005')", Date.Today.AddDays(-30))
+    srv.Esegui("Update RicetteErogate Set statoProcesso=4, IdMedicoEsecutore=(Select max(idMedico) From MediciStruttura) Where Nre='1500A0000000004'")
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmGestioneRicetta)(inizio, "Prescrizioni")
+        ' il numero scritto e il campo lasciato (Validating)
+        Dim carica = Sub(numero As String)
+                       frm.txtPrecodiceRicetta.Text = "1500A"
+                       frm.txtNumRicetta.Text = numero
+                       frm.ValidateChildren()
+                     End Sub
+        carica("0000000004")
+        carica("0000000005")
+        Assert.Equal("BNCNNA80A41F839X", frm.txtCodFiscPaziente.Text)
+        Assert.Equal({-1, -1}, {frm.cmbprocesso.SelectedIndex, frm.cmbMedici.SelectedIndex})
+        frm.btnSalvaRicetta.PerformClick()
+        carica("0000000004")
+        frm.btnAzzera.PerformClick()
+        Assert.Equal({-1, -1}, {frm.cmbprocesso.SelectedIndex, frm.cmbMedici.SelectedIndex})
+        frm.Close()
+      End Sub)
+    srv.Esegui("Delete From MediciStruttura Where Nominativo='Dott. Verdi'")
+    Dim salvata As DataRow = srv.Leggi("Select statoProcesso, IdMedicoEsecutore From RicetteErogate Where Nre='1500A0000000005'").Rows(0)
+    Assert.Equal({0, 0}, {CInt(salvata(0)), CInt(salvata(1))})
+  End Sub
+
+  <Fact>
   Public Sub DocumentiFiscali_AcquisisceRicettaESalva_ScriveLaFatturaESegnaLaRicetta()
     SeminaRicetta("1500A0000000002")
     srv.Esegui("Update RicetteErogateDett Set statoPresc=2, qtaErogata=1 Where Nre='1500A0000000002'")
