@@ -281,8 +281,9 @@ Partial Public Class xfrmDocumentiFiscali
         Dim link As New DevExpress.XtraPrinting.PrintableComponentLink(New DevExpress.XtraPrinting.PrintingSystem())
         link.Component = gridVista
         Dim pnfHF As DevExpress.XtraPrinting.PageHeaderFooter = TryCast(link.PageHeaderFooter, DevExpress.XtraPrinting.PageHeaderFooter)
-        pnfHF.Header.Content.AddRange(New String() {Struttura.NomeStruttura, rdTipoDocumento.Text & " n. " & txtProgressivo.Text & IIf(txtReparto.Text <> "", "/" & txtReparto.Text, "") & " del " & txtData.DateTime.ToString("dd/MM/yyyy"),
-                                      txtNominativo.Text & " - " & txtCodFiscPaziente.Text, "Totale documento: " & Format(Val(txtTotDocumento.EditValue), "0.00")})
+        ' three parts (left, centre, right): the total goes on a second line under the document's number
+        pnfHF.Header.Content.AddRange(New String() {Struttura.NomeStruttura, rdTipoDocumento.Text & " n. " & txtProgressivo.Text & IIf(txtReparto.Text <> "", "/" & txtReparto.Text, "") & " del " & txtData.DateTime.ToString("dd/MM/yyyy") &
+                                      vbCrLf & "Totale documento: " & Format(Val(txtTotDocumento.EditValue), "0.00"), txtNominativo.Text & " - " & txtCodFiscPaziente.Text})
         link.CreateDocument()
         link.ShowPreviewDialog()
     End Sub

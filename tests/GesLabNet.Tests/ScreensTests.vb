@@ -11,6 +11,7 @@ Partial Public Class ScreensTests
 
   Private ReadOnly srv As ServerSql
   Private ReadOnly anteprime As New List(Of String)
+  Private ReadOnly pagine As New List(Of String)
   Private Shared portaPreparata As Integer
   Private ReadOnly risposti As New HashSet(Of Form)
 
@@ -66,7 +67,11 @@ Partial Public Class ScreensTests
       ElseIf f.Text.StartsWith("Anteprima") AndAlso f.Visible AndAlso f.IsHandleCreated Then
         risposti.Add(f)
         anteprime.Add(f.Text)
-        f.BeginInvoke(Sub() f.Close())
+        ' il testo di ogni pagina mostrata (descrizione delle immagini)
+        f.BeginInvoke(Sub()
+                        pagine.AddRange(f.Controls.OfType(Of FlowLayoutPanel).SelectMany(Function(p) p.Controls.OfType(Of PictureBox)).Select(Function(p) p.AccessibleDescription))
+                        f.Close()
+                      End Sub)
       End If
     Next
   End Sub
@@ -197,6 +202,7 @@ Partial Public Class ScreensTests
     Assert.Equal("Emocromo", doc("DescEsame2"))
     Assert.True(CBool(srv.Leggi("Select EmessaFattura From RicetteErogate Where Nre='1500A0000000002'").Rows(0)(0)))
     Assert.NotEmpty(anteprime)
+    Assert.Contains("Fattura n. 1 del " & Date.Today.ToString("dd/MM/yyyy") & vbLf & "Totale documento: 30,00", pagine(0))
   End Sub
 
   <Fact>

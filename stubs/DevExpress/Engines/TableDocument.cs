@@ -19,7 +19,7 @@ namespace DevExpress.XtraPrinting
 {
     internal sealed class TableDocument
     {
-        public string[] Header = new string[0];       // left, centre, right parts; tokens [Page #], [Pages #], [Date Printed]
+        public string[] Header = new string[0];       // left, centre, right parts of one or more lines; tokens [Page #], [Pages #], [Date Printed]
         public string[] Notes = new string[0];        // lines printed above the table (report title, parameters)
         public List<string> Captions = new List<string>();
         public List<float> Widths = new List<float>();
@@ -59,6 +59,8 @@ namespace DevExpress.XtraPrinting
         float PageW { get { return Landscape ? 842f : 595f; } }
         float PageH { get { return Landscape ? 595f : 842f; } }
 
+        static string[] Lines(string s) { return (s ?? "").Replace("\r\n", "\n").Split('\n'); }
+
         static float Measure(string s, bool bold) { return s.Length * FontSize * (bold ? 0.56f : 0.52f); }
 
         static string Fit(string s, float w, bool bold)
@@ -80,7 +82,7 @@ namespace DevExpress.XtraPrinting
             while (first || row < Rows.Count)
             {
                 var ops = new List<Op>();
-                float y = Margin + RowH + (Header.Any(h => !string.IsNullOrEmpty(h)) ? RowH : 0);
+                float y = Margin + RowH + (Header.Any(h => !string.IsNullOrEmpty(h)) ? RowH * Header.Take(3).Max(h => Lines(h).Length) : 0);
                 if (first)
                 {
                     foreach (var n in Notes) { ops.Add(new Op { X = Margin, Y = y, W = usable, Text = Fit(n, usable, true), Bold = true }); y += RowH; }
@@ -125,7 +127,9 @@ namespace DevExpress.XtraPrinting
                          .Replace("[Pages #]", pages.Count.ToString()).Replace("[Date Printed]", DateTime.Now.ToShortDateString())
                          .Replace("[Time Printed]", DateTime.Now.ToShortTimeString());
                     if (Header.Length == 1) i = 1; // a single part is centred
-                    pages[p].Insert(0, new Op { X = Margin, Y = Margin, W = usable, Text = Fit(t, usable / 3, false), Center = i == 1, Right = i == 2 });
+                    var lines = Lines(t);
+                    for (int k = 0; k < lines.Length; k++)
+                        pages[p].Insert(k, new Op { X = Margin, Y = Margin + k * RowH, W = usable, Text = Fit(lines[k], usable / 3, false), Center = i == 1, Right = i == 2 });
                 }
             }
             return pages;
@@ -180,7 +184,7 @@ namespace DevExpress.XtraPrinting
                 var bmp = new Bitmap((int)(PageW * 96 / 72), (int)(PageH * 96 / 72));
                 bmp.SetResolution(96, 96);
                 using (var g = Graphics.FromImage(bmp)) { g.Clear(Color.White); DrawPage(g, ops, 96f / 72); }
-                pagesPanel.Controls.Add(new PictureBox { Image = bmp, SizeMode = PictureBoxSizeMode.AutoSize, Margin = new Padding(10) });
+                pagesPanel.Controls.Add(new PictureBox { Image = bmp, SizeMode = PictureBoxSizeMode.AutoSize, Margin = new Padding(10), AccessibleDescription = string.Join("\n", ops.Where(o => !o.Line).Select(o => o.Text)) });
             }
             var bar = new FlowLayoutPanel { Dock = DockStyle.Top, Height = 34 };
             var print = new Button { Text = "Stampa...", Width = 90 };

@@ -432,6 +432,8 @@ namespace DevExpress.XtraEditors
     }
     public RepositoryItemRadioGroup Properties { get; }
     public bool EnterMoveNextControl { get; set; }
+    /// <summary>The chosen item's caption ("" with none chosen).</summary>
+    public override string Text { get { return selected >= 0 && selected < Properties.Items.Count ? Properties.Items[selected].Description : ""; } }
     public event EventHandler SelectedIndexChanged;
     public event EventHandler EditValueChanged;
 
