@@ -11,6 +11,7 @@ Partial Public Class ScreensTests
 
   Private ReadOnly srv As ServerSql
   Private ReadOnly anteprime As New List(Of String)
+  Private ReadOnly pagine As New List(Of String)
   Private Shared portaPreparata As Integer
   Private ReadOnly risposti As New HashSet(Of Form)
 
@@ -66,7 +67,11 @@ Partial Public Class ScreensTests
       ElseIf f.Text.StartsWith("Anteprima") AndAlso f.Visible AndAlso f.IsHandleCreated Then
         risposti.Add(f)
         anteprime.Add(f.Text)
-        f.BeginInvoke(Sub() f.Close())
+        ' il testo di ogni pagina mostrata (descrizione delle immagini)
+        f.BeginInvoke(Sub()
+                        pagine.AddRange(f.Controls.OfType(Of FlowLayoutPanel).SelectMany(Function(p) p.Controls.OfType(Of PictureBox)).Select(Function(p) p.AccessibleDescription))
+                        f.Close()
+                      End Sub)
       End If
     Next
   End Sub
@@ -139,6 +144,38 @@ Partial Public Class ScreensTests
   End Sub
 
   <Fact>
+  Public Sub GestioneRicetta_SenzaMedicoDopoUnaConMedico_NonNeMostraNeSalvaUnoEAzzeraSvuotaLeListe()
+    srv.Esegui("Insert Into MediciStruttura(idStruttura,Nominativo) Values(1,'Dott. Verdi')")
+    SeminaRicetta("1500A0000000004")
+    SeminaRicetta("1500A0000000005")
+    ' spedite un mese fa, perché le ricerche degli altri test non le scelgano; la seconda con stato e medico che le liste non hanno
+    srv.Esegui("Update RicetteErogate Set dataSpedizione=@p0, statoProcesso=0, IdMedicoEsecutore=0 Where Nre In ('1500A0000000004','1500A0000000005')", Date.Today.AddDays(-30))
+    srv.Esegui("Update RicetteErogate Set statoProcesso=4, IdMedicoEsecutore=(Select max(idMedico) From MediciStruttura) Where Nre='1500A0000000004'")
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmGestioneRicetta)(inizio, "Prescrizioni")
+        ' il numero scritto e il campo lasciato (Validating)
+        Dim carica = Sub(numero As String)
+                       frm.txtPrecodiceRicetta.Text = "1500A"
+                       frm.txtNumRicetta.Text = numero
+                       frm.ValidateChildren()
+                     End Sub
+        carica("0000000004")
+        carica("0000000005")
+        Assert.Equal("BNCNNA80A41F839X", frm.txtCodFiscPaziente.Text)
+        Assert.Equal({-1, -1}, {frm.cmbprocesso.SelectedIndex, frm.cmbMedici.SelectedIndex})
+        frm.btnSalvaRicetta.PerformClick()
+        carica("0000000004")
+        frm.btnAzzera.PerformClick()
+        Assert.Equal({-1, -1}, {frm.cmbprocesso.SelectedIndex, frm.cmbMedici.SelectedIndex})
+        frm.Close()
+      End Sub)
+    srv.Esegui("Delete From MediciStruttura Where Nominativo='Dott. Verdi'")
+    Dim salvata As DataRow = srv.Leggi("Select statoProcesso, IdMedicoEsecutore From RicetteErogate Where Nre='1500A0000000005'").Rows(0)
+    Assert.Equal({0, 0}, {CInt(salvata(0)), CInt(salvata(1))})
+  End Sub
+
+  <Fact>
   Public Sub DocumentiFiscali_AcquisisceRicettaESalva_ScriveLaFatturaESegnaLaRicetta()
     SeminaRicetta("1500A0000000002")
     srv.Esegui("Update RicetteErogateDett Set statoPresc=2, qtaErogata=1 Where Nre='1500A0000000002'")
@@ -165,6 +202,7 @@ Partial Public Class ScreensTests
     Assert.Equal("Emocromo", doc("DescEsame2"))
     Assert.True(CBool(srv.Leggi("Select EmessaFattura From RicetteErogate Where Nre='1500A0000000002'").Rows(0)(0)))
     Assert.NotEmpty(anteprime)
+    Assert.Contains("Fattura n. 1 del " & Date.Today.ToString("dd/MM/yyyy") & vbLf & "Totale documento: 30,00", pagine(0))
   End Sub
 
   <Fact>
