@@ -679,6 +679,17 @@ Public Class ServicesTests
     Assert.Contains("Stato=""CANCELLATO""", File.ReadAllText(Path.Combine(servizi.Dati, "fse", CStr(referto("TMP_RiferimentoDocumento")), "metadati.xml")))
   End Sub
 
+  ''' <summary>Sceglie in ogni campo il primo elemento, scrive il referto e lo salva firmato.</summary>
+  Private Sub CompilaEFirma(frm As XfrmReferto)
+    For Each campo In {frm.txtMedico, frm.txtPaziente, frm.txtModalita, frm.txtClassificazione, frm.txtTipologiaAttivita, frm.txtConfidenzialita}
+      campo.PerformButtonClick(campo.Properties.Buttons(0))
+    Next
+    frm.txtReferto.Text = "Emocromo nella norma"
+    frm.chkFirma.Checked = True
+    frm.btnEsegui.PerformClick()
+    If Not frm.IsDisposed Then frm.Close()
+  End Sub
+
   <Fact>
   Public Sub Referto_PazienteSceltoNellaMaschera_SalvatoEFirmatoColCertificatoDelMedico()
     MedicoColCertificato()
@@ -686,13 +697,7 @@ Public Class ServicesTests
     Esegui(
       Sub(inizio)
         Dim frm = Apri(Of XfrmReferto)(inizio)
-        For Each campo In {frm.txtMedico, frm.txtPaziente, frm.txtModalita, frm.txtClassificazione, frm.txtTipologiaAttivita, frm.txtConfidenzialita}
-          campo.PerformButtonClick(campo.Properties.Buttons(0))
-        Next
-        frm.txtReferto.Text = "Emocromo nella norma"
-        frm.chkFirma.Checked = True
-        frm.btnEsegui.PerformClick()
-        If Not frm.IsDisposed Then frm.Close()
+        CompilaEFirma(frm)
       End Sub)
     Dim referto As DataRow = srv.Leggi("Select * From Referti").Rows(0)
     Assert.Equal("RSSMRA80A01F839W", referto("CFPaziente"))
@@ -711,14 +716,8 @@ Public Class ServicesTests
         Dim frm = Apri(Of XfrmReferto)(inizio)
         frm.txtMedico.PerformButtonClick(frm.txtMedico.Properties.Buttons(0))
         srv.Esegui("Update MediciStruttura Set Certificato=NULL, ChiavePrivata=NULL")
-        For Each campo In {frm.txtMedico, frm.txtPaziente, frm.txtModalita, frm.txtClassificazione, frm.txtTipologiaAttivita, frm.txtConfidenzialita}
-          campo.PerformButtonClick(campo.Properties.Buttons(0))
-        Next
-        frm.txtReferto.Text = "Emocromo nella norma"
-        frm.chkFirma.Checked = True
         dialoghi(GetType(GesLab.Net.X509Certificate2UI)) = AddressOf ScegliCertificato
-        frm.btnEsegui.PerformClick()
-        If Not frm.IsDisposed Then frm.Close()
+        CompilaEFirma(frm)
       End Sub)
     Assert.False(dialoghi.ContainsKey(GetType(GesLab.Net.X509Certificate2UI)))
     Assert.Contains("/ByteRange", Text.Encoding.ASCII.GetString(CType(srv.Leggi("Select FileRefertoPdf From Referti").Rows(0)(0), Byte())))
