@@ -679,8 +679,9 @@ Public Class ServicesTests
     Assert.Contains("Stato=""CANCELLATO""", File.ReadAllText(Path.Combine(servizi.Dati, "fse", CStr(referto("TMP_RiferimentoDocumento")), "metadati.xml")))
   End Sub
 
-  ''' <summary>Sceglie in ogni campo il primo elemento, scrive il referto e lo salva firmato.</summary>
+  ''' <summary>Sceglie in ogni campo il primo elemento, scrive il referto e lo salva firmato (confermando XfrmEditReferto).</summary>
   Private Sub CompilaEFirma(frm As XfrmReferto)
+    dialoghi(GetType(XfrmEditReferto)) = Sub(f) CType(f, XfrmEditReferto).btnConferma.PerformClick()
     For Each campo In {frm.txtMedico, frm.txtPaziente, frm.txtModalita, frm.txtClassificazione, frm.txtTipologiaAttivita, frm.txtConfidenzialita}
       campo.PerformButtonClick(campo.Properties.Buttons(0))
     Next
@@ -693,7 +694,6 @@ Public Class ServicesTests
   <Fact>
   Public Sub Referto_PazienteSceltoNellaMaschera_SalvatoEFirmatoColCertificatoDelMedico()
     MedicoColCertificato()
-    dialoghi(GetType(XfrmEditReferto)) = Sub(f) CType(f, XfrmEditReferto).btnConferma.PerformClick()
     Esegui(
       Sub(inizio)
         Dim frm = Apri(Of XfrmReferto)(inizio)
@@ -710,7 +710,6 @@ Public Class ServicesTests
   <Fact>
   Public Sub Referto_MedicoSenzaCertificatoDopoUnoCheLoHa_FirmatoColCertificatoSceltoDallUtente()
     MedicoColCertificato()
-    dialoghi(GetType(XfrmEditReferto)) = Sub(f) CType(f, XfrmEditReferto).btnConferma.PerformClick()
     Esegui(
       Sub(inizio)
         Dim frm = Apri(Of XfrmReferto)(inizio)
