@@ -104,7 +104,7 @@ Partial Public Class XfrmGestioneRicetta
             .AddWithValue("@NonACaricoSSN", chkNonACarico.Checked)
             .AddWithValue("@tipoErogazioneSpec", IIf(cmbTipoErogazione.SelectedIndex > 0, Mid(cmbTipoErogazione.Text, 1, 1), ""))
             .AddWithValue("@classePriorita", txtClassePriorita.Text)
-            .AddWithValue("@dataSpedizione", txtDataSpedizione.DateTime)
+            .AddWithValue("@dataSpedizione", IIf(txtDataSpedizione.DateTime = Date.MinValue, DBNull.Value, txtDataSpedizione.DateTime))
             .AddWithValue("@statoProcesso", IIf(cmbprocesso.SelectedIndex >= 0, Val(cmbprocesso.SelectedValue), Val(sRicetta.statoProcesso)))
             .AddWithValue("@nre", sRicetta.Nre)
             .AddWithValue("@IdErogatore", Struttura.IdStruttura)

@@ -148,8 +148,8 @@ Partial Public Class ScreensTests
     srv.Esegui("Insert Into MediciStruttura(idStruttura,Nominativo) Values(1,'Dott. Verdi')")
     SeminaRicetta("1500A0000000004")
     SeminaRicetta("1500A0000000005")
-    ' spedite un mese fa, perché le ricerche degli altri test non le scelgano; la seconda con stato e medico che le liste non hanno
-    srv.Esegui("Update RicetteErogate Set dataSpedizione=@p0, statoProcesso=0, IdMedicoEsecutore=0 Where Nre In ('1500A0000000004','1500A0000000005')", Date.Today.AddDays(-30))
+    ' senza Data Fine Erogazione, come dopo la presa in carico (le ricerche degli altri test non le scelgono); la seconda con stato e medico che le liste non hanno
+    srv.Esegui("Update RicetteErogate Set dataSpedizione=Null, statoProcesso=0, IdMedicoEsecutore=0 Where Nre In ('1500A0000000004','1500A0000000005')")
     srv.Esegui("Update RicetteErogate Set statoProcesso=4, IdMedicoEsecutore=(Select max(idMedico) From MediciStruttura) Where Nre='1500A0000000004'")
     Esegui(
       Sub(inizio)
@@ -164,6 +164,7 @@ Partial Public Class ScreensTests
         carica("0000000005")
         Assert.Equal("BNCNNA80A41F839X", frm.txtCodFiscPaziente.Text)
         Assert.Equal({-1, -1}, {frm.cmbprocesso.SelectedIndex, frm.cmbMedici.SelectedIndex})
+        frm.txtCodDiagnosiPrincipale.Text = "4019"
         frm.btnSalvaRicetta.PerformClick()
         carica("0000000004")
         frm.btnAzzera.PerformClick()
@@ -171,8 +172,8 @@ Partial Public Class ScreensTests
         frm.Close()
       End Sub)
     srv.Esegui("Delete From MediciStruttura Where Nominativo='Dott. Verdi'")
-    Dim salvata As DataRow = srv.Leggi("Select statoProcesso, IdMedicoEsecutore From RicetteErogate Where Nre='1500A0000000005'").Rows(0)
-    Assert.Equal({0, 0}, {CInt(salvata(0)), CInt(salvata(1))})
+    Dim salvata As DataRow = srv.Leggi("Select statoProcesso, IdMedicoEsecutore, CodiceIDC9, dataSpedizione From RicetteErogate Where Nre='1500A0000000005'").Rows(0)
+    Assert.Equal("0|0|4019|", String.Join("|", salvata.ItemArray))
   End Sub
 
   <Fact>
