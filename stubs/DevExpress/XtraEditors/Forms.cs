@@ -123,14 +123,30 @@ namespace DevExpress.XtraEditors
     void ShowPopup(Control owner, Point location);
   }
 
-  /// <summary>A button that opens its DropDownControl below itself when clicked.</summary>
+  /// <summary>A button with an arrow part at its right: a mouse click on the arrow opens the DropDownControl below the
+  /// button, any other click (mouse elsewhere, keyboard, PerformClick) raises Click.</summary>
   public class DropDownButton : SimpleButton
   {
+    const int ArrowWidth = 16;
+    bool onArrow;
     public IDXDropDownControl DropDownControl { get; set; }
+    protected override void OnMouseUp(MouseEventArgs e)
+    {
+      onArrow = e.X >= Width - ArrowWidth;
+      base.OnMouseUp(e);
+      onArrow = false;
+    }
     protected override void OnClick(EventArgs e)
     {
-      base.OnClick(e);
-      DropDownControl?.ShowPopup(this, new Point(0, Height));
+      if (onArrow) DropDownControl?.ShowPopup(this, new Point(0, Height));
+      else base.OnClick(e);
+    }
+    protected override void OnPaint(PaintEventArgs e)
+    {
+      base.OnPaint(e);
+      int x = Width - ArrowWidth, y = Height / 2;
+      e.Graphics.DrawLine(SystemPens.ControlDark, x, 4, x, Height - 5);
+      e.Graphics.FillPolygon(Enabled ? SystemBrushes.ControlText : SystemBrushes.GrayText, new[] { new Point(x + 4, y - 2), new Point(x + 12, y - 2), new Point(x + 8, y + 2) });
     }
   }
 
