@@ -159,7 +159,7 @@ Public Class XfrmEromatoMensile
                             ' ExtractFile catches and shows bridator own errors, so the work folder
                             ' still opens even when extraction fails.
                             ExtractFile(NomeFileZip)
-                            If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & PercorsoTmp.Replace("\", "/") & """") Else Process.Start(PercorsoTmp)
+                            ApriConIlSistema(PercorsoTmp)
                         Catch ex As Exception
                             Me.Cursor = Cursors.Default
                             SplashScreenManager.CloseForm(False)
@@ -303,7 +303,7 @@ Public Class XfrmEromatoMensile
                             Me.Cursor = Cursors.Default
                             SplashScreenManager.CloseForm(False)
                             ExtractFile(NomeFileZip)
-                            If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & PercorsoTmp.Replace("\", "/") & """") Else Process.Start(PercorsoTmp)
+                            ApriConIlSistema(PercorsoTmp)
                         Catch ex As Exception
                             Me.Cursor = Cursors.Default
                             SplashScreenManager.CloseForm(False)

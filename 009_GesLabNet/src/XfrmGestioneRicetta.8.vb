@@ -55,7 +55,7 @@ Partial Public Class XfrmGestioneRicetta
       Exit Sub
     End If
     SqlHelper.ExecCommand(GetConnectionString, "Update RicetteErogate Set dataSpedizione=@dataSpedizione Where nre=@nre And IdErogatore=@IdErogatore;" & SqlDettaglioDaLavoro(), CommandType.Text,
-      {New SqlParameter("@dataSpedizione", txtDataSpedizione.DateTime), New SqlParameter("@nre", sRicetta.Nre), New SqlParameter("@IdErogatore", Struttura.IdStruttura)})
+      {New SqlParameter("@dataSpedizione", IIf(txtDataSpedizione.DateTime = Date.MinValue, DBNull.Value, txtDataSpedizione.DateTime)), New SqlParameter("@nre", sRicetta.Nre), New SqlParameter("@IdErogatore", Struttura.IdStruttura)})
     AggiornaStatoRicetta(IIf(Totale, 8, 7), ricevuta.codAutenticazione)
     Messaggi.Info("Erogato inviato. Codice autenticazione: " & ricevuta.codAutenticazione, "Messaggio...")
   End Sub

@@ -116,7 +116,7 @@ Public Class XfrmTelematico
 
                     Cursor = Cursors.Default
                     DevExpress.XtraSplashScreen.SplashScreenManager.CloseForm(False)
-                    If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & (PercorsoPdf & "Ric_" & txtProtocollo.Text & ".pdf").Replace("\", "/") & """") Else Process.Start(PercorsoPdf & "Ric_" & txtProtocollo.Text & ".pdf")
+                    ApriConIlSistema(PercorsoPdf & "Ric_" & txtProtocollo.Text & ".pdf")
                 Catch ex As Exception
                     Cursor = Cursors.Default
                     DevExpress.XtraSplashScreen.SplashScreenManager.CloseForm(False)
@@ -225,7 +225,7 @@ Public Class XfrmTelematico
                     ExtractFile(percorsoFile)
                     ' The zip is expected to hold a CSV named after the protocol. It is opened
                     ' from PercorsoPdf, where ExtractFile unpacks it, not from PercorsoZIP.
-                    If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & (PercorsoPdf & txtProtocollo.Text & ".csv").Replace("\", "/") & """") Else Process.Start(PercorsoPdf & txtProtocollo.Text & ".csv")
+                    ApriConIlSistema(PercorsoPdf & txtProtocollo.Text & ".csv")
                 Catch ex As Exception
                     Cursor = Cursors.Default
                     DevExpress.XtraSplashScreen.SplashScreenManager.CloseForm(False)

@@ -314,8 +314,7 @@ Partial Public Class frmInizio
     Private Sub notificaAggiornamento_ButtonClick(sender As Object, e As DevExpress.XtraBars.Alerter.AlertButtonClickEventArgs) Handles notificaAggiornamento.ButtonClick
         If e.ButtonName <> "download" Then Exit Sub
         Try
-            ' Mono's shell execute does not pass an address on to the desktop's opener: xdg-open is called directly
-            If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", HttpDownload) Else Process.Start(New ProcessStartInfo(HttpDownload) With {.UseShellExecute = True})
+            ApriConIlSistema(HttpDownload)
         Catch ex As System.ComponentModel.Win32Exception
             Errore(ex.Message, "Attenzione")
         End Try

@@ -537,6 +537,11 @@ Module modPrivato
         Decripta = System.Text.Encoding.ASCII.GetString(FromBase64String(StringaCriptata))
     End Function
 
+    ''' <summary>Apre un file, una cartella o un indirizzo con il programma del desktop; sotto Mono con xdg-open, perché la sua shell execute non glieli passa.</summary>
+    Public Sub ApriConIlSistema(ByVal Percorso As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", """" & Percorso.Replace("\", "/") & """") Else Process.Start(New ProcessStartInfo(Percorso) With {.UseShellExecute = True})
+    End Sub
+
     Public Sub StartProcess(ByVal processName As String, Optional ByVal pArgomenti As String = "")
         Dim myProcess As New Process()
         If processName = String.Empty Then Exit Sub
