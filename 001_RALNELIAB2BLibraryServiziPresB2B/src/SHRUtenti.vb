@@ -48,6 +48,7 @@ Friend Class SHRUtenti
 
 			oRet.Error.error_description = _LeggiRisorsa("ErrChiamata", "GestioneUtenti.Interface.GetAllPrograms", ex.Message)
 
+			_UtentiDispose(objUtentiInterface)
 			Return oRet
 
 		End Try
@@ -59,6 +60,7 @@ Friend Class SHRUtenti
 
 			oRet.Error.error_description = _LeggiRisorsa("ErrChiamata", "GestioneUtenti.Interface.GetAllPrograms", objUtentiInterface.LastError)
 
+			_UtentiDispose(objUtentiInterface)
 			Return oRet
 
 		End If
