@@ -76,14 +76,14 @@ Friend Module mdlMain
     <STAThread>
     Public Sub Main(ByVal astrCmdArguments As String())
         ' _Main writes bridator own response file in bridator Finally, so an exception reaching here, such
-        ' as one thrown while writing that file, is discarded and the process ends with no further
-        ' output.
+        ' as one thrown while writing that file, is caught, a non-zero exit code is set and the
+        ' process ends with no further output.
         Try
             _Main(astrCmdArguments)
         Catch ex As Security.SecurityException
-
+            Environment.ExitCode = 1
         Catch ex As System.Exception
-
+            Environment.ExitCode = 1
         End Try
     End Sub
 
@@ -220,7 +220,8 @@ Friend Module mdlMain
         Finally
             ' The response file is written here on success and on error alike, so the caller gets
             ' JSON back whenever strFileOut is usable. If strFileOut is empty, the StreamWriter
-            ' throws from this Finally, Main discards that exception and no file is written.
+            ' throws from this Finally, Main catches that exception, sets a non-zero exit code and
+            ' no file is written.
             _WriteResponse(strFileOut, objResponse)
         End Try
 

@@ -60,6 +60,15 @@ Public Class ServiziB2BTests
   End Sub
 
   <Fact>
+  Public Sub SenzaFileOut_CodiceDiUscitaDiErrore()
+    ' La risposta che non si puo' scrivere e' segnalata al chiamante con il codice di uscita.
+    Dim strIn As String = Path.Combine(_f.Lavoro, "in.json")
+    File.WriteAllText(strIn, "{}")
+    Assert.NotEqual(0, _f.EseguiArgomenti("/Version", "/" & strIn))
+    Assert.Equal(0, _f.EseguiArgomenti("/Version", "/" & strIn, "/" & Path.Combine(_f.Lavoro, "out.json")))
+  End Sub
+
+  <Fact>
   Public Sub Licenze_Rifiutate_InfoUtente_StatiPDS()
     Dim strPiva As String = "{""TaxId"":""01234567897""}"
     Dim r As JObject = _f.Esegui("UserEnabled", strPiva, UTENTE, PASSWORD)

@@ -78,7 +78,8 @@ Public Class ServiziFixture
     Return JObject.Parse(File.ReadAllText(strOut))
   End Function
 
-  Public Sub EseguiArgomenti(ParamArray astrArgomenti() As String)
+  ''' <summary>Esegue il programma con gli argomenti dati e ne rende il codice di uscita.</summary>
+  Public Function EseguiArgomenti(ParamArray astrArgomenti() As String) As Integer
     Dim objInfo As New ProcessStartInfo("mono", String.Join(" ", {Path.Combine(CartellaExe, NOME_EXE)}.Concat(astrArgomenti).Select(Function(s) """" & s & """")))
     objInfo.UseShellExecute = False
     objInfo.EnvironmentVariables("TMPDIR") = Path.Combine(Lavoro, "tmp")
@@ -89,8 +90,9 @@ Public Class ServiziFixture
         objProcesso.Kill()
         Throw New TimeoutException(String.Join(" ", astrArgomenti))
       End If
+      Return objProcesso.ExitCode
     End Using
-  End Sub
+  End Function
 
   ''' <summary>
   ''' Esegue Main del programma nel processo dei test (per le finestre che aspettano l'utente): la
