@@ -115,9 +115,9 @@ Public Class GestFileIni
                 blnKeyFound = IniManagerOnStr(strIniStr, strSection, strKeyName, LineTextFind, OpIniManage.Read, "")
                 If Not blnKeyFound Then
                     'check anche su tutta la sezione in generale
-                    'verifica case sensitive
-                    If ("" & vbCrLf & strIniStr & "" & vbCrLf).IndexOf("" & vbCrLf & "[" & strSection & "]" & vbCrLf) = -1 Then
-                        'verifica case insensitive non fatta
+                    'verifica case insensitive e senza spazi prima e dopo l'intestazione
+                    If Not SectionExists(strIniStr, strSection) Then
+                        'sezione non presente
                         strNewIniStr = strIniStr
                         ' With an empty value nothing is appended, yet the call still reports
                         ' True.
@@ -187,7 +187,7 @@ Public Class GestFileIni
                         If intOpMode = OpIniManage.Write Then
                             ' The prefix ends where the matched line starts: the consumed
                             ' length minus this line and bridator CRLF.
-                            strNewIniStr = linetextResiduals.Substring(0, linetextResiduals.Length - strIniStr.Length - linetext.Length - 2) '-2 è per ctrl
+                            strNewIniStr = linetextResiduals.Substring(0, linetextResiduals.Length - strIniStr.Length - posLinea - 2) '-2 è per ctrl
                             ' An empty value drops the key line, so writing "" removes the
                             ' key.
                             If Not strKeyValue = "" Then strNewIniStr &= strKeyName & "=" & strKeyValue & vbCrLf
@@ -210,6 +210,13 @@ Public Class GestFileIni
         'se non ha trovato sezione/chiave ritorna false
 
         'una nota: strKeyValue in lettura mantiene il valore di default se il campo non c'è.
+    End Function
+
+    Private Shared Function SectionExists(ByVal strIniStr As String, ByVal strSection As String) As Boolean
+        For Each strLine As String In ("" & strIniStr).Split(New String() {vbCrLf}, StringSplitOptions.None)
+            If strLine.Trim.ToUpper = ("[" & strSection & "]").ToUpper Then Return True
+        Next
+        Return False
     End Function
 
 

@@ -40,6 +40,15 @@ Public Class ServUtilityTests
   End Sub
 
   <Fact>
+  Public Sub FileIni_SezioneConMaiuscoleESpaziERigaConSpazi()
+    Dim strIni As String = Path.Combine(_strDir, "spazi.ini")
+    File.WriteAllText(strIni, " [DRIVE] " & vbCrLf & "  ArchiviUNC = X:  " & vbCrLf & "Altra=1" & vbCrLf)
+    Assert.True(GestFileIni.PutFileINI("Drive", "ArchiviUNC", strIni, "Y:"))
+    Assert.True(GestFileIni.PutFileINI("Drive", "Nuova", strIni, "Z:"))
+    Assert.Equal(" [DRIVE] " & vbCrLf & "Nuova=Z:" & vbCrLf & "ArchiviUNC=Y:" & vbCrLf & "Altra=1" & vbCrLf, File.ReadAllText(strIni))
+  End Sub
+
+  <Fact>
   Public Sub Zip_ComprimeElencaVerificaEDecomprime()
     Dim strSrc As String = Path.Combine(_strDir, "src")
     Directory.CreateDirectory(Path.Combine(strSrc, "sub"))
