@@ -67,7 +67,8 @@ Public Class GestRegistry
         If Not (bolWrite AndAlso objRegistryKeyWork Is Nothing) Then
             Return objRegistryKeyWork
         End If
-        objRegistryKey.CreateSubKey(strSubKey)
+        Dim objRegistryKeyCreated As Microsoft.Win32.RegistryKey = objRegistryKey.CreateSubKey(strSubKey)
+        If objRegistryKeyCreated IsNot Nothing Then objRegistryKeyCreated.Close()
         Return objRegistryKey.OpenSubKey(strSubKey, bolWrite)
     End Function
 
@@ -94,8 +95,11 @@ Public Class GestRegistry
             objRegistryKey = Open(Microsoft.Win32.Registry.Users, strSubKey, True)
         End If
 
-        objRegistryKey.SetValue(strValueName, objValue, objValueKind)
-        objRegistryKey.Close()
+        Try
+            objRegistryKey.SetValue(strValueName, objValue, objValueKind)
+        Finally
+            objRegistryKey.Close()
+        End Try
     End Sub
 
 End Class
