@@ -169,7 +169,7 @@ Public Class GestZip
         With _objZip
             Try
                 Dim DirStr As String = IO.Path.GetDirectoryName(strPercorsoZip)
-                If Not IO.Directory.Exists(DirStr) Then IO.Directory.CreateDirectory(DirStr)
+                If DirStr <> "" AndAlso Not IO.Directory.Exists(DirStr) Then IO.Directory.CreateDirectory(DirStr)
 
                 'prepare archive
                 .FileName = strPercorsoZip
@@ -240,6 +240,7 @@ Public Class GestZip
             .FileName = strPercorsoZip
             If .IsValidArchiveFile Then
                 .OpenArchive(FileMode.Open, FileAccess.Read)
+                Try
                 Dim item As New ArchiveItem
                 Dim bolAdded As Boolean = .FindFirst(strSearchMask, item)
                 Do While bolAdded
@@ -257,7 +258,9 @@ Public Class GestZip
                     End If
                     bolAdded = .FindNext(item)
                 Loop
-                .CloseArchive()
+                Finally
+                    .CloseArchive()
+                End Try
             End If
         End With
         Return colItems
@@ -439,11 +442,11 @@ Public Class GestZip
 
         If Not IO.File.Exists(strPercorsoZip) Then Return enExtractResult.FileNotPresent
 
+        ' Create destination path
+        If Not IO.Directory.Exists(strPercorsoDest) Then IO.Directory.CreateDirectory(strPercorsoDest)
         ' The handler is added before the Try. Each return path below calls _RemoveExtracHandler;
         ' without that, repeated calls would stack handlers and record each file more than once.
         If bolExtracted Then AddHandler _objZip.OnExtractFile, AddressOf _OnExtractFile
-        ' Create destination path
-        If Not IO.Directory.Exists(strPercorsoDest) Then IO.Directory.CreateDirectory(strPercorsoDest)
 
         'open archive
         With _objZip
@@ -519,8 +522,9 @@ Public Class GestZip
     'La routine verifica attraverso il nostro metodo di decompressione
     ' se il file risulta danneggiato
     Public Function ZipCorrotto(ByVal strFileDaVerificare As String) As Boolean
-        ' True means the file is not a valid archive or the test threw. An empty path gives False.
-        If (strFileDaVerificare <> "" OrElse IO.File.Exists(strFileDaVerificare)) Then
+        ' True means the file is not a valid archive or the test threw. An empty path or a missing
+        ' file gives False.
+        If (strFileDaVerificare <> "" AndAlso IO.File.Exists(strFileDaVerificare)) Then
             Dim objExcp As Exception
             ' A separate ZipForge instance is used here. It has no progress handlers, so no
             ' ProgressStatusZip events are raised.
