@@ -195,6 +195,7 @@ Public Class GestioneConvertDs
 
             'Test se ho avuti problemi di apertura del file
             If bolOpenFile Then
+                Try
                 'Ricava le informazioni dalla Data Table
                 intLen = CObj(objds.Tables(strNomeTab)).RetLenTab        'lunghezza derivante dalla riga della tabella metainfo
                 strPropTipoCampo = CObj(objds).RetExtPropTipoCampoOrg
@@ -279,10 +280,9 @@ Public Class GestioneConvertDs
                             End If
                             If objCol.DataType Is GetType(System.Boolean) Then
                                 objrwNewData(objCol.ColumnName) = False
-                                ' Only an exact "X" means True; the field is not trimmed here. In
-                                ' a field wider than one character, "X" followed by spaces reads
-                                ' as False, and a blank field gives False rather than DBNull.
-                                If strCampoVal = "X" Then objrwNewData(objCol.ColumnName) = True
+                                ' Only "X", with any trailing spaces, means True; a blank field
+                                ' gives False rather than DBNull.
+                                If strCampoVal.TrimEnd = "X" Then objrwNewData(objCol.ColumnName) = True
                             End If
                             If objCol.DataType Is GetType(DateTime) Then
                                 Dim intAnno As Integer
@@ -327,8 +327,10 @@ Public Class GestioneConvertDs
                     End If
                 Loop
 
+                Finally
                 'chiude il file
                 objFile.Close()
+                End Try
             End If
         End If
         'ok
@@ -581,9 +583,12 @@ Public Class GestioneConvertDs
                 bolOpenFile = False
             End Try
             If bolOpenFile Then
+                Try
                 ' The path is passed on only for the report title.
                 colResult = ConvDsToTracont(objds, objStreamWriter, strNomeFileDef, strNomeTab, colCampiOrd)
+                Finally
                 objStreamWriter.Close()
+                End Try
             End If
         End If
         'fine
