@@ -45,7 +45,7 @@ Public Class GestioneDataTable
                                          ByVal strSort As String, _
                                          ByVal DataViewRowState As System.Data.DataViewRowState) As DataRow()
         Try
-            Return DirectCast(dtTable, DataTable).Select(strFilterExpression)
+            Return DirectCast(dtTable, DataTable).Select(strFilterExpression, strSort, DataViewRowState)
         Catch err As Exception
             ' Any failure of Select, such as a malformed filter expression, reaches the caller
             ' as ServiziException, with the original error kept as inner exception.
@@ -167,7 +167,7 @@ Public Class GestioneDataTable
                                             ByVal objdrw As DataRow) As Integer
         ' DataRow does not override Equals, so rows match by reference, and the loop stops at
         ' the first match.
-        Dim intPosix As Integer
+        Dim intPosix As Integer = -1
         Dim i As Integer = 0
         For i = 0 To objdt.Rows.Count - 1
             If objdrw.Equals(objdt.Rows(i)) Then

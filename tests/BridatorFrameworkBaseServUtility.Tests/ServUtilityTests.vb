@@ -137,6 +137,19 @@ Public Class ServUtilityTests
   End Sub
 
   <Fact>
+  Public Sub DataTable_SelectOrdinataPerStatoEPosizioneRiga()
+    Dim ds As New dsS520Messaggi
+    ds.S520Messaggi.Rows.Add("A", 0, 16, 0, "uno")
+    ds.S520Messaggi.Rows.Add("B", 0, 64, 0, "due")
+    ds.AcceptChanges()
+    Assert.Equal("B", GestioneDataTable.EseguiSelect(ds.S520Messaggi, "", "S520_Icon DESC")(0)("PK_ID"))
+    ds.S520Messaggi.FindByKey("A").Delete()
+    Dim adrCancellate() As DataRow = GestioneDataTable.EseguiSelect(ds.S520Messaggi, "", "", DataViewRowState.Deleted)
+    Assert.Equal(DataRowState.Deleted, Assert.Single(adrCancellate).RowState)
+    Assert.Equal(-1, GestioneDataTable.RetPositionRow(ds.S520Messaggi, ds.S520Messaggi.NewRow()))
+  End Sub
+
+  <Fact>
   Public Sub ConvertDs_HashtableAndataERitorno()
     Dim ds As New dsS520Messaggi
     ds.SuffissoNomeDatabase = "B"
