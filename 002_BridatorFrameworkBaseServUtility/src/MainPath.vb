@@ -43,9 +43,9 @@ Public Class MainPath
 
 		'Se è un drive
 		If strPathItalWorking.IndexOf(Path.VolumeSeparatorChar) > -1 Then
-			' Keeps the drive and the first folder: "C:\ITW\BIN" gives "C:\ITW\". InStr
-			' returns 0 when no separator follows position 4, and the result is then an empty
-			' string.
+			' Keeps the drive and the first folder: "C:\ITW\BIN" gives "C:\ITW\". A first-level
+			' folder gets its closing separator first, so "C:\ITW" gives "C:\ITW\".
+			If Not strPathItalWorking.EndsWith(Path.DirectorySeparatorChar) Then strPathItalWorking &= Path.DirectorySeparatorChar
 			strPathItalWorking = Left(strPathItalWorking, InStr(4, strPathItalWorking, Path.DirectorySeparatorChar))
 		Else
 			Dim intPosDirectorySeparatorChar As Integer = 3
@@ -79,6 +79,7 @@ Public Class MainPath
 		End If
 
 		If strPathItalWorking.IndexOf(Path.VolumeSeparatorChar) > -1 Then
+			If Not strPathItalWorking.EndsWith(Path.DirectorySeparatorChar) Then strPathItalWorking &= Path.DirectorySeparatorChar
 			strPathItalWorking = Left(strPathItalWorking, InStr(4, strPathItalWorking, Path.DirectorySeparatorChar))
 			' Drops the two-character drive prefix, so "C:\ITW\" gives "\ITW\".
 			strPathItalWorking = strPathItalWorking.Substring(2)
