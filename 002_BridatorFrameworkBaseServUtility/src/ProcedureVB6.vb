@@ -576,12 +576,15 @@ Public Class ProcedureVB6
             mFileLGO = FreeFile()
             FileOpen(mFileLGO, strFileLGO, OpenMode.Input, OpenAccess.Default, OpenShare.Default)
             ' Only the first line of the file is read.
-            mVersione = LineInput(mFileLGO)
-            FileClose(mFileLGO)
+            Try
+                mVersione = LineInput(mFileLGO)
+            Finally
+                FileClose(mFileLGO)
+            End Try
 
             ' InStr is 1-based and returns 0 when "Rel." is absent.
             mPosizione = InStr(mVersione, "Rel.")
-            If mPosizione > -1 Then
+            If mPosizione > 0 Then
                 ' With a 1-based position p, "Rel." ends at 0-based index p+2, so Substring(p
                 ' + 4) also drops the one character after it. For "Prog Rel. 3.1.2", p is 6
                 ' and Substring(10) yields "3.1.2".
