@@ -25,13 +25,14 @@ Public Class ServiziCervedEncrypt
             Dim arrByteInput As Byte() = StrByte.GetBytes(strValue)
 
             'crea un istanza della classe Symmetric algorithm
-            Dim objEncrypt As RijndaelManaged = _InizializeRijndaelManaged()
+            Using objEncrypt As RijndaelManaged = _InizializeRijndaelManaged()
 
-            'converte il testo criptato in array di output
-            Dim arrByteOutput As Byte() = _Transform(arrByteInput, objEncrypt.CreateEncryptor)
+                'converte il testo criptato in array di output
+                Dim arrByteOutput As Byte() = _Transform(arrByteInput, objEncrypt.CreateEncryptor)
 
-            'converte in base64 string
-            strTmp = Convert.ToBase64String(arrByteOutput)
+                'converte in base64 string
+                strTmp = Convert.ToBase64String(arrByteOutput)
+            End Using
         End If
         Return strTmp
     End Function
@@ -48,17 +49,18 @@ Public Class ServiziCervedEncrypt
         If strValue <> "" Then
             Try
                 'Crea un istanza della classe Symmetric algorithm
-                Dim objDecrypt As RijndaelManaged = _InizializeRijndaelManaged()
+                Using objDecrypt As RijndaelManaged = _InizializeRijndaelManaged()
 
-                'Converte in base64 string
-                Dim arrByteInput As Byte() = Convert.FromBase64String(strValue)
+                    'Converte in base64 string
+                    Dim arrByteInput As Byte() = Convert.FromBase64String(strValue)
 
-                'Converte il testo da decriptare in array di byte
-                Dim arrByteOutput As Byte() = _Transform(arrByteInput, objDecrypt.CreateDecryptor)
+                    'Converte il testo da decriptare in array di byte
+                    Dim arrByteOutput As Byte() = _Transform(arrByteInput, objDecrypt.CreateDecryptor)
 
-                'converte in string da ritornare
-                Dim objText As New UTF8Encoding
-                strTmpRet = objText.GetString(arrByteOutput)
+                    'converte in string da ritornare
+                    Dim objText As New UTF8Encoding
+                    strTmpRet = objText.GetString(arrByteOutput)
+                End Using
             Catch err As Exception
                 Return ""
             End Try
@@ -93,19 +95,27 @@ Public Class ServiziCervedEncrypt
                                 ByVal CryptoTransform As ICryptoTransform) As Byte()
         'crea il memory stream per contenere il testo di output
         Dim memStream As MemoryStream = New MemoryStream
-        'definisce il crypto stream (trasformazione)
-        Dim cryptStream As CryptoStream = New CryptoStream(memStream, CryptoTransform, CryptoStreamMode.Write)
-        'utilizza il crypto stream per scrivere il testo passato
-        cryptStream.Write(input, 0, input.Length)
-        cryptStream.FlushFinalBlock()
-        'leggiamo il risultato dal memory stream
-        memStream.Position = 0
-        Dim result(CInt(memStream.Length - 1)) As Byte
-        memStream.Read(result, 0, result.Length)
-        'chiudiamo gli stream e lo strumento di trasformazione
-        memStream.Close()
-        cryptStream.Close()
-        Return result
+        Dim cryptStream As CryptoStream = Nothing
+        Try
+            'definisce il crypto stream (trasformazione)
+            cryptStream = New CryptoStream(memStream, CryptoTransform, CryptoStreamMode.Write)
+            'utilizza il crypto stream per scrivere il testo passato
+            cryptStream.Write(input, 0, input.Length)
+            cryptStream.FlushFinalBlock()
+            'leggiamo il risultato dal memory stream
+            memStream.Position = 0
+            Dim result(CInt(memStream.Length - 1)) As Byte
+            memStream.Read(result, 0, result.Length)
+            Return result
+        Finally
+            'chiudiamo gli stream e lo strumento di trasformazione
+            memStream.Close()
+            Try
+                If cryptStream IsNot Nothing Then cryptStream.Close()
+            Finally
+                CryptoTransform.Dispose()
+            End Try
+        End Try
     End Function
 
     ''' -----------------------------------------------------------------------------
