@@ -65,6 +65,7 @@ Public Class Timing
         _delPointer = delPointer
         _intTimeBegin = TimeGetTime()
         _intMemoryBegin = _GetPrivateMemorySize()
+        intIndenta += 1
     End Sub
 
     Public Function EndTime(Optional ByVal bolInMemory As Boolean = False, Optional ByVal bolOnlyDescription As Boolean = False) As String
@@ -74,8 +75,12 @@ Public Class Timing
         If Not bolOnlyDescription AndAlso _strDescription <> "" Then
             _strDescription &= ": "
         End If
-        intIndenta -= 1
+        Dim strDelegateDescription As String = _GetIndenta() & _strDescription
+        If Not bolOnlyDescription Then
+            _strDescription &= intTimeDiff & " ms" & strInfoMemory
+        End If
         _strDescription = _GetIndenta() & _strDescription
+        intIndenta -= 1
 
         If _enumOutputType = TimingOutput.Debug Then
             System.Diagnostics.Debug.WriteLine(_strDescription)
@@ -86,7 +91,7 @@ Public Class Timing
         End If
 
         If _delPointer IsNot Nothing Then
-            _delPointer.Invoke(_GetIndenta() & _strDescription, intTimeDiff & " ms" & strInfoMemory)
+            _delPointer.Invoke(strDelegateDescription, intTimeDiff & " ms" & strInfoMemory)
         End If
 
         Return _strDescription
@@ -133,6 +138,7 @@ Public Class DebugOutputFile
         End If
         _strFileName = Nothing
         _objStream.Close()
+        _objStream = Nothing
     End Sub
 
     Public Sub Write(ByVal strDescrizione As String, ByVal strTempo As String)
