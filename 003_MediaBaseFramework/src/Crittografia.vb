@@ -46,12 +46,13 @@ Public Class Crittografia
 #Region "xmlDocument reading/saving"
   Public Shared Function Read_XmlDocument(ByVal fileName As String) As XmlDocument
     ' creazione di un FileStream per il caricamento dei dati:
-    Dim fsInput As New FileStream(fileName, FileMode.Open)
-    Dim xmlDoc As New XmlDocument()
-    xmlDoc.XmlResolver = Nothing
-    xmlDoc.Load(fsInput)
-    fsInput.Close()
-    Return xmlDoc
+    Using fsInput As New FileStream(fileName, FileMode.Open)
+      Dim xmlDoc As New XmlDocument()
+      xmlDoc.XmlResolver = Nothing
+      xmlDoc.Load(fsInput)
+      fsInput.Close()
+      Return xmlDoc
+    End Using
   End Function
 
 
@@ -66,15 +67,18 @@ Public Class Crittografia
     desProvider = New DESCryptoServiceProvider()
     desProvider.Key = Encoding.ASCII.GetBytes(mSecretKeyString)
     desProvider.IV = Encoding.ASCII.GetBytes(mSecretKeyString)
-    Dim fsInput As New FileStream(fileName, FileMode.Open)
-    Dim csread As New CryptoStream(fsInput, desProvider.CreateDecryptor(), CryptoStreamMode.Read)
-    Dim xmlRead = New XmlTextReader(csread)
-    xmlRead.XmlResolver = Nothing
-    Dim xmlDoc As New XmlDocument()
-    xmlDoc.Load(xmlRead)
-    csread.Close() : fsInput.Close() : xmlRead.Close()
+    Using fsInput As New FileStream(fileName, FileMode.Open)
+      Using csread As New CryptoStream(fsInput, desProvider.CreateDecryptor(), CryptoStreamMode.Read)
+        Using xmlRead As New XmlTextReader(csread)
+          xmlRead.XmlResolver = Nothing
+          Dim xmlDoc As New XmlDocument()
+          xmlDoc.Load(xmlRead)
+          csread.Close() : fsInput.Close() : xmlRead.Close()
 
-    Return xmlDoc
+          Return xmlDoc
+        End Using
+      End Using
+    End Using
   End Function
 
   Public Shared Sub Write_XmlDocument_Crypto(ByVal fileName As String, ByVal xmlDoc As XmlDocument)
