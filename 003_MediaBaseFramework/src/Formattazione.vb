@@ -47,10 +47,10 @@ Public Class Formattazione
         Return Single.Parse(valore).ToString("0.00")
 
       Case TipoFor.CampoLong
-        Return Long.Parse(EliminaSimboloValuta(valore, simbolo)).ToString(simbolo & "#,###")
+        Return Long.Parse(EliminaSimboloValuta(valore, simbolo)).ToString(simbolo & "#,##0")
 
       Case TipoFor.CampoInteger
-        Return Integer.Parse(EliminaSimboloValuta(valore, simbolo)).ToString(simbolo & "#,###")
+        Return Integer.Parse(EliminaSimboloValuta(valore, simbolo)).ToString(simbolo & "#,##0")
 
       Case TipoFor.CampoDouble
         valore = EliminaSimboloValuta(valore, simbolo)
@@ -109,7 +109,7 @@ Public Class Formattazione
     End If
     'Riempimento stringa con 0
     If (valore.Length > numeroCaratteri) Then
-      If (decimali > 0) Then
+      If (decimali > 0 And Not rimuoviSimbolodecimali) Then
         valore = New String("0"c, numeroCaratteri - decimali - 1S) & "." & New String("0"c, decimali)
       Else
         valore = New String("0"c, numeroCaratteri)
