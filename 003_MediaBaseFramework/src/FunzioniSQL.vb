@@ -127,13 +127,13 @@ Public Class FunzioniSQL
         Return "'" & value.ToString().Replace(",", ".").Replace("'", "''") & "'"
       Case Tipo_Campo.Data
         If Not IsDataValida(value) Then Return "NULL"
-        Return "'" & CType(value, Date).ToString("dd-MM-yyyy") & "'"
+        Return "'" & CType(value, Date).ToString("yyyyMMdd") & "'"
       Case Tipo_Campo.DataLeggi
         If Not IsDataValida(value) Then Return "IS NULL"
         Return "'" & CType(value, Date).ToString("yyyyMMdd") & "'"
       Case Tipo_Campo.Ora
         If Not IsOraValida(value) Then Return "NULL"
-        Return "'" & CType(value, Date).ToString("HH\:mm\:ss") & "'"
+        Return "'" & If(TypeOf value Is Date, CType(value, Date), Date.Parse(value.ToString())).ToString("HH\:mm\:ss") & "'"
       Case Tipo_Campo.Booleano
         If IsCampoNullo(value) OrElse CBool(value) = False Then Return "'0'"
         Return "'1'"
