@@ -54,7 +54,7 @@ Public Class BridatorXmlAppConfig
         If _strConfigFileInteropUpdDb <> String.Empty Then
             ' ToUpper makes the match ignore case, so only a host whose configuration file is
             ' the VB6 IDE's own vb6.exe.config is redirected to the override.
-            If strFileConfigurazione.ToUpper.EndsWith("\MICROSOFT VISUAL STUDIO\VB98\VB6.EXE.CONFIG") Then
+            If strFileConfigurazione IsNot Nothing AndAlso strFileConfigurazione.ToUpper.EndsWith("\MICROSOFT VISUAL STUDIO\VB98\VB6.EXE.CONFIG") Then
                 strFileConfigurazione = _strConfigFileInteropUpdDb
             End If
         End If
