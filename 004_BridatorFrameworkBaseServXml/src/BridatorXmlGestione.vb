@@ -287,11 +287,11 @@ Public Class BridatorXmlGestione
 
         ' prepare percorso corretto
         If strSezione Is Nothing Then
-            strPercorso = "/configuration/appSettings/add[@key='" & strChiave & "']"
+            strPercorso = "/configuration/appSettings/add[@key=" & _LetteraleXPath(strChiave) & "]"
         Else
             ' The section text goes into the path as given, so a nested section can be named
             ' as "outer/inner".
-            strPercorso = "/configuration/" & strSezione & "/add[@key='" & strChiave & "']"
+            strPercorso = "/configuration/" & strSezione & "/add[@key=" & _LetteraleXPath(strChiave) & "]"
         End If
 
         ' vado a leggere il nodo specifico
@@ -331,6 +331,16 @@ Public Class BridatorXmlGestione
         End If
 
         Return strValore
+    End Function
+
+    ''' <summary>
+    ''' restituisce il testo come letterale XPath, anche se contiene apici
+    ''' </summary>
+    Private Shared Function _LetteraleXPath(ByVal strTesto As String) As String
+        If strTesto Is Nothing Then strTesto = String.Empty
+        If Not strTesto.Contains("'") Then Return "'" & strTesto & "'"
+        If Not strTesto.Contains("""") Then Return """" & strTesto & """"
+        Return "concat('" & strTesto.Replace("'", "',""'"",'") & "')"
     End Function
 
 #End Region

@@ -13,7 +13,7 @@ Public Class ServXmlTests
   Public Sub New()
     File.WriteAllText(_strFile,
       "<?xml version=""1.0""?><configuration><appSettings><add key=""PrefNameSpace"" value=""Bridator.Prova""/>" &
-      "<add key=""RemotingMode"" value=""False""/><add key=""Vuota""/></appSettings>" &
+      "<add key=""RemotingMode"" value=""False""/><add key=""Vuota""/><add key=""Nome d'arte"" value=""Mario""/></appSettings>" &
       "<connessioni><db nome=""ARC""><server>SRV1</server></db><db nome=""SYS""/></connessioni></configuration>")
     Dim objCfg As New DbConfig
     Dim dsMsg As New dsS520Messaggi
@@ -35,6 +35,12 @@ Public Class ServXmlTests
     Dim ex = Assert.Throws(Of AccessoRisorseException)(Sub() BridatorXmlAppConfig.LeggiAppConfig("Manca"))
     Assert.Contains("Manca", ex.Message & ex.Dettaglio)
     Assert.Throws(Of AccessoRisorseException)(Sub() BridatorXmlAppConfig.LeggiAppConfig("Vuota"))
+  End Sub
+
+  <Fact>
+  Public Sub AppConfig_LeggeUnaChiaveConApostrofo()
+    BridatorXmlAppConfig.SetDominioConfig(AppDomain.CurrentDomain, _strFile)
+    Assert.Equal("Mario", BridatorXmlAppConfig.LeggiAppConfig("Nome d'arte"))
   End Sub
 
   <Fact>
