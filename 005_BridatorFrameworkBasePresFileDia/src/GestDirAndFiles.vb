@@ -182,7 +182,7 @@ Friend Class GestDirAndFiles
             strSelectedPath = String.Empty
         End If
 
-        arrPath = strSelectedPath.Split(Path.DirectorySeparatorChar)
+        arrPath = strSelectedPath.Split(New Char() {Path.DirectorySeparatorChar}, StringSplitOptions.RemoveEmptyEntries)
         strCurrentPath = strDriveArc & Path.DirectorySeparatorChar      ' le premier path est toujours le lecteur
         objNodeCurrent = objNodeRoot
         objNodeCurrent.Expand()
