@@ -153,6 +153,7 @@ Friend Class GestSystem
 
                 ' Destroy the original icon 
                 DestroyIcon(sfi.hIcon)
+                sfi.hIcon = IntPtr.Zero
             End If
 
 
@@ -258,7 +259,7 @@ Friend Class GestSystem
         objNode.ImageIndex = intIconIndex
         objNode.SelectedImageIndex = intOpenIconIndex
 
-        icoOpenIcon.Dispose()
+        If icoOpenIcon IsNot Nothing Then icoOpenIcon.Dispose()
         icoIcon.Dispose()
 
         icoOpenIcon = Nothing
@@ -314,9 +315,12 @@ Friend Class GestSystem
                 objImageListSmall.Images.Add(strKey, icoIcon)
                 objImageListLarge.Images.Add(strKey, icoIconLarge)
                 objListViewItem.ImageKey = strKey
+                If icoIconLarge IsNot icoIcon Then icoIconLarge.Dispose()
             End If
 
         End If
+
+        If icoIcon IsNot Nothing Then icoIcon.Dispose()
 
     End Sub
 
