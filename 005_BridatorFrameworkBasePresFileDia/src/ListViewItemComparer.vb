@@ -75,9 +75,9 @@ Friend Class ListViewItemComparer
 
         Dim intRetvalue As Integer = -1
 
-        ' Only objY's subitem count is checked. When the sort column is past bridator last subitem,
+        ' Both items' subitem counts are checked. When the sort column is past bridator last subitem,
         ' the two items count as equal.
-        If _intCol > CType(objY, ListViewItem).SubItems.Count - 1 Then Return 0
+        If _intCol > CType(objX, ListViewItem).SubItems.Count - 1 OrElse _intCol > CType(objY, ListViewItem).SubItems.Count - 1 Then Return 0
 
         If _intCol = 1 Then
 
