@@ -108,8 +108,8 @@ Public Class clsGestZip
             ' Compression level 5. strFullPathZip is passed ByRef and may come back renamed to
             ' "(2)" and so on, so _FileNameZip and the delete below use the name actually
             ' written.
-            bolNewZip = ExecuteZipFile(5, strFullPathZip, collFileSpec)
-            _FileNameZip = strFullPathZip
+            bolNewZip = ExecuteZipFile(5, strFullPathZip, collFileSpec) AndAlso Not _Annulla
+            _FileNameZip = If(bolNewZip, strFullPathZip, String.Empty)
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Errore in creazione zip", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
