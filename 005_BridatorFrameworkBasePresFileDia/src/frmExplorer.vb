@@ -119,13 +119,12 @@ Public Class frmExplorer
             strTemp = strTemp & Path.DirectorySeparatorChar
         End If
 
+        ' The copy list and folder clipboard are created whether or not the drive exists.
+        _colCopyPasteList = New Collections.Specialized.StringCollection
+        _strFolderToCopy = String.Empty
+
         If Directory.Exists(strTemp) = False Then
             MessageBox.Show("Il drive " & _strDrive & " non esiste", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
-
-        Else
-            ' The copy list and folder clipboard are created only when the drive exists.
-            _colCopyPasteList = New Collections.Specialized.StringCollection
-            _strFolderToCopy = String.Empty
         End If
 
     End Sub
@@ -1161,12 +1160,12 @@ Public Class frmExplorer
         End If
 
         If strDir <> String.Empty Then
-            SelectedPath(tvwFoldersSaas, _strDrive, _strInitialDirectory, Me.Text)
+            SelectedPath(tvwFoldersSaas, _strDrive, strDir, Me.Text)
         End If
 
         If strFile = String.Empty Then Exit Sub
         For Each lviItem In lvwExplorerSaas.Items
-            If String.Compare(lviItem.ItemName, strFile, True) <> 0 Then
+            If String.Compare(lviItem.ItemName, strFile, True) = 0 Then
                 lviItem.Selected = True
                 Exit For
             End If
