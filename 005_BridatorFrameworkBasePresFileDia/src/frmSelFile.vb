@@ -430,6 +430,10 @@ Public Class frmSelFile
                 Return Nothing
             End If
 
+            If Me._astrFileNames Is Nothing Then
+                Return Nothing
+            End If
+
             Dim aSafeFiles(0 To Me._astrFileNames.Length - 1) As String
             For i As Integer = 0 To Me._astrFileNames.Length - 1
                 aSafeFiles(i) = System.IO.Path.GetFileName(Me._astrFileNames(i))
@@ -567,29 +571,33 @@ Public Class frmSelFile
 
         '--- Process array
         Dim os As New WshShell()
-        Me._astrFileNames = New String(0 To astrFiles.Length - 1) {}
-        For i As Integer = 0 To astrFiles.Length - 1
-            Me._astrFileNames(i) = os.GestLink(Me._CheckExtension(strPath & astrFiles(i)), Me._bolDereferenceLinks)
-            ' Names on a remote-desktop client drive (\\TSCLIENT...) are copied into the local
-            ' upload folder, overwriting any file of the same name there, and the caller receives
-            ' the local copy's path. A failed copy is thrown out of FormClosing wrapped in a new
-            ' exception, not shown as a message.
-            If Me._enType = enDialogType.Open AndAlso Me._astrFileNames(i).ToUpper.StartsWith("\\TSCLIENT") Then
-                Dim destFile As String
-                Try
-                    destFile = Path.Combine(TsPlusUtility.GetUploadUserPath, Path.GetFileName(Me._astrFileNames(i)))
-                    File.Copy(Me._astrFileNames(i), destFile, True)
-                Catch ex As Exception
-                    Throw New Exception("FileCopyError ", ex)
-                End Try
-                Me._astrFileNames(i) = destFile
-            End If
-        Next
-        ' FileName becomes the first entry after link resolution, extension completion and any
-        ' upload copy.
-        Me._strFileName = Me._astrFileNames(0)
-        os.Dispose()
-        os = Nothing
+        Try
+            Me._astrFileNames = New String(0 To astrFiles.Length - 1) {}
+            For i As Integer = 0 To astrFiles.Length - 1
+                Dim strItemPath As String = If(Path.GetDirectoryName(astrFiles(i)) <> String.Empty, astrFiles(i), strPath & astrFiles(i))
+                Me._astrFileNames(i) = os.GestLink(Me._CheckExtension(strItemPath), Me._bolDereferenceLinks)
+                ' Names on a remote-desktop client drive (\\TSCLIENT...) are copied into the local
+                ' upload folder, overwriting any file of the same name there, and the caller receives
+                ' the local copy's path. A failed copy is thrown out of FormClosing wrapped in a new
+                ' exception, not shown as a message.
+                If Me._enType = enDialogType.Open AndAlso Me._astrFileNames(i).ToUpper.StartsWith("\\TSCLIENT") Then
+                    Dim destFile As String
+                    Try
+                        destFile = Path.Combine(TsPlusUtility.GetUploadUserPath, Path.GetFileName(Me._astrFileNames(i)))
+                        File.Copy(Me._astrFileNames(i), destFile, True)
+                    Catch ex As Exception
+                        Throw New Exception("FileCopyError ", ex)
+                    End Try
+                    Me._astrFileNames(i) = destFile
+                End If
+            Next
+            ' FileName becomes the first entry after link resolution, extension completion and any
+            ' upload copy.
+            Me._strFileName = Me._astrFileNames(0)
+        Finally
+            os.Dispose()
+            os = Nothing
+        End Try
 
         '--- Restore Dir ----
         If Not Me._bolRestoreDirectory Then
@@ -1086,7 +1094,7 @@ Public Class frmSelFile
 
             Next
             '--- If there a filter return first available
-            If Me._strDefaultExt = String.Empty Then
+            If Me._strDefaultExt = String.Empty AndAlso lstFilterExtension.Count > 0 Then
                 Return Me._FileNameWithExtension(strFileName, lstFilterExtension(0))
             End If
 
@@ -1097,7 +1105,7 @@ Public Class frmSelFile
                 ' In Save mode the extension follows the filter chosen in the combo. FilterIndex
                 ' is zero-based here: 0 is the first description/pattern pair.
                 Return Me._FileNameWithExtension(strFileName, lstFilterExtension(Me._intFilterIndex))
-            Else
+            ElseIf lstFilterExtension.Count > 0 Then
                 Return Me._FileNameWithExtension(strFileName, lstFilterExtension(0))
             End If
 
