@@ -4,6 +4,7 @@ Public Class frmSelFolder
     Dim _strSelectedPath As String
     Dim _strNewFolder As String
     Dim _strMsg As String
+    Dim _enPrevVisualStyleState As VisualStyles.VisualStyleState
 
     ''' <summary>
     ''' The Handle read below needs the controls InitializeComponent creates, so keep it after that
@@ -11,6 +12,7 @@ Public Class frmSelFolder
     ''' checked as the drive root, not the drive's current directory.
     ''' </summary>
     Public Sub New(ByVal strDrive As String)
+        _enPrevVisualStyleState = Application.VisualStyleState
         Application.VisualStyleState = VisualStyles.VisualStyleState.ClientAndNonClientAreasEnabled
         Me.Font = SystemFonts.MessageBoxFont
         ' This call is required by the Windows Form Designer.
@@ -109,11 +111,11 @@ Public Class frmSelFolder
     End Sub
 
     ''' <summary>
-    ''' VisualStyleState applies to the whole application, so after this dialog closes visual styles
-    ''' stay off for every form.
+    ''' VisualStyleState applies to the whole application, so the state found when this dialog was
+    ''' created is put back when it closes.
     ''' </summary>
     Private Sub frmSelFolder_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
-        Application.VisualStyleState = VisualStyles.VisualStyleState.NoneEnabled
+        Application.VisualStyleState = _enPrevVisualStyleState
     End Sub
     ''' <summary>
     ''' Despite their names, strDirNew holds the folder's current path and strDirOld the requested
