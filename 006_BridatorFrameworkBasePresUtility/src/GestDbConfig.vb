@@ -89,6 +89,7 @@ Public Class GestDbConfig
         If Not System.IO.File.Exists(strApplicationPath & strPrefNameSpace & ".dll") Then
             Dim objLoadMessaggi As New Serv_Messaggi.LoadMessaggiDesing()
             objLoadMessaggi.ReadMessaggi(objDsMessaggi)
+            objDbConfig.Messaggi = objDsMessaggi
         Else
 
             objAssembly = Nothing
