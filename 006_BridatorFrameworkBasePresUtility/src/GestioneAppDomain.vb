@@ -95,6 +95,7 @@ Public Class GestioneAppDomain
 
         ' Crea ed inizializza l'AppDomain
         objNewAppDomain = AppDomain.CreateDomain(strIdAppDomain, objNewEvidence, objNewAppDomainSetup)
+        Try
 
         ' The settings must be loaded into the new domain before ReadDbSetting reads them back
         ' from it. Zoom and message data are then added to that copy and loaded again
@@ -132,6 +133,10 @@ Public Class GestioneAppDomain
         ' This second load is needed so that the zoom and message data set above reach the new
         ' domain.
         DbConfig.LoadDbSetting(xDbConfig, objNewAppDomain)
+        Catch ex As Exception
+            AppDomain.Unload(objNewAppDomain)
+            Throw
+        End Try
 
         ' Aggiunge l'AppDomain alla lista
         Dictionary.Add(strIdAppDomain, objNewAppDomain)
