@@ -129,8 +129,8 @@ Public Class GestioneDiskDrive
         Dim intBytesPerSector As Int32
         Dim intFreeClusters As Int32
         Dim intTotalClusters As Int32
-        Dim intFreeSpace As Int32
-        Dim intDiskCapacity As Int32
+        Dim intFreeSpace As Int64
+        Dim intDiskCapacity As Int64
         Dim intRetValue As Int32
         Dim strDrive As String
 
@@ -146,10 +146,10 @@ Public Class GestioneDiskDrive
         Else
 
             'Are we totally empty ?
-            intDiskCapacity = intTotalClusters * intSectorsPerCluster * intBytesPerSector
+            intDiskCapacity = CLng(intTotalClusters) * intSectorsPerCluster * intBytesPerSector
             ' Example: 80 free clusters, 4 sectors per cluster and 512 bytes per sector give
             ' 163,840 bytes.
-            intFreeSpace = intFreeClusters * intSectorsPerCluster * intBytesPerSector
+            intFreeSpace = CLng(intFreeClusters) * intSectorsPerCluster * intBytesPerSector
 
             'Yes, freespace and diskcapacity must be identical
             ' Format could be used
