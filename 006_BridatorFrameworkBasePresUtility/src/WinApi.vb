@@ -29,7 +29,7 @@ Public Module WinApi
     ''' notification message number plus this offset gives bridator reflected number.
     ''' </summary>
     Public Const WM_REFLECT As Integer = WM_USER + &H1C00
-    Public Const CLR_INVALID As Integer = &HFFFF
+    Public Const CLR_INVALID As Integer = &HFFFFFFFF
 
     ''' <summary>
     ''' These are edges, not width and height. The four Integers must stay in this order because the
@@ -276,7 +276,7 @@ Public Module WinApi
     ''' or a plain number. HandleRef keeps the owning object alive during the call.
     ''' </summary>
     <DllImport("hhctrl.ocx", EntryPoint:="HtmlHelp", CharSet:=CharSet.Auto)> _
-    Public Function HtmlHelp(ByVal hwndCaller As HandleRef, <MarshalAs(UnmanagedType.LPTStr)> ByVal pszFile As String, ByVal uCommand As Integer, ByVal dwData As HH_FTS_QUERY) As Integer
+    Public Function HtmlHelp(ByVal hwndCaller As HandleRef, <MarshalAs(UnmanagedType.LPTStr)> ByVal pszFile As String, ByVal uCommand As Integer, ByRef dwData As HH_FTS_QUERY) As Integer
     End Function
     <DllImport("hhctrl.ocx", EntryPoint:="HtmlHelp", CharSet:=CharSet.Auto)> _
     Public Function HtmlHelp(ByVal hwndCaller As HandleRef, <MarshalAs(UnmanagedType.LPTStr)> ByVal pszFile As String, ByVal uCommand As Integer, ByVal dwData As Integer) As Integer
@@ -368,7 +368,7 @@ Public Module WinApi
     Public Function HtmlHelp(ByVal intHwnd As Integer, <MarshalAs(UnmanagedType.LPTStr)> ByVal pszFile As String, ByVal uCommand As Integer, ByVal dwData As String) As Integer
     End Function
     <DllImport("hhctrl.ocx", EntryPoint:="HtmlHelp", CharSet:=CharSet.Auto)> _
-    Public Function HtmlHelp(ByVal intHwnd As Integer, <MarshalAs(UnmanagedType.LPTStr)> ByVal pszFile As String, ByVal uCommand As Integer, ByVal dwData As HH_FTS_QUERY) As Integer
+    Public Function HtmlHelp(ByVal intHwnd As Integer, <MarshalAs(UnmanagedType.LPTStr)> ByVal pszFile As String, ByVal uCommand As Integer, ByRef dwData As HH_FTS_QUERY) As Integer
     End Function
     <DllImport("hhctrl.ocx", EntryPoint:="HtmlHelp", CharSet:=CharSet.Auto)> _
     Public Function HtmlHelp(ByVal intHwnd As Integer, <MarshalAs(UnmanagedType.LPTStr)> ByVal pszFile As String, ByVal uCommand As Integer, ByVal dwData As Integer) As Integer
