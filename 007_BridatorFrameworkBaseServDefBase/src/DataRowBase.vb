@@ -35,7 +35,7 @@ Public Class DataRowBase
     Protected Function SetField(Of T)(ByRef field As Object, ByVal value As T, ByVal propertyName As String) As Boolean
 
         Dim objValore As Object
-        Select Case value.GetType().ToString()
+        Select Case If(value Is Nothing, GetType(T), value.GetType()).ToString()
             Case "System.Int16"
                 If Object.Equals(field, value) Then
                     _OnColorId(propertyName, value, False)
@@ -79,7 +79,7 @@ Public Class DataRowBase
                 ' The stored text is compared before uppercasing or Base64 encoding, so "abc"
                 ' against a stored "ABC", or any MemoText, is always rewritten.
                 If CType(Me.Table, DataTableBase)._objDbSetting.FiscaliDBSql AndAlso propertyName = "MemoText" Then
-                    objValore = Convert.ToBase64String(Text.Encoding.UTF8.GetBytes(value.ToString))
+                    objValore = Convert.ToBase64String(Text.Encoding.UTF8.GetBytes(Convert.ToString(value)))
                 Else
                     If CType(Me.Table.DataSet, DataSetBase).UcaseString Then
                         objValore = Convert.ToString(value).ToUpper()
