@@ -446,6 +446,8 @@ Public Class RisorseBase
                 Dim Icon As Icon = Nothing
                 Icon = New Icon(Img)
                 ImgBmp = Icon.ToBitmap
+                Icon.Dispose()
+                Img.Dispose()
             Else
                 ImgBmp = New Bitmap(Img)
             End If
