@@ -533,7 +533,7 @@ Public Class DbConfig
            Else
                Dim objComboProgram As ComboProgram = _colCombo(strProgramNs)
                Dim colItems As Dictionary(Of String, String)
-               colItems = GetComboItems(strDbName, strTableName, strColumnName)
+               colItems = objComboProgram.GetComboItems(strDbName, strTableName, strColumnName)
                If Not colItems.ContainsKey(strValue) Then
                    Return ""
                Else
@@ -585,7 +585,7 @@ Public Class DbConfig
 			Throw New PresentazioneException(_strMSG_ERROR, "Il dataset dei messaggi risulta vuoto")
 		End If
 
-		If ReadDbSetting.Messaggi.Tables(0).Rows.Count = 0 Then
+		If Messaggi.Tables(0).Rows.Count = 0 Then
 			Throw New PresentazioneException(_strMSG_ERROR, "Non esite nessun messaggio preimpostato")
 		End If
 
@@ -1704,6 +1704,7 @@ Public Class DbConfig
            End If
 
 Uscita:
+           If objFake IsNot Nothing Then objFake.Close()
            Return bolOk
 
        End Function

@@ -110,4 +110,29 @@ Public Class ServDefBaseTests
     Assert.Equal("Femmina", objCfg.GetComboDescription("itframeworksys", "S520Messaggi", "S520_Text", "F"))
   End Sub
 
+  <Fact>
+  Public Sub TextMessaggioById_CercaNeiMessaggiDellIstanzaNonMemorizzata()
+    Dim strMain As String = _Installazione("[Instance]" & vbCrLf & "Name=0" & vbCrLf & "[0]" & vbCrLf &
+      "TipoSql=SqlServer" & vbCrLf & "MachineName=127.0.0.1" & vbCrLf)
+    DbConfig.LoadDbSetting(New DbConfig)
+    Dim objCfg As DbConfig = DbConfig.CreateDbConfig("ITALMENU", strMain, New dsS520Messaggi, False)
+    Assert.Equal("Il parametro ds non e' valorizzato.", objCfg.TextMessaggioById("ParametroNullo", "ds"))
+  End Sub
+
+  <Fact>
+  Public Sub GetComboDescription_UsaIlProgrammaIndicato()
+    Dim objCfg As New DbConfig
+    For Each strProg As String In {"ProgA", "ProgB"}
+      Dim objProg As New ComboProgram
+      Dim objDef As New ComboDefinition With {.Name = "STATO"}
+      objDef.Items.Add("A", New ComboItem With {.Value = "A", .Description = "Attivo " & strProg})
+      objProg.Definitions.Add("STATO", objDef)
+      objProg.ComboFields.Add("DBCOMUNE", New Dictionary(Of String, Dictionary(Of String, ComboField)))
+      objProg.ComboFields("DBCOMUNE").Add("Clienti", New Dictionary(Of String, ComboField))
+      objProg.ComboFields("DBCOMUNE")("Clienti").Add("Stato", New ComboField With {.Definition = "STATO"})
+      objCfg.Combo.Add(strProg, objProg)
+    Next
+    Assert.Equal("Attivo ProgB", objCfg.GetComboDescription("ProgB", "DBCOMUNE", "Clienti", "Stato", "A"))
+  End Sub
+
 End Class
