@@ -398,10 +398,10 @@ Friend Class GestUteRidotta
             End If
             ' The copy runs only when the target is missing, so an existing drvArc.ini or
             ' drvPrg.ini is never replaced, even though overwrite is True.
-            If Not System.IO.File.Exists(strDriveProgrammi2 & "drvArc.ini") Then
+            If strFileIniDriveConfigurati <> String.Empty AndAlso Not System.IO.File.Exists(strDriveProgrammi2 & "drvArc.ini") Then
                 System.IO.File.Copy(strFileIniDriveConfigurati, strDriveProgrammi2 & "drvArc.ini", True)
             End If
-            If Not System.IO.File.Exists(strDriveProgrammi2 & "drvPrg.ini") Then
+            If strFileIniDriveConfigurati <> String.Empty AndAlso Not System.IO.File.Exists(strDriveProgrammi2 & "drvPrg.ini") Then
                 ' drvPrg.ini is created as a copy of drvArc.ini and not from a separate source.
                 System.IO.File.Copy(strFileIniDriveConfigurati, strDriveProgrammi2 & "drvPrg.ini", True)
             End If
@@ -435,6 +435,7 @@ Friend Class GestUteRidotta
             ' another caller takes the lock between that check and this call, LockOpExclusive
             ' returns False and the alignment is skipped, but the listing still continues.
             If objGestioneUtenti.LockOpExclusive("SAAS_ALIGN_PROGRAMS") Then
+                Try
                 'Aggiorna lo stato unico dei programmi solo se i programmi non sono bloccati da un'altra postazione
                 Dim strDataSetupMacchina As String = CStr(SHRUtility._RegistryRead(SHRUtility._enumRegistryKey.LocalMachine, "SOFTWARE\AutoSetupInfo_Unif", "LastSetupDT"))
                 ' An empty setup timestamp in the registry skips the alignment entirely.
@@ -463,6 +464,14 @@ Friend Class GestUteRidotta
                 ' This point is reached both after a successful alignment and when none was
                 ' needed, so the lock is always released on these paths.
                 objGestioneUtenti.UnLockOpExclusive("SAAS_ALIGN_PROGRAMS")
+                Catch ex As Exception
+                    objGestioneUtenti.UnLockOpExclusive("SAAS_ALIGN_PROGRAMS")
+                    If bolDisplayMsg Then
+                        MsgBox("GestioneUtenti.AllineaProgrammi" & vbCrLf & ex.Message, MsgBoxStyle.Exclamation)
+                    End If
+                    _ReleaseComObject(objGestioneUtenti)
+                    Return lstProgram
+                End Try
             End If
         End If
 
