@@ -396,7 +396,7 @@
 			End Get
 			Set(ByVal Value As String)
 				If Value = "" Then
-						Me(Me.dtS001CampiCombo.S001_TabComboColumn) = Convert.DBNull
+						Me(Me.dtS001CampiCombo.S001_TabComboColumn) = ""
 				Else
 						Me(Me.dtS001CampiCombo.S001_TabComboColumn) = Microsoft.VisualBasic.Left(Value, 20)
 				End If

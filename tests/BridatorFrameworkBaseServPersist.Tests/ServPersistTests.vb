@@ -63,4 +63,14 @@ Public Class ServPersistTests
     Assert.Equal("Maschio", _Copia(ds).S002ValoriCombo.FindByKey("SESSO", "M").S002_Descrizione)
   End Sub
 
+  <Fact>
+  Public Sub CampiCombo_TabellaComboVuota()
+    Dim ds As New dsS001CampiCombo
+    Dim drw As dsS001CampiCombo.S001CampiComboRow = ds.S001CampiCombo.NewS001CampiComboRow
+    drw.PK_SorgDb = "DB" : drw.PK_SorgTbl = "Clienti" : drw.PK_SorgCampo = "Stato" : drw.S001_TabCombo = "STATO"
+    ds.S001CampiCombo.Rows.Add(drw)
+    drw.S001_TabCombo = ""
+    Assert.Equal("", drw.S001_TabCombo)
+  End Sub
+
 End Class
