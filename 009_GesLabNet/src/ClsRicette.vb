@@ -145,6 +145,13 @@ Public Class ClsRicette
             cmd.CommandType = CommandType.Text
             Dim lettoreDati As SqlDataReader = cmd.ExecuteReader
 
+            With Esenzione
+                .IdEsenzione = 0
+                .Ticket = False
+                .Codice = String.Empty
+                .Quota = 0
+            End With
+
             While lettoreDati.Read
 
                 With Esenzione
@@ -211,7 +218,7 @@ Public Class ClsRicette
             sql += ");"
             EseguiComandoSql(cn, sql, tr)
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -251,8 +258,8 @@ Public Class ClsRicette
         '*************************CERCO LE NOTIFICHE DEL GIORNO*****************************
         Str = "Select NotificheCUPTestata.idProg, NotificheCUPTestata.TipoMovimento, NotificheCUPTestata.bookingCode, NotificheCUPTestata.oldBookingCode, NotificheCUPTestata.oldBookingMovingReason, "
         Str = Str & " NotificheCUPTestata.contactEmail, NotificheCUPTestata.contactphoneNumber, NotificheCUPTestata.externalDiaryId,isnull(NotificheCUPTestata.preBookingCode,'') as preBookingCode,"
-        Str = Str & "(CASE WHEN SUBSTRING(NotificheCUPTestata.personIdentifier, 1, 3)='STP' THEN SUBSTRING(NotificheCUPTestata.personIdentifier,3,LEN(NotificheCUPTestata.personIdentifier)) ELSE"
-        Str = Str & " Case WHEN SUBSTRING(NotificheCUPTestata.personIdentifier,1,3)='ENI'THEN SUBSTRING(NotificheCUPTestata.personIdentifier,3,LEN(NotificheCUPTestata.personIdentifier)) ELSE NotificheCUPTestata.personIdentifier END END) AS personIdentifier,"
+        Str = Str & "(CASE WHEN SUBSTRING(NotificheCUPTestata.personIdentifier, 1, 3)='STP' THEN SUBSTRING(NotificheCUPTestata.personIdentifier,4,LEN(NotificheCUPTestata.personIdentifier)) ELSE"
+        Str = Str & " Case WHEN SUBSTRING(NotificheCUPTestata.personIdentifier,1,3)='ENI'THEN SUBSTRING(NotificheCUPTestata.personIdentifier,4,LEN(NotificheCUPTestata.personIdentifier)) ELSE NotificheCUPTestata.personIdentifier END END) AS personIdentifier,"
         Str = Str & " (CASE WHEN SUBSTRING(NotificheCUPTestata.personIdentifier,1,3)='STP' THEN 'STP'ELSE "
         Str = Str & " Case WHEN SUBSTRING(NotificheCUPTestata.personIdentifier,1,3)='ENI'THEN 'ENI' ELSE '' end end) AS precodice,isnull(Pazienti.Nominativo,'') as NomePaziente,isnull(Pazienti.IdPaziente,0) as IdPaziente, "
         Str = Str & " NotificheCUPTestata.supplyModeId, NotificheCUPTestata.DataNotifica,NotificheCUPTestata.NotificaLavorata"
