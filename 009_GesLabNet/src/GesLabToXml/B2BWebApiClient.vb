@@ -71,11 +71,11 @@ Public Class B2BWebApiClient
         Try
             Dim sbParams As StringBuilder = New StringBuilder()
             ' The login body is form-style text sent as plain text, not JSON. The values are
-            ' appended as given.
+            ' percent-encoded.
             sbParams.Append("grant_type=password&username=")
-            sbParams.Append(userName)
+            sbParams.Append(Uri.EscapeDataString(userName))
             sbParams.Append("&password=")
-            sbParams.Append(password)
+            sbParams.Append(Uri.EscapeDataString(password))
             sbParams.Append("&service=B2BTransition")
 
             Dim Ris = Post(url, "login", sbParams.ToString())
@@ -188,7 +188,7 @@ Public Class B2BWebApiClient
                 req.Accept = "application/json"
                 req.ContentType = "application/json"
                 Dim json As String = Newtonsoft.Json.JsonConvert.SerializeObject(aParam)
-                input = System.Text.Encoding.Default.GetBytes(Newtonsoft.Json.JsonConvert.SerializeObject(aParam))
+                input = System.Text.Encoding.UTF8.GetBytes(Newtonsoft.Json.JsonConvert.SerializeObject(aParam))
             End If
             ' This is the byte count after encoding, not the character count.
             req.ContentLength = input.Length
@@ -246,6 +246,7 @@ Public Class B2BWebApiClient
                 If jsonMessage Is Nothing OrElse jsonMessage = String.Empty Then
                     jsonMessage = DirectCast(wex.Response, HttpWebResponse).StatusDescription
                 End If
+                wex.Response.Close()
                 ' Only a body that parses as JSON becomes a ResponseException. Anything else keeps
                 ' the original WebException.
                 If IsValidJson(jsonMessage) Then
@@ -256,6 +257,8 @@ Public Class B2BWebApiClient
             Throw wex
         Catch ex As Exception
             Throw ex
+        Finally
+            If resp IsNot Nothing Then resp.Close()
         End Try
     End Function
     Private Function IsValidJson(strInput As String) As Boolean
