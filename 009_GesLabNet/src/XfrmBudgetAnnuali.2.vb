@@ -87,6 +87,9 @@ Partial Public Class XfrmBudgetAnnuali
             Me.Cursor = Cursors.Default
             SplashScreenManager.CloseForm(True)
         Catch ex As Exception
+            If cnn IsNot Nothing Then cnn.Close()
+            Me.Cursor = Cursors.Default
+            SplashScreenManager.CloseForm(True)
             Messaggi.Errore("Errore in fase di lettura record:" & ex.Message, "Messaggio...")
             Exit Sub
         End Try
@@ -125,6 +128,8 @@ Partial Public Class XfrmBudgetAnnuali
             End If
 
         Catch ex As Exception
+            cnn.Close()
+            Messaggi.Errore("Errore in fase di scorrimento record:" & ex.Message, "Messaggio...")
             Exit Sub
         End Try
 
@@ -286,6 +291,8 @@ Partial Public Class XfrmBudgetAnnuali
             rd.Close()
             cnn.Close()
         Catch ex As Exception
+            cnn.Close()
+            Messaggi.Errore("Errore in fase di calcolo esami eseguiti:" & ex.Message, "Messaggio...")
         End Try
 
         ' Same aggregation as above, but it skips Nre values starting with '150'. Only the gross
@@ -316,10 +323,11 @@ Partial Public Class XfrmBudgetAnnuali
             rd.Close()
             cnn.Close()
         Catch ex As Exception
+            cnn.Close()
+            Messaggi.Errore("Errore in fase di calcolo esami eseguiti:" & ex.Message, "Messaggio...")
         End Try
 
-        ' Totals are built only from the rows read before any exception, since the Catch blocks
-        ' above are empty.
+        ' Totals are built only from the rows read before any exception.
         lblCostoMedioEsame.Text = FormatCurrency(lordo / IIf(totEsami <> 0, totEsami, 1), 2, TriState.False, TriState.False, TriState.True)
         lblProgTotEsami.Text = FormatNumber(totEsami, 0, TriState.False, TriState.False, TriState.False)
         lblProgTotNetto.Text = FormatCurrency(netto, 2, TriState.False, TriState.False, TriState.True)
@@ -368,6 +376,8 @@ Partial Public Class XfrmBudgetAnnuali
             rd.Close()
             cnn.Close()
         Catch ex As Exception
+            cnn.Close()
+            Messaggi.Errore("Errore in fase di calcolo esami in carico:" & ex.Message, "Messaggio...")
         End Try
 
         ' Month placement here uses dataCompilazione, while the year filter still uses
@@ -397,6 +407,8 @@ Partial Public Class XfrmBudgetAnnuali
             rd.Close()
             cnn.Close()
         Catch ex As Exception
+            cnn.Close()
+            Messaggi.Errore("Errore in fase di calcolo esami in carico:" & ex.Message, "Messaggio...")
         End Try
 
 
