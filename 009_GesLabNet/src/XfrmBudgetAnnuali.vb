@@ -62,6 +62,9 @@ Partial Public Class XfrmBudgetAnnuali
             Me.Cursor = Cursors.Default
             SplashScreenManager.CloseForm(False)
         Catch ex As Exception
+            If conlocal IsNot Nothing Then conlocal.Close()
+            Me.Cursor = Cursors.Default
+            SplashScreenManager.CloseForm(False)
             Messaggi.Errore(ex.Message, "Attenzione!")
         End Try
     End Sub
@@ -109,6 +112,7 @@ Partial Public Class XfrmBudgetAnnuali
             cod += FunzioniSQL.ValQ(txtBudgetNetto.EditValue, FunzioniSQL.Tipo_Campo.Numerico) & ","
             cod += FunzioniSQL.ValQ(txtBudgetFRegione.EditValue, FunzioniSQL.Tipo_Campo.Numerico) & ")"
             cod += " End"
+            cod += " SELECT Id FROM [BudgetAnnuale] WHERE [AnnoGestione] =" & numAnnoGestione.Value.ToString & " And IdProprietario=" & Struttura.IdStruttura.ToString & ";"
             cod += " COMMIT TRANSACTION;"
 
             cmd.CommandType = CommandType.Text
@@ -118,7 +122,7 @@ Partial Public Class XfrmBudgetAnnuali
             ' count through ValQ.
             cmd.Parameters.AddWithValue("@NEsami", txtNumEsami.EditValue)
 
-            cmd.ExecuteNonQuery()
+            lblId.Text = Convert.ToString(cmd.ExecuteScalar())
             Conlocal.Close()
             ' Fields are relocked and the toolbar reset only after the command succeeds. On an
             ' exception the form stays in edit mode.
@@ -128,6 +132,7 @@ Partial Public Class XfrmBudgetAnnuali
         Catch ex As Exception
             Messaggi.Errore("Errore in fase di salvataggio record:" & ex.Message, "Messaggio...")
         Finally
+            Conlocal.Close()
         End Try
     End Sub
 
@@ -200,6 +205,8 @@ Partial Public Class XfrmBudgetAnnuali
             InitData()
         Catch ex As Exception
             Messaggi.Errore("Errore in eliminazione record:" & ex.Message, "Messaggio...")
+        Finally
+            Conlocal.Close()
         End Try
 
     End Sub

@@ -123,6 +123,23 @@ Partial Public Class ScreensTests
   End Sub
 
   <Fact>
+  Public Sub BudgetAnnuali_NuovoSalvato_MostraLIdDelRecord()
+    srv.Esegui("Delete From BudgetAnnuale")
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmBudgetAnnuali)(inizio, "Budget Annuali")
+        frm.btnNuovo.PerformClick()
+        frm.txtNumEsami.EditValue = 120
+        frm.txtBudgetLordo.EditValue = 6000D
+        frm.txtBudgetNetto.EditValue = 5000D
+        frm.txtBudgetFRegione.EditValue = 1000D
+        frm.btnSalva.PerformClick()
+        Assert.Equal(srv.Leggi("Select Id From BudgetAnnuale").Rows(0)(0).ToString(), frm.lblId.Text)
+        frm.btnChiudi.PerformClick()
+      End Sub)
+  End Sub
+
+  <Fact>
   Public Sub GestioneRicetta_ElencoErogaTuttoESalva_ScriveIlDettaglioErogato()
     SeminaRicetta("1500A0000000001")
     Esegui(
