@@ -102,7 +102,7 @@ Partial Public Class XfrmCartellaCli
             EseguiComandoSql(cn, sql, Nothing)
 
         Catch ex As Exception
-
+            Messaggi.Errore(ex.Message, "Attenzione!")
         Finally
             cn.Close()
         End Try
@@ -171,7 +171,7 @@ Partial Public Class XfrmCartellaCli
     Private Sub InitData()
         Dim cn As New SqlClient.SqlConnection(GetConnectionString)
         Dim cm As New SqlClient.SqlCommand
-        Dim drtmp As SqlClient.SqlDataReader
+        Dim drtmp As SqlClient.SqlDataReader = Nothing
 
         Dim sql As String
 
@@ -219,6 +219,9 @@ Partial Public Class XfrmCartellaCli
         Catch ex As Exception
 
             Messaggi.Errore(ex.Message, "Attenzione!")
+        Finally
+            If drtmp IsNot Nothing Then drtmp.Close()
+            If cn IsNot Nothing Then cn.Close()
         End Try
 
 
