@@ -46,6 +46,7 @@ Partial Class XfrmCartellaCli
         '
         FormatConditionRuleValue2.Appearance.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold)
         FormatConditionRuleValue2.Appearance.Options.UseFont = True
+        FormatConditionRuleValue2.Condition = DevExpress.XtraEditors.FormatCondition.Expression
         FormatConditionRuleValue2.Expression = "[IdMedicoEsecutore] <> 0"
         GridFormatRule2.Rule = FormatConditionRuleValue2
         Me.gridPrestazioni.FormatRules.Add(GridFormatRule1)
