@@ -109,7 +109,7 @@ Partial Class XfrmControlloEsitoInvioReferti
         GridFormatRule3.Column = Me.esitoinvio
         GridFormatRule3.ColumnApplyTo = Me.esitoinvio
         GridFormatRule3.Name = "Format2"
-        FormatConditionRuleExpression3.Expression = "[EsitoInvio] <> 'OK' And [EsitoInvio] = 'KO'"
+        FormatConditionRuleExpression3.Expression = "[EsitoInvio] <> 'OK' And [EsitoInvio] <> 'KO'"
         FormatConditionRuleExpression3.PredefinedName = "Italic Text"
         GridFormatRule3.Rule = FormatConditionRuleExpression3
         Me.grdVista.FormatRules.Add(GridFormatRule1)
