@@ -50,6 +50,8 @@ Public Class XfrmCreaDb
                 ' The message names the table so the operator can tell which step failed; creation
                 ' carries on with the next batch.
                 Messaggi.Errore("Errore in fase di creazione tabella: " & nomeTabella & vbCrLf & ex.Message, "Attenzione!")
+            Finally
+                sqlConnection1.Close()
             End Try
         End If
 
@@ -144,14 +146,15 @@ Public Class XfrmCreaDb
     ''' <summary>
     ''' Finds the folder holding the master database files and stores it in PercorsoSql for CreaDb.
     ''' Open runs before the Try, so a connection failure is not caught here and reaches the timer
-    ''' tick. When no row comes back, PercorsoSql keeps bridator previous value.
+    ''' tick. When no row comes back or reading fails, PercorsoSql is left empty.
     ''' </summary>
     Private Sub ImpostaPercorso()
         Dim sqlConnection1 As New SqlClient.SqlConnection(MasterConnectionString)
         Dim cmd As New SqlClient.SqlCommand
-        Dim reader As SqlClient.SqlDataReader
+        Dim reader As SqlClient.SqlDataReader = Nothing
         Dim strSql As String
 
+        PercorsoSql = ""
         sqlConnection1.Open()
         ' The logical name 'master' picks the master data file row out of sys.master_files; the
         ' new database is created beside it.
@@ -177,6 +180,9 @@ Public Class XfrmCreaDb
 
         Catch ex As Exception
             Messaggi.Errore("Attenzione:" & ex.Message, "Attenzione!")
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            sqlConnection1.Close()
         End Try
     End Sub
 
@@ -196,6 +202,9 @@ Public Class XfrmCreaDb
         ' Order matters: the folder is needed to build CREATE DATABASE, and every table batch
         ' needs dbGesLab to exist.
         ImpostaPercorso()
+        If PercorsoSql = "" Then
+            End
+        End If
 
         lstOperazioni.Items.Add("Creazione Database in corso...")
         lstOperazioni.Refresh()
