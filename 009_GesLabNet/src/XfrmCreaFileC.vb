@@ -76,6 +76,7 @@ Public Class XfrmCreaFileC
         Struttura.CodiceBrancaTetti = ""
         If Utente.IdAzienda <> 0 And Utente.TipoUtente = 2 Then
             Leggi_Struttura(Utente.IdAzienda)
+            txtAzienda.Tag = Utente.IdAzienda.ToString()
             txtAzienda.Text = Struttura.NomeStruttura
             txtAzienda.Enabled = False
         End If
@@ -126,6 +127,8 @@ Public Class XfrmCreaFileC
         ' Struttura is reloaded from the id in txtAzienda.Tag, so codes and the stored yearly
         ' counter are read fresh for this export.
         modPrivato.Leggi_Struttura(Val(txtAzienda.Tag))
+        Dim scrivi As StreamWriter = Nothing
+        Dim scriviD As StreamWriter = Nothing
 
         SplashScreenManager.ShowForm(Me, GetType(xfrmWait), True, True, False)
         Me.Cursor = Cursors.WaitCursor
@@ -149,8 +152,8 @@ Public Class XfrmCreaFileC
 
             ' Record widths are counted in characters. Characters outside the set UTF-7 writes
             ' directly take several bytes each in the file.
-            Dim scrivi As New StreamWriter(PercorsoExport + strFileC1, True, System.Text.Encoding.UTF7)
-            Dim scriviD As New StreamWriter(PercorsoExport + strFileC2, True, System.Text.Encoding.UTF7)
+            scrivi = New StreamWriter(PercorsoExport + strFileC1, True, System.Text.Encoding.UTF7)
+            scriviD = New StreamWriter(PercorsoExport + strFileC2, True, System.Text.Encoding.UTF7)
             cnnTestata.Open() : cnnCorpo.Open() : cnn.Open()
             ' The yearly counter starts from the structure's stored value and adds one per
             ' prescription. Every record of that prescription in both files carries it.
@@ -218,9 +221,10 @@ Public Class XfrmCreaFileC
                         ' For example, "DE LUCA MARIO" gives surname "DE LUCA" and name "MARIO",
                         ' and "ROSSI MARIA LUISA" gives "ROSSI" and "MARIA LUISA". With more than
                         ' four tokens, tokens after the fourth (short prefix) or the fifth
-                        ' (otherwise) are dropped. With one token nothing is assigned, so the
-                        ' previous record's names stay.
+                        ' (otherwise) are dropped. With one token it becomes the surname and the
+                        ' name is left empty.
                         ArChar = Split(dtr("Paziente").ToString().Trim, " ")
+                        CognomeAssistito = ArChar(0) : NomeAssistito = ""
                         If ArChar.Length = 2 Then
                             CognomeAssistito = ArChar(0)
                             NomeAssistito = ArChar(1)
@@ -639,6 +643,8 @@ Public Class XfrmCreaFileC
             SplashScreenManager.CloseForm(False)
             Messaggi.Info("Errore in fase di creazione file." + ex.Message, "Messaggio...")
         Finally
+            If scrivi IsNot Nothing Then scrivi.Close()
+            If scriviD IsNot Nothing Then scriviD.Close()
             cnnTestata.Dispose() : cnnCorpo.Dispose() : cnn.Dispose()
         End Try
     End Sub
@@ -667,14 +673,16 @@ Public Class XfrmCreaFileC
         Dim NomeAssistito As String = ""
         Dim strSql As String = ""
         Dim ArChar As String() = Nothing
+        Dim scrivi As StreamWriter = Nothing
+        Dim scriviD As StreamWriter = Nothing
 
         SplashScreenManager.ShowForm(Me, GetType(xfrmWait), True, True, False)
         Me.Cursor = Cursors.WaitCursor
         Dim ArEntra As String = Space(265)
         Dim ArEntraD As String = Space(246)
         Try
-            Dim scrivi As New StreamWriter(PercorsoExport + NomeFileC1, True, System.Text.Encoding.UTF7)
-            Dim scriviD As New StreamWriter(PercorsoExport + NomeFileC2, True, System.Text.Encoding.UTF7)
+            scrivi = New StreamWriter(PercorsoExport + NomeFileC1, True, System.Text.Encoding.UTF7)
+            scriviD = New StreamWriter(PercorsoExport + NomeFileC2, True, System.Text.Encoding.UTF7)
 
             cnnTestata.Open()
             cnnCorpo.Open()
@@ -704,14 +712,14 @@ Public Class XfrmCreaFileC
                     Mid(ArEntra, 29, 16) = Space(16) 'No nre e cf Medico
                     Mid(ArEntra, 45, 7) = Space(7) ''No codice asl medico
                     Mid(ArEntra, 52, 1) = Space(1) ''no Tipologia medico
-                    ' Here the placeholders are used only when CfAssistito is empty. A code with
-                    ' no Pazienti row gives an empty Paziente, which splits into one empty token,
-                    ' so the names keep their previous values.
-                    If dtr("CFAssistito") = "" Then
+                    ' Here the placeholders are used when CfAssistito is empty or the code has
+                    ' no Pazienti row, which gives an empty Paziente.
+                    If dtr("CFAssistito") = "" OrElse dtr("Paziente").ToString().Trim() = "" Then
                         CognomeAssistito = "XXXXXXXXXXXXX"
                         NomeAssistito = "XXXXXXXXXXXXX"
                     Else
                         ArChar = Split(dtr("Paziente").ToString().Trim, " ")
+                        CognomeAssistito = ArChar(0) : NomeAssistito = ""
                         If ArChar.Length = 2 Then
                             CognomeAssistito = ArChar(0)
                             NomeAssistito = ArChar(1)
@@ -982,16 +990,18 @@ Public Class XfrmCreaFileC
         Catch ex As Exception
             Me.Cursor = Cursors.Default
             SplashScreenManager.CloseForm(False)
-            Messaggi.Info("Errore in fase di creazione file." + ex.Message, "Messaggio...")
+            Throw
         Finally
+            If scrivi IsNot Nothing Then scrivi.Close()
+            If scriviD IsNot Nothing Then scriviD.Close()
             cnnTestata.Dispose() : cnnCorpo.Dispose() : cnn.Dispose()
         End Try
     End Sub
 
     ''' <summary>
     ''' This returns the counter to use next for the structure and ASL. It reads the latest stored
-    ''' value dated on or before the file date in the same month number; the filter compares the
-    ''' month, not the year. The result is that value plus one, or 1 when no row exists
+    ''' value dated on or before the file date in the same month and year. The result is that
+    ''' value plus one, or 1 when no row exists
     ''' (ExecuteScalar returns Nothing, which converts to 0) or the value is 0. After a query error
     ''' it returns 0.
     ''' </summary>
@@ -1001,7 +1011,7 @@ Public Class XfrmCreaFileC
         Dim strSql As String = ""
         Dim Progressivo As Long = 0
         strSql = "Select top 1 isnull([Progressivo],0)  FROM [ProgressiviFileC] Where [IdProprietario]=" & Struttura.IdStruttura & " And [CodASL]=@CodASL"
-        strSql = strSql & " And CONVERT(CHAR(8),Data,112)<='" & txtDataFile.DateTime.ToString("yyyyMMdd") & "' And Month(Data)=" & txtDataFile.DateTime.Month
+        strSql = strSql & " And CONVERT(CHAR(8),Data,112)<='" & txtDataFile.DateTime.ToString("yyyyMMdd") & "' And Month(Data)=" & txtDataFile.DateTime.Month & " And Year(Data)=" & txtDataFile.DateTime.Year
         strSql = strSql & " Order by Data Desc"
         Try
             cnn.Open()
