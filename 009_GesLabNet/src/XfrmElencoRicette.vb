@@ -26,7 +26,7 @@ Public Class XfrmElencoRicette
         AddColumnsGridRicerca(6, "P. Iva", "PIva", 150, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, True, False, 0, False, "")
         AddColumnsGridRicerca(7, "C.F.Struttura", "CFProprietario", 150, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, False, False, 0, False, "")
         AddColumnsGridRicerca(8, "Nome Titolare", "NomeTitolare", 150, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, False, False, 0, False, "")
-        AddColumnsGridRicerca(9, "CFTitolare", "Cod.Fisc.Tit.", 150, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, False, False, 0, False, "")
+        AddColumnsGridRicerca(9, "Cod.Fisc.Tit.", "CFTitolare", 150, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, False, False, 0, False, "")
         AddColumnsGridRicerca(10, "C.Reg.", "CodiceRegione", 90, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, False, False, 0, False, "")
         AddColumnsGridRicerca(11, "Cod.ASL", "CodiceAsl", 90, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, False, False, 0, False, "")
         AddColumnsGridRicerca(12, "Cod.SSA", "CodiceSSA", 90, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, False, False, 0, False, "")
