@@ -40,9 +40,10 @@ Public Class XfrmExport
         ' path before the send prompt.
         SplashScreenManager.ShowForm(Me, GetType(xfrmWait), True, True, False)
         Me.Cursor = Cursors.WaitCursor
+        Dim textWriter As XmlTextWriter = Nothing
         Try
             ' WriteStartDocument(True) writes standalone="yes" in the declaration.
-            Dim textWriter As XmlTextWriter = New XmlTextWriter(PathFileName, System.Text.Encoding.UTF8)
+            textWriter = New XmlTextWriter(PathFileName, System.Text.Encoding.UTF8)
             textWriter.WriteStartDocument(True)
             textWriter.Formatting = Formatting.Indented
             textWriter.Indentation = 2
@@ -91,7 +92,7 @@ Public Class XfrmExport
                     cmd.Parameters.AddWithValue("@NumDocA", Val(txtNumDocA.Text))
                 End If
 
-                SQLL = SQLL & "Order By dataEmissione,numDocumento,repartoDoc"
+                SQLL = SQLL & " Order By dataEmissione,numDocumento,repartoDoc"
 
                 cmd.Connection = cnt
                 cmd.CommandText = SQLL
@@ -125,7 +126,7 @@ Public Class XfrmExport
                 dr.Close()
                 dr = Nothing
             Catch ex As Exception
-
+                Throw
             End Try
 
             textWriter.WriteEndElement()
@@ -154,9 +155,13 @@ Public Class XfrmExport
 
             cnt.Close()
         Catch ex As Exception
+            If textWriter IsNot Nothing Then textWriter.Close()
             Me.Cursor = Cursors.Default
             SplashScreenManager.CloseForm(False)
             Messaggi.Errore("Errore in fase di creazione del file XML." & vbCrLf & ex.Message, "Attenzione!")
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            cnt.Close()
         End Try
     End Sub
 
@@ -228,6 +233,7 @@ Public Class XfrmExport
                     ChiaveCertificato += sLine
                 End If
             End While
+            objReader.Close()
         Else
             Messaggi.Critico("Attenzione! File certificato inesistente. Impossibile continuare", "Messaggio...")
             btnEsporta.Enabled = False
@@ -359,63 +365,77 @@ Public Class XfrmExport
         Dim xRequest As New WS_InvioSpese730.inviaFileMtomRequest
         Dim xResponse As New WS_InvioSpese730.inviaFileMtomResponse
         cnt.Open()
+        Try
 
-        ' Unlike the XML, the owner CF travels here unencrypted; only the pincode is encrypted.
-        xProprietario.cfProprietario = Struttura.CFProprietario
-        xProprietario.codiceAsl = Struttura.CodASL
-        xProprietario.codiceRegione = Struttura.CodRegione
-        xProprietario.codiceSSA = Struttura.CodSSA
-        xRequest.datiProprietario = xProprietario
-        xRequest.nomeFileAllegato = NomeFileZip
-        xRequest.opzionale1 = ""
-        xRequest.opzionale2 = ""
-        xRequest.opzionale3 = ""
-        xRequest.documento = File.ReadAllBytes(PercorsoZIP & NomeFileZip)
-        xRequest.pincodeInvianteCifrato = CifraPinCode(Struttura.PincodeAccesso)
+            ' Unlike the XML, the owner CF travels here unencrypted; only the pincode is encrypted.
+            xProprietario.cfProprietario = Struttura.CFProprietario
+            xProprietario.codiceAsl = Struttura.CodASL
+            xProprietario.codiceRegione = Struttura.CodRegione
+            xProprietario.codiceSSA = Struttura.CodSSA
+            xRequest.datiProprietario = xProprietario
+            xRequest.nomeFileAllegato = NomeFileZip
+            xRequest.opzionale1 = ""
+            xRequest.opzionale2 = ""
+            xRequest.opzionale3 = ""
+            xRequest.documento = File.ReadAllBytes(PercorsoZIP & NomeFileZip)
+            xRequest.pincodeInvianteCifrato = CifraPinCode(Struttura.PincodeAccesso)
 
-        oService.Endpoint.Behaviors.Add(New ClasseBasicAut.BasicAuthenticationBehavior(Struttura.UserAccesso, Struttura.PasswordAccesso))
-        ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
-        ' This callback and the TLS 1.2 setting above go on ServicePointManager, so they apply to
-        ' every later HTTPS call in the process, not just this client. The lambda accepts a server
-        ' certificate only when there are no policy errors.
-        ServicePointManager.ServerCertificateValidationCallback = Function(sender, certificate, chain, policyErrors) policyErrors = SslPolicyErrors.None
-        xResponse = oService.inviaFileMtom(xRequest)
-        xRicevuta = xResponse.[return]
-        Me.Cursor = Cursors.Default
-        SplashScreenManager.CloseForm(False)
-        ' The receipt is shown, and printing offered, whatever the outcome code.
-        nPos = Messaggi.SiNo("Esito: " & xRicevuta.codiceEsito & vbCrLf & "Descrizione Esito: " & xRicevuta.descrizioneEsito & vbCrLf & "Errore: " &
-                         xRicevuta.idErrore & vbCrLf & "Data Accettazione: " & xRicevuta.dataAccoglienza & vbCrLf & "Protocollo: " & xRicevuta.protocollo & vbCrLf & "File Inviato: " & xRicevuta.nomeFileAllegato & vbCrLf & "Vuoi stampare la ricevuta dell'invio?", "Messaggio...", MessageBoxIcon.Question)
-        If nPos = DialogResult.Yes Then
-            StampaDocumento(xRicevuta)
-        End If
-
-        ' Only outcome "000" records the send and flags invoices. Any other outcome leaves
-        ' Trasferito unchanged, so the same invoices are picked up again on the next export.
-        If xRicevuta.codiceEsito = "000" Then
-            sProtocollo = xRicevuta.protocollo
-            Sqll = "INSERT INTO [InvioTelematico]([IdStruttura],[DataOraInvio],[Esito],[Errore],[DataAccoglienza],[Protocollo],[NomeFileAllegato])"
-            Sqll = Sqll & "VALUES("
-            Sqll = Sqll & "'" & Struttura.IdStruttura & "',CURRENT_TIMESTAMP,"
-            Sqll = Sqll & "'" & xRicevuta.codiceEsito.ToString.Replace("'", "''") & "',"
-            Sqll = Sqll & "'" & xRicevuta.idErrore.ToString.Replace("'", "''") & "',Null,"
-            Sqll = Sqll & "'" & xRicevuta.protocollo.ToString.Replace("'", "''") & "',"
-            Sqll = Sqll & "'" & NomeFileZip.Replace("'", "''") & "')"
-            EseguiComandoSql(cnt, Sqll, Nothing)
-
-            ' Rows are re-selected with the structure, date, amount, refusal and Trasferito
-            ' conditions from CreaFileXml rather than by id. If those conditions change there,
-            ' change them here as well.
-            Sqll = "Update DocumentiFiscali Set Trasferito=1,DataInvio='" & Date.Now & "',ProtocolloInvio='" & xRicevuta.protocollo.ToString.Replace("'", "''") & "'"
-            Sqll = Sqll & " where IdStruttura=" & Struttura.IdStruttura
-            Sqll = Sqll & " And convert(char(10),dataEmissione,112) between '" & dtEmissioneDA.DateTime.ToString("yyyMMdd") & "' And '" & dtEmissioneA.DateTime.ToString("yyyyMMdd") & "'"
-            Sqll = Sqll & " And (isnull(importoTicket,0)+isnull(importoEsami,0))>0 And diniegoInvioFattura=0 "
-            If chkTrasferito.Checked = False Then
-                Sqll = Sqll & " and Trasferito=0"
+            oService.Endpoint.Behaviors.Add(New ClasseBasicAut.BasicAuthenticationBehavior(Struttura.UserAccesso, Struttura.PasswordAccesso))
+            ServicePointManager.SecurityProtocol = SecurityProtocolType.Tls12
+            ' This callback and the TLS 1.2 setting above go on ServicePointManager, so they apply to
+            ' every later HTTPS call in the process, not just this client. The lambda accepts a server
+            ' certificate only when there are no policy errors.
+            ServicePointManager.ServerCertificateValidationCallback = Function(sender, certificate, chain, policyErrors) policyErrors = SslPolicyErrors.None
+            xResponse = oService.inviaFileMtom(xRequest)
+            xRicevuta = xResponse.[return]
+            Me.Cursor = Cursors.Default
+            SplashScreenManager.CloseForm(False)
+            ' The receipt is shown, and printing offered, whatever the outcome code.
+            nPos = Messaggi.SiNo("Esito: " & xRicevuta.codiceEsito & vbCrLf & "Descrizione Esito: " & xRicevuta.descrizioneEsito & vbCrLf & "Errore: " &
+                             xRicevuta.idErrore & vbCrLf & "Data Accettazione: " & xRicevuta.dataAccoglienza & vbCrLf & "Protocollo: " & xRicevuta.protocollo & vbCrLf & "File Inviato: " & xRicevuta.nomeFileAllegato & vbCrLf & "Vuoi stampare la ricevuta dell'invio?", "Messaggio...", MessageBoxIcon.Question)
+            If nPos = DialogResult.Yes Then
+                StampaDocumento(xRicevuta)
             End If
-            EseguiComandoSql(cnt, Sqll, Nothing)
-        End If
-        cnt.Close()
+
+            ' Only outcome "000" records the send and flags invoices. Any other outcome leaves
+            ' Trasferito unchanged, so the same invoices are picked up again on the next export.
+            If xRicevuta.codiceEsito = "000" Then
+                sProtocollo = xRicevuta.protocollo
+                Sqll = "INSERT INTO [InvioTelematico]([IdStruttura],[DataOraInvio],[Esito],[Errore],[DataAccoglienza],[Protocollo],[NomeFileAllegato])"
+                Sqll = Sqll & "VALUES("
+                Sqll = Sqll & "'" & Struttura.IdStruttura & "',CURRENT_TIMESTAMP,"
+                Sqll = Sqll & "'" & xRicevuta.codiceEsito.ToString.Replace("'", "''") & "',"
+                Sqll = Sqll & "'" & xRicevuta.idErrore.ToString.Replace("'", "''") & "',Null,"
+                Sqll = Sqll & "'" & xRicevuta.protocollo.ToString.Replace("'", "''") & "',"
+                Sqll = Sqll & "'" & NomeFileZip.Replace("'", "''") & "')"
+                EseguiComandoSql(cnt, Sqll, Nothing)
+
+                ' Rows are re-selected with the structure, date, amount, refusal, Trasferito and document
+                ' number conditions from CreaFileXml rather than by id. If those conditions change there,
+                ' change them here as well.
+                Sqll = "Update DocumentiFiscali Set Trasferito=1,DataInvio='" & Date.Now & "',ProtocolloInvio='" & xRicevuta.protocollo.ToString.Replace("'", "''") & "'"
+                Sqll = Sqll & " where IdStruttura=" & Struttura.IdStruttura
+                Sqll = Sqll & " And convert(char(10),dataEmissione,112) between '" & dtEmissioneDA.DateTime.ToString("yyyMMdd") & "' And '" & dtEmissioneA.DateTime.ToString("yyyyMMdd") & "'"
+                Sqll = Sqll & " And (isnull(importoTicket,0)+isnull(importoEsami,0))>0 And diniegoInvioFattura=0 "
+                If chkTrasferito.Checked = False Then
+                    Sqll = Sqll & " and Trasferito=0"
+                End If
+                Dim cmd As New SqlClient.SqlCommand
+                If Val(txtNumDocDa.Text) > 0 Then
+                    Sqll = Sqll & " And convert(integer,numDocumento) >=@NumDocDa"
+                    cmd.Parameters.AddWithValue("@NumDocDa", Val(txtNumDocDa.Text))
+                End If
+                If Val(txtNumDocA.Text) > 0 Then
+                    Sqll = Sqll & " And convert(integer,numDocumento) <=@NumDocA"
+                    cmd.Parameters.AddWithValue("@NumDocA", Val(txtNumDocA.Text))
+                End If
+                cmd.Connection = cnt
+                cmd.CommandText = Sqll
+                cmd.ExecuteNonQuery()
+            End If
+        Finally
+            cnt.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -488,12 +508,21 @@ Public Class XfrmExport
         Dim schemaFile As String = Application.StartupPath & "\XMLSchema\730_precompilata.xsd"
         Dim settings As XmlReaderSettings = New XmlReaderSettings()
         settings.ValidationType = ValidationType.Schema
-        settings.Schemas.Add(Nothing, XmlReader.Create(schemaFile))
+        Dim schemaReader As XmlReader = XmlReader.Create(schemaFile)
+        Try
+            settings.Schemas.Add(Nothing, schemaReader)
+        Finally
+            schemaReader.Close()
+        End Try
 
         Dim reader As XmlReader = XmlReader.Create(fileToValidate, settings)
 
         Dim document As XmlDocument = New XmlDocument()
-        document.Load(reader)
+        Try
+            document.Load(reader)
+        Finally
+            reader.Close()
+        End Try
         Dim errors As ValidationEventHandler = AddressOf ValidationEventHandler
         ' Reports through ValidationEventHandler any issue found on the already loaded document.
         document.Validate(errors)
