@@ -60,16 +60,19 @@ Partial Public Class XfrmGestioneRicetta
         Catch ex As Exception
             Messaggi.Errore(ex.Message, "Attenzione!")
         End Try
-        cn.Open()
-        'totale ticket
-        sql = "SELECT isnull(sum(Prezzo*qtaErogata),0)  FROM [" & NomeTabellaTmp & "]"
-        txtTotTicket.Text = EseguiScalarDoubleSql(cn, sql, Nothing)
-        ' Same sum, limited to delivered rows (statoPresc=2).
-        sql = "SELECT isnull(sum(Prezzo*qtaErogata),0)  FROM [" & NomeTabellaTmp & "] Where statoPresc=2"
-        txtTotErogato.Text = EseguiScalarDoubleSql(cn, sql, Nothing)
-        'fine Totale Ticket Erogato
-        cn.Close()
-        cn.Dispose()
+        Try
+            cn.Open()
+            'totale ticket
+            sql = "SELECT isnull(sum(Prezzo*qtaErogata),0)  FROM [" & NomeTabellaTmp & "]"
+            txtTotTicket.Text = EseguiScalarDoubleSql(cn, sql, Nothing)
+            ' Same sum, limited to delivered rows (statoPresc=2).
+            sql = "SELECT isnull(sum(Prezzo*qtaErogata),0)  FROM [" & NomeTabellaTmp & "] Where statoPresc=2"
+            txtTotErogato.Text = EseguiScalarDoubleSql(cn, sql, Nothing)
+            'fine Totale Ticket Erogato
+        Finally
+            cn.Close()
+            cn.Dispose()
+        End Try
     End Sub
 
     Private Sub XfrmGestioneRicette_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -88,6 +91,8 @@ Partial Public Class XfrmGestioneRicetta
                 If cn.State = ConnectionState.Open Then
                     cn.Close()
                 End If
+            Finally
+                cn.Dispose()
             End Try
             ' Runs even if the drop failed, since the exception is caught above. Struttura is
             ' cleared only when the last child form closes.
@@ -99,6 +104,7 @@ Partial Public Class XfrmGestioneRicetta
     Private Sub XfrmGestioneRicette_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         If Not TestConnessione() Then
             MyBase.Close()
+            Exit Sub
         End If
 
         ' Only type 2 users with a company reload the structure. Other users use the Struttura
