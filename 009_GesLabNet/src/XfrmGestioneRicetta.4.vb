@@ -231,6 +231,15 @@ Partial Public Class XfrmGestioneRicetta
             cmd.CommandType = CommandType.Text
             cmd.Connection = cn
             myReader = cmd.ExecuteReader()
+            With Paziente
+                .Nominativo = ""
+                .Indirizzo = ""
+                .Cap = ""
+                .Localita = ""
+                .Pr = ""
+                .CodFisc = ""
+                .Documento = ""
+            End With
             While myReader.Read
                 With Paziente
                     .IdPaziente = myReader("IdPaziente")
@@ -276,8 +285,10 @@ Partial Public Class XfrmGestioneRicetta
             ' carries on with whatever Paziente holds.
             Messaggi.Errore("Errore in fase di lettura paziente", "Attenzione!")
         Finally
-            myReader.Close()
-            myReader.Dispose()
+            If myReader IsNot Nothing Then
+                myReader.Close()
+                myReader.Dispose()
+            End If
         End Try
     End Sub
 
@@ -436,10 +447,10 @@ Partial Public Class XfrmGestioneRicetta
             mySql &= " [codiceIDC9] [varchar](6) NULL,"
             mySql &= " [TipoVisita] [varchar](1) NULL"
             mySql &= " ) ON [PRIMARY]"
-            ' Any error while creating the table is caught and shown nowhere.
+            ' Any error while creating the table is caught and shown as a message.
             EseguiComandoSql(cn, mySql, Nothing)
         Catch ex As Exception
-
+            Messaggi.Errore(ex.Message, "Attenzione!")
         Finally
             If cn.State = ConnectionState.Open Then cn.Close()
         End Try
