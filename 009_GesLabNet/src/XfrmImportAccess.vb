@@ -80,16 +80,26 @@ Public Class XfrmImportAccess
         Dim cnOLE As New OleDb.OleDbConnection(GetConnectionStringJet(txtNomeFile.Text))
         Dim cnSql As New SqlConnection(GetConnectionString)
         Dim cmd As New OleDb.OleDbCommand("Select * from [Tariffe]")
-        Dim rs As OleDb.OleDbDataReader
+        Dim rs As OleDb.OleDbDataReader = Nothing
+        Dim tr As SqlTransaction = Nothing
 
         SplashScreenManager.ShowForm(Me, GetType(xfrmWait), True, True, False)
         Me.Cursor = Cursors.WaitCursor
 
         'inizializzo progress status baar
-        cnOLE.Open()
-        ' The bar's range is the row count of [Tariffe], and each row read below steps it once.
-        ImpostaprgBar(CInt(EseguiScalarOleDb(cnOLE, "Select Count (*) From [Tariffe] ")))
-        cnOLE.Close()
+        Try
+            cnOLE.Open()
+            ' The bar's range is the row count of [Tariffe], and each row read below steps it once.
+            ImpostaprgBar(CInt(EseguiScalarOleDb(cnOLE, "Select Count (*) From [Tariffe] ")))
+        Catch ex As Exception
+            Me.Cursor = Cursors.Default
+            SplashScreenManager.CloseForm(False)
+            cnSql.Dispose()
+            Errore("Errore in fase di importazione tariffe ! " & ex.Message, "Attenzione!")
+            Exit Sub
+        Finally
+            cnOLE.Dispose()
+        End Try
         Me.Refresh()
 
         'Creo file di log
@@ -109,9 +119,12 @@ Public Class XfrmImportAccess
 
 
                     ' Runs only after the Access reader is open, so an unreadable Access file
-                    ' fails before any SQL Server rows are removed. Rows inserted before a later
-                    ' exception stay in the table.
-                    EseguiComandoSql(cnSql, "Delete From Tariffe;", Nothing)
+                    ' fails before any SQL Server rows are removed. A later exception rolls back
+                    ' the delete and any rows already inserted.
+                    tr = cnSql.BeginTransaction()
+                    Using cmdDel As New SqlCommand("Delete From Tariffe;", cnSql, tr)
+                        cmdDel.ExecuteNonQuery()
+                    End Using
 
                     Do While rs.Read
 
@@ -193,7 +206,7 @@ Public Class XfrmImportAccess
                                 "[codesa],[desesa],[valtar],[camnot],[flgval],[codbra],[TYPESA],[grpesa],[codesanazionale]" & _
                                 ") VALUES(@codesa,@desesa,@valtar,@camnot,@flgval,@codbra,@typesa,@grpesa,@codesanazionale)"
 
-                            Using cmdIns As New SqlCommand(qs, cnSql)
+                            Using cmdIns As New SqlCommand(qs, cnSql, tr)
                                 cmdIns.Parameters.AddWithValue("@codesa", TariffaEsame.codesame)
                                 cmdIns.Parameters.AddWithValue("@desesa", TariffaEsame.desesame)
                                 cmdIns.Parameters.AddWithValue("@valtar", ScriviDecimale(CStr(TariffaEsame.valoreesame)))
@@ -215,7 +228,10 @@ Public Class XfrmImportAccess
                     ' Runs after every row is inserted, so it overrides the branch read from the
                     ' file for any row whose national code is '89.01'.
                     qs = "Update Tariffe Set codbra=26 where codesanazionale='89.01'"
-                    EseguiComandoSql(cnSql, qs, Nothing)
+                    Using cmdUpd As New SqlCommand(qs, cnSql, tr)
+                        cmdUpd.ExecuteNonQuery()
+                    End Using
+                    tr.Commit()
 
                     cnSql.Close()
 
@@ -235,6 +251,10 @@ Public Class XfrmImportAccess
                     SplashScreenManager.CloseForm(False)
                     '
                     Errore("Errore in fase di importazione tariffe ! " & ex.Message, "Attenzione!")
+                Finally
+                    If rs IsNot Nothing Then rs.Dispose()
+                    If tr IsNot Nothing Then tr.Dispose()
+                    cnSql.Dispose()
                 End Try
             End Using
         End Using
