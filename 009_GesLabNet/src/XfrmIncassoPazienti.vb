@@ -82,7 +82,7 @@ Public Class XfrmIncassoPazienti
             Call AddColumnsGridRicerca(3, "Medico", "Medico", 200, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, True, False, 0, False, "")
             Call AddColumnsGridRicerca(4, "Paziente", "Nominativo", 200, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, True, False, 0, False, "")
             Call AddColumnsGridRicerca(5, "Cod.Fiscale", "CfAssistito", 130, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, True, False, 0, False, "")
-            Call AddColumnsGridRicerca(5, "Tot.Preventivo", "TotaleDocumento", 130, DevExpress.Utils.FormatType.Custom, "{0:c2}", DevExpress.XtraGrid.ColumnSortMode.Value, True, True, 2, False, "")
+            Call AddColumnsGridRicerca(6, "Tot.Preventivo", "TotaleDocumento", 130, DevExpress.Utils.FormatType.Custom, "{0:c2}", DevExpress.XtraGrid.ColumnSortMode.Value, True, True, 2, False, "")
             frmGriglia.nomefileVisualizzazione = "lstPreventivi"
             frmGriglia.cnnGriglia = GetConnectionString()
             frmGriglia.queryGriglia = strsql
