@@ -129,10 +129,10 @@ Public Class XfrmManutenzioneReferti
         Dim osqlconnection As New SqlClient.SqlConnection(GetConnectionString)
         Dim cmdLocal As New SqlClient.SqlCommand
         Dim sSql As String
+        Dim rd As SqlClient.SqlDataReader = Nothing
 
         Try
             osqlconnection.Open()
-            Dim rd As SqlClient.SqlDataReader
 
             sSql = "Select * from Pazienti where IdPaziente=" & Id.ToString
 
@@ -157,6 +157,9 @@ Public Class XfrmManutenzioneReferti
 
         Catch ex As Exception
             Messaggi.Errore("Errore in fase di lettura record:" & ex.Message, "Errore...")
+        Finally
+            If rd IsNot Nothing AndAlso Not rd.IsClosed Then rd.Close()
+            If osqlconnection IsNot Nothing Then osqlconnection.Close()
         End Try
     End Sub
 
@@ -175,7 +178,7 @@ Public Class XfrmManutenzioneReferti
 
                 ' apre la schermata di ricerca dei responsabili interni alla struttura.
                 AddColumnsGridRicerca(0, "Nominativo", "Nominativo", 200, FormatType.None, "", ColumnSortMode.DisplayText, True, False, 0, False, "")
-                AddColumnsGridRicerca(1, "Ruolo", "Ruolo", 80, FormatType.None, "", ColumnSortMode.DisplayText, True, False, 0, False, "")
+                AddColumnsGridRicerca(1, "Ruolo", "Valore", 80, FormatType.None, "", ColumnSortMode.DisplayText, True, False, 0, False, "")
                 AddColumnsGridRicerca(2, "idResponsabile", "idResponsabile", 0, FormatType.None, "", ColumnSortMode.DisplayText, False, False, 0, False, "")
 
                 frmGriglia.nomefileVisualizzazione = "lstMedici"
