@@ -20,6 +20,7 @@ Public Class XfrmOutOfPocket
                 EseguiComandoSql(cn, strSql, Nothing)
 
             Catch ex As Exception
+            Finally
                 If cn.State = ConnectionState.Open Then cn.Close()
             End Try
             m_ChildFormNumber -= 1
@@ -138,6 +139,8 @@ Public Class XfrmOutOfPocket
             txtBox.Text = ""
         Next
         gridVista.DataSource = Nothing
+        txtCodDiagnosiPrincipale.Tag = ""
+        txtMedicoEsecutore.Tag = ""
         txtDataCompilazione.DateTime = Date.Now.Date
 
         Try
@@ -239,6 +242,7 @@ Public Class XfrmOutOfPocket
             rsDati.Close()
 
             'carico dati corpo ricetta
+            EseguiComandoSql(cn, "Delete from [" & NomeTabellaTmp & "]", Nothing)
             sSql = " insert Into [" & NomeTabellaTmp & "] ([codProdPrest],[descrizioneEsame],[codbranca],[qtaErogata],[codCatalogoPrescr],[codNomenclNaz])"
             sSql += " Select codProdPrest,[descrizioneEsame],[codbranca],[qtaErogata],[codCatalogoPrescr],[codNomenclNaz]"
             sSql += " from [DatiOutOfPocketCorpo]"
@@ -253,7 +257,7 @@ Public Class XfrmOutOfPocket
 
     End Sub
 
-    Private Sub SalvataggioVisita()
+    Private Function SalvataggioVisita() As Integer
         Dim cn As New SqlConnection(GetConnectionString)
         Dim tr As SqlTransaction
         Dim strSql As String = ""
@@ -263,19 +267,19 @@ Public Class XfrmOutOfPocket
         Dim strBuf(0 To 4) As String
         Try
             cn.Open()
+            tr = cn.BeginTransaction
             If Val(lblId.Text) <> 0 Then
-                EseguiComandoSql(cn, "Delete From DatiOutOfPocketCorpo where IdTestata=" & lblId.Text, Nothing)
-                EseguiComandoSql(cn, "Delete From DatiOutOfPocketTestata where IdProg=" & lblId.Text, Nothing)
+                EseguiComandoSql(cn, "Delete From DatiOutOfPocketCorpo where IdTestata=" & lblId.Text, tr)
+                EseguiComandoSql(cn, "Delete From DatiOutOfPocketTestata where IdProg=" & lblId.Text, tr)
             End If
             With sRicetta
                 .CfAssistito = UCase(txtCodFiscPaziente.Text)
                 .dataCompilazione = txtDataCompilazione.DateTime
                 .codAutenticazioneErogatore = ""
                 .codAutenticazioneMedico = ""
-                .CodiceDiagnosiPrincipale = txtCodDiagnosiPrincipale.Tag.ToString
+                .CodiceDiagnosiPrincipale = Convert.ToString(txtCodDiagnosiPrincipale.Tag)
                 .CodIstat = txtCodIstat.Text.Trim
                 .codASL = txtCodAsl.Text
-                tr = cn.BeginTransaction
                 With sRicetta
                     strSql = "INSERT INTO [dbo].[DatiOutOfPocketTestata]([IdErogatore],[CfAssistito],[CodISTAT],[CodRegione],[CodASL],[CodiceIDC9],[dataCompilazione],[IdMedicoEsecutore],[TotaleVisita],[InviatoFileC],[InviatoFileCaComm])"
                     strSql += " Values("
@@ -290,12 +294,12 @@ Public Class XfrmOutOfPocket
                     Else
                         dtRif = .dataCompilazione
                         If dtRif.Year > 2001 Then
-                            strSql += "'" & dtRif.ToString("dd-MM-yyyy") & "',"
+                            strSql += "'" & dtRif.ToString("yyyyMMdd") & "',"
                         Else
                             strSql += "Null,"
                         End If
                     End If
-                    strSql += "" & txtMedicoEsecutore.Tag.ToString & ","
+                    strSql += "" & If(Convert.ToString(txtMedicoEsecutore.Tag).Trim = "", "Null", Convert.ToString(txtMedicoEsecutore.Tag)) & ","
                     strSql += "'" & ScriviDecimale(txtTotEsami.EditValue).ToString & "',"
                     strSql += "0,0);"
                     strSql += "SELECT @@IDENTITY;"
@@ -325,7 +329,8 @@ Public Class XfrmOutOfPocket
         Finally
             If cn.State = ConnectionState.Open Then cn.Close()
         End Try
-    End Sub
+        Return errore
+    End Function
 
     Private Sub SalvaPaziente(ByVal cn As SqlClient.SqlConnection, ByVal tr As SqlClient.SqlTransaction)
         Dim strSql As String = ""
@@ -345,6 +350,7 @@ Public Class XfrmOutOfPocket
             End If
         Catch ex As Exception
             Messaggi.Errore("Errore in fase di salvataggio paziente", "Attenzione!")
+            Throw
         End Try
     End Sub
 
@@ -406,6 +412,8 @@ Public Class XfrmOutOfPocket
                 EseguiComandoSql(cn, strSql, Nothing)
             End If
         Catch ex As Exception
+            Messaggi.Errore("Errore in fase di inserimento esame", "Attenzione!")
+            Exit Sub
         Finally
             If cn.State = ConnectionState.Open Then cn.Close()
         End Try
@@ -428,6 +436,7 @@ Public Class XfrmOutOfPocket
         Me.Left = 0
         If TestConnessione() = False Then
             Me.Close()
+            Exit Sub
         End If
 
         If Utente.IdAzienda <> 0 And Utente.TipoUtente = 2 Then
@@ -446,8 +455,7 @@ Public Class XfrmOutOfPocket
 
     Private Sub btnNuovaRicetta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnNuovaRicetta.Click
         If CTRL_CampiObbligatori() Then
-            SalvataggioVisita()
-            AzzeraCampi()
+            If SalvataggioVisita() = 0 Then AzzeraCampi()
         End If
     End Sub
 
@@ -461,7 +469,7 @@ Public Class XfrmOutOfPocket
         If txtCodIstat.Text = "" Then buf += "Codice Istat" & vbCrLf
         If txtCodAsl.Text = "" Then buf += "Codice ASL" & vbCrLf
         If txtCodRegione.Text = "" Then buf += "Codice Regione di Residenza" & vbCrLf
-        If grdVista.RowCount = 0 Then buf = "Nessun Rigo esami" & vbCrLf
+        If grdVista.RowCount = 0 Then buf += "Nessun Rigo esami" & vbCrLf
         If buf.Length <> 0 Then
             Messaggi.Critico("Attenzione! Mancano: " & vbCrLf & buf, "Messaggio...")
             Esito = False
@@ -479,6 +487,10 @@ Public Class XfrmOutOfPocket
             scmd.CommandText = "SELECT [codesa] ,[desesa],[valtar],[codesanazionale],[codbra] FROM [Tariffe] Where codesa=@codesa"
             scmd.Parameters.AddWithValue("@codesa", txtCodiceEsame.Text)
             scmd.CommandType = CommandType.Text
+            lblDescrizioneEsame.Text = ""
+            lblPrezzoEsame.Text = ""
+            lblCodNazionale.Text = ""
+            lblBra.Text = ""
             rs = scmd.ExecuteReader
             Do While rs.Read
                 lblDescrizioneEsame.Text = rs("desesa")
