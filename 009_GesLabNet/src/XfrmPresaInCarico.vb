@@ -82,6 +82,18 @@ Public Class XfrmPresaInCarico
         Return Convert.ToString(Valore).Replace("'", "''")
     End Function
 
+    Private Shared Sub ChiudiServizio(ByVal servizio As ICommunicationObject)
+        Try
+            If servizio.State = CommunicationState.Faulted Then
+                servizio.Abort()
+            Else
+                servizio.Close()
+            End If
+        Catch ex As Exception
+            servizio.Abort()
+        End Try
+    End Sub
+
     ''' <summary>
     ''' This asks the service, with operation "4", for the patient's name and address and shows
     ''' them. It acts only when the first error entry has code 0000. The address needs four "|"
@@ -158,6 +170,8 @@ Public Class XfrmPresaInCarico
             System.Net.ServicePointManager.ServerCertificateValidationCallback = Nothing
         Catch ex As Exception
             Base.Framework.Messaggi.Errore("Attenzione!Errore in fase di lettura dati paziente." & vbCrLf & ex.Message, "Attenzione!")
+        Finally
+            ChiudiServizio(servizio)
         End Try
     End Sub
     ''' <summary>
@@ -297,6 +311,8 @@ Public Class XfrmPresaInCarico
         Catch ex As Exception
             Base.Framework.Messaggi.Errore("Errore in fase di collegamento al server Sogei" & vbCrLf & ex.Message, "Attenzione!")
             Exit Sub
+        Finally
+            ChiudiServizio(servizio)
         End Try
         ' The transaction is opened before the reply is read, so every write below, including
         ' SalvaPaziente, shares it.
@@ -343,11 +359,12 @@ Public Class XfrmPresaInCarico
                             .CodiceMedicoASL = ""
                             .CodIstat = ""
                             ' Without an ASL code, the Comuni picker is shown again until a choice
-                            ' sets CodIstat. With an ASL code, the first matching row is taken.
+                            ' sets CodIstat or the picker is closed without a choice. With an ASL
+                            ' code, the first matching row is taken.
                             If sRicetta.codASL.Trim = "" Then
                                 Do
                                     RilevaCodiceISTAT(1)
-                                Loop While sRicetta.CodIstat = ""
+                                Loop While sRicetta.CodIstat = "" AndAlso RigaGriglia(0) <> "0"
                             Else
                                 RilevaCodiceISTAT(2)
                             End If
@@ -631,7 +648,7 @@ Public Class XfrmPresaInCarico
         Catch ex As Exception
             ' Any exception after BeginTransaction rolls back the prescription, bridator lines and the
             ' patient rows together, and leaves the form open.
-            tr.Rollback()
+            If tr IsNot Nothing Then tr.Rollback()
             Errore = 1
             Base.Framework.Messaggi.Errore("Errore in fase di salvataggio ricetta" & vbCrLf & ex.Message, "Messaggio...")
         Finally
@@ -715,8 +732,8 @@ Public Class XfrmPresaInCarico
         If sRicetta.CodiceMedicoASL = "" Then sRicetta.CodiceMedicoASL = "999999"
     End Sub
     ''' <summary>
-    ''' This writes within the caller's transaction. Errors are shown and not rethrown, so the
-    ''' caller goes on and commits the prescription without the patient rows.
+    ''' This writes within the caller's transaction. Errors are shown and then rethrown, so the
+    ''' caller rolls back the prescription together with the patient rows.
     ''' </summary>
     Private Sub SalvaPaziente(ByVal cn As SqlConnection, ByVal tr As SqlTransaction)
         Dim strSql As String = ""
@@ -760,6 +777,7 @@ Public Class XfrmPresaInCarico
             End If
         Catch ex As Exception
             Base.Framework.Messaggi.Errore("Errore in fase di salvataggio paziente" & vbCrLf & ex.Message, "Attenzione!")
+            Throw
         End Try
     End Sub
     Private Sub btnChiudi_Click(sender As Object, e As EventArgs) Handles btnChiudi.Click
@@ -846,7 +864,14 @@ Public Class XfrmPresaInCarico
         Dim servizio As New demVisualizzaErogato.visualizzaErogatoPTClient(binding, endPoint)
         servizio.Endpoint.Behaviors.Add(New ClasseBasicAut.BasicAuthenticationBehavior(Struttura.UserAccesso, Struttura.PasswordAccesso))
         Dim ris As demVisualizzaErogato.VisualizzaErogatoRicevuta
-        ris = servizio.visualizzaErogato(ws)
+        Try
+            ris = servizio.visualizzaErogato(ws)
+        Catch ex As Exception
+            Base.Framework.Messaggi.Errore("Errore in fase di collegamento al server Sogei" & vbCrLf & ex.Message, "Attenzione!")
+            Exit Sub
+        Finally
+            ChiudiServizio(servizio)
+        End Try
         If Not ris Is Nothing Then
             Select Case ris.codEsitoVisualizzazione
                 Case "0000"
@@ -881,7 +906,7 @@ Public Class XfrmPresaInCarico
         PresaInCarico(6)
     End Sub
     ''' <summary>
-    ''' Flag 1 opens a picker over Comuni for the ASL and region. Flag 2 takes the first CodIstat
+    ''' Flag 1 opens a picker over Comuni for the region, and the ASL when known. Flag 2 takes the first CodIstat
     ''' for the ASL and region. Any other value looks up the town name for the ISTAT code in
     ''' Paziente.Localita.
     ''' </summary>
@@ -892,8 +917,10 @@ Public Class XfrmPresaInCarico
         Dim codISTAT As String = ""
         If Flag = 1 Then
             strSelect = "SELECT [idComune],[CodReg],[Regione],codASL,DenominazioneASL,CodISTAT,Comune FROM [Comuni]"
-            ' The region filter is the first three characters of the NRE.
-            strSelect = strSelect & " Where codASL='" & sRicetta.codASL.Replace("'", "''") & "' And codReg='" & Mid(sRicetta.Nre, 1, 3).Replace("'", "''") & "'"
+            ' The region filter is the first three characters of the NRE; the ASL filter applies
+            ' only when the ASL code is known.
+            strSelect = strSelect & " Where codReg='" & Mid(sRicetta.Nre, 1, 3).Replace("'", "''") & "'"
+            If sRicetta.codASL.Trim <> "" Then strSelect = strSelect & " And codASL='" & sRicetta.codASL.Replace("'", "''") & "'"
             AddColumnsGridRicerca(0, "Cod.Reg.", "CodReg", 70, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, True, False, 0, False, "")
             AddColumnsGridRicerca(1, "Regione", "Regione", 130, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, True, False, 0, False, "")
             AddColumnsGridRicerca(2, "Cod. ASL", "codASL", 70, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, True, False, 0, False, "")
