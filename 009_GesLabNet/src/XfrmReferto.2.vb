@@ -28,10 +28,11 @@ Partial Public Class XfrmReferto
     End Property
 
     Private Sub XfrmReferto_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' Close only queues the form to close, so the rest of Load still runs after a failed
+        ' Close only queues the form to close, so Load returns at once after a failed
         ' connection test.
         If TestConnessione() = False Then
             Close()
+            Exit Sub
         End If
 
         ' The structure is reloaded only for user type 2 with a company set; otherwise the
@@ -109,6 +110,7 @@ Partial Public Class XfrmReferto
                 Loop
             End With
         Catch ex As Exception
+            Messaggi.Errore(ex.Message, "Attenzione!")
         Finally
             cnn.Close()
         End Try
@@ -151,7 +153,9 @@ Partial Public Class XfrmReferto
                 .Close()
             End With
         Catch ex As Exception
-            'QUA NON CAPITA MAI NULLA!!!!!!!!!!!!!
+            Messaggi.Errore(ex.Message, "Attenzione!")
+        Finally
+            cnn.Close()
         End Try
 
         ' The grid is reloaded after the copy so it shows the table just written.
@@ -195,12 +199,13 @@ Partial Public Class XfrmReferto
                 With Paziente
                     .IdPaziente = dbrd.Item("IdPaziente")
                     _IdPaziente = .IdPaziente
-                    ' A null column leaves the matching Paziente field as it was, not blank.
+                    ' A null name or tax code leaves the matching Paziente field as it was; a null
+                    ' phone, mobile or email is blanked.
                     If Not IsDBNull(dbrd.Item("Nominativo")) Then .Nominativo = dbrd.Item("Nominativo").ToString
                     If Not IsDBNull(dbrd.Item("CFPaziente")) Then .CodFisc = dbrd.Item("CFPaziente").ToString
-                    If Not IsDBNull(dbrd.Item("Telefono")) Then .Telefono = dbrd.Item("Telefono").ToString
-                    If Not IsDBNull(dbrd.Item("Cellulare")) Then .Cellulare = dbrd.Item("Cellulare").ToString
-                    If Not IsDBNull(dbrd.Item("Email")) Then .Email = dbrd.Item("Email").ToString
+                    If Not IsDBNull(dbrd.Item("Telefono")) Then .Telefono = dbrd.Item("Telefono").ToString Else .Telefono = ""
+                    If Not IsDBNull(dbrd.Item("Cellulare")) Then .Cellulare = dbrd.Item("Cellulare").ToString Else .Cellulare = ""
+                    If Not IsDBNull(dbrd.Item("Email")) Then .Email = dbrd.Item("Email").ToString Else .Email = ""
 
                     txtPaziente.Text = .Nominativo
                 End With
@@ -212,6 +217,9 @@ Partial Public Class XfrmReferto
             dbcnn = Nothing
         Catch ex As Exception
             Messaggi.Errore("Errore in fase di lettura record:" & ex.Message, "Errore...")
+        Finally
+            If dbrd IsNot Nothing Then dbrd.Close()
+            If dbcnn IsNot Nothing Then dbcnn.Close()
         End Try
     End Sub
 
@@ -432,6 +440,8 @@ Partial Public Class XfrmReferto
 
             Catch ex As Exception
                 If cnn.State = ConnectionState.Open Then cnn.Close()
+            Finally
+                cnn.Close()
             End Try
 
             m_ChildFormNumber = m_ChildFormNumber - 1
