@@ -54,7 +54,7 @@ Partial Public Class XfrmReferto
         Dim Ritorno As String
         Try
             Using sr As New StreamReader(Application.StartupPath & "\" & UTENTE.idUtente.ToString & "_CartellaReferti.Ini")
-                Ritorno = sr.ReadToEnd
+                Ritorno = sr.ReadToEnd.TrimEnd(ControlChars.Cr, ControlChars.Lf)
                 sr.Close()
             End Using
         Catch ex As Exception
@@ -138,17 +138,17 @@ Partial Public Class XfrmReferto
         ' codes.
         Dim Priority As String = "R"
 
-        ' BaseUtcOffset is the standard offset and ignores daylight saving. A zone at UTC+1 gives
-        ' "0100" all year. "hhmm" formats hours and minutes with no sign, and "+" is always
-        ' prefixed.
-        TSemp = TimeZoneInfo.Local.BaseUtcOffset
+        ' GetUtcOffset gives the current offset, daylight saving included. A zone at UTC+1 gives
+        ' "0100" in winter and "0200" in summer. "hhmm" formats hours and minutes with no sign,
+        ' and "+" is always prefixed.
+        TSemp = TimeZoneInfo.Local.GetUtcOffset(DateTime.Now)
         offset = TSemp.ToString("hhmm")
 
         ' The timestamp has the form yyyyMMddHHmmss followed by "+hhmm", for example with a
         ' "+0100" suffix. The same value is used for effectiveTime and the legal authenticator
         ' time.
         Dim nowDate As String = DateTime.Now.ToString(DateTime.Now.ToString("yyyyMMddHHmmss")) & "+" & TSemp.ToString("hhmm")
-        TSemp = TimeZoneInfo.Local.BaseUtcOffset
+        TSemp = TimeZoneInfo.Local.GetUtcOffset(DateTime.Now)
         offset = TSemp.ToString("hhmm")
         Dim producedDate As String = DateTime.Now.ToString(DateTime.Now.ToString("yyyyMMddHHmmss")) & "+" & TSemp.ToString("hhmm")
         Dim createdDate As String = nowDate
@@ -169,7 +169,7 @@ Partial Public Class XfrmReferto
 
             ' Declares the xsi prefix on the root element.
             writer.WriteAttributeString("xmlns", "xsi", Nothing, "http://www.w3.org/2001/XMLSchema-instance")
-            writer.WriteAttributeString("xsi", "schemaLocation", "urn:hl7-org:v3 CDA.xsd")
+            writer.WriteAttributeString("xsi", "schemaLocation", "http://www.w3.org/2001/XMLSchema-instance", "urn:hl7-org:v3 CDA.xsd")
 
             writer.WriteStartElement("realmCode")
             writer.WriteAttributeString("code", "IT")
@@ -189,7 +189,7 @@ Partial Public Class XfrmReferto
             writer.WriteEndElement()
 
 
-            writer.WriteStartElement("Id")
+            writer.WriteStartElement("id")
             writer.WriteAttributeString("root", "2.16.840.1.113883.2.9.2.150.4.4")
             writer.WriteAttributeString("extension", newId)
             writer.WriteAttributeString("assigningAuthorityName", "Regione Campania")
@@ -228,7 +228,7 @@ Partial Public Class XfrmReferto
             writer.WriteEndElement()
 
 
-            writer.WriteStartElement("versionNember")
+            writer.WriteStartElement("versionNumber")
             writer.WriteAttributeString("value", "1")
             writer.WriteEndElement()
 
@@ -326,7 +326,7 @@ Partial Public Class XfrmReferto
             writer.WriteAttributeString("value", producedDate)
             writer.WriteEndElement()
 
-            writer.WriteStartElement("assignedAutor")
+            writer.WriteStartElement("assignedAuthor")
             writer.WriteStartElement("id")
             writer.WriteAttributeString("extension", Medico.CodiceFiscale)
             writer.WriteAttributeString("root", "2.16.840.1.113883.2.9.4.3.2")
@@ -354,6 +354,8 @@ Partial Public Class XfrmReferto
 
             ' Same splitting as the patient name. Bridator nome and cognome are also used by
             ' legalAuthenticator below, so this block must stay before that one.
+            nome = ""
+            cognome = ""
             NameTokens = Split(Medico.Nominativo.Trim, " ")
             If NameTokens.Length = 2 Then
                 nome = NameTokens(0)
@@ -396,7 +398,7 @@ Partial Public Class XfrmReferto
 
             writer.WriteStartElement("custodian")
             writer.WriteStartElement("assignedCustodian")
-            writer.WriteStartElement("rapresentedCustodianOrganization")
+            writer.WriteStartElement("representedCustodianOrganization")
             writer.WriteStartElement("id")
             writer.WriteAttributeString("extension", modPrivato.Struttura.CodicePresidio)
             writer.WriteAttributeString("root", "2.16.840.1.113883.2.9.4.1.3")
@@ -484,7 +486,7 @@ Partial Public Class XfrmReferto
 
 
             writer.WriteStartElement("componentOf")
-            writer.WriteStartElement("encopassingEncounter")
+            writer.WriteStartElement("encompassingEncounter")
             writer.WriteStartElement("location")
             writer.WriteStartElement("healthCareFacility")
             writer.WriteStartElement("serviceProviderOrganization")
@@ -509,7 +511,7 @@ Partial Public Class XfrmReferto
             writer.WriteStartElement("component")
             ' The two final WriteEndElement calls before WriteEndDocument close this body element
             ' and bridator component. Every section below is a child of it.
-            writer.WriteStartElement("structureBoby")
+            writer.WriteStartElement("structuredBody")
             writer.WriteAttributeString("moodCode", "EVN")
             writer.WriteAttributeString("classCode", "DOCBODY")
 
@@ -565,11 +567,11 @@ Partial Public Class XfrmReferto
                 writer.WriteElementString("td", grdVista.GetRowCellValue(r, grdVista.Columns("descesame")).ToString)
                 writer.WriteEndElement()
 
-                TSemp = TimeZoneInfo.Local.BaseUtcOffset
-                offset = TSemp.ToString("hhmm")
                 ' CDate throws on an empty or non-date cell, so every row needs an end-of-service
                 ' date.
                 cellValue3 = CDate(grdVista.GetRowCellValue(r, grdVista.Columns("dataFineErog")))
+                TSemp = TimeZoneInfo.Local.GetUtcOffset(cellValue3)
+                offset = TSemp.ToString("hhmm")
                 writer.WriteStartElement("tr")
                 writer.WriteElementString("th", "Data Prestazione eseguita")
                 writer.WriteElementString("td", cellValue3.ToString("yyyyMMddHHmmss").ToString & "+" & TSemp.ToString("hhmm"))
@@ -592,17 +594,16 @@ Partial Public Class XfrmReferto
 
             writer.WriteAttributeString("moodCode", "EVN")
             writer.WriteAttributeString("classCode", "ACT")
-            ' The act element is closed here. The per-row code and effectiveTime elements that
-            ' follow are written as siblings inside entry.
-            writer.WriteEndElement()
+            ' The act element stays open here. The per-row code and effectiveTime elements that
+            ' follow are written inside it.
 
             ' Walks the same rows again, in the same order as the readable list above.
             For r = 0 To contaprest
                 Dim cellValue4 As DateTime
                 grdVista.FocusedRowHandle = r
-                TSemp = TimeZoneInfo.Local.BaseUtcOffset
-                offset = TSemp.ToString("hhmm")
                 cellValue4 = CDate(grdVista.GetRowCellValue(r, grdVista.Columns("dataFineErog")))
+                TSemp = TimeZoneInfo.Local.GetUtcOffset(cellValue4)
+                offset = TSemp.ToString("hhmm")
 
                 writer.WriteStartElement("code")
                 writer.WriteAttributeString("code", grdVista.GetRowCellValue(r, grdVista.Columns("codiceesame")).ToString)
@@ -620,7 +621,8 @@ Partial Public Class XfrmReferto
             Next
 
 
-            ' Closes entry, section and component of the Prestazioni section.
+            ' Closes act, entry, section and component of the Prestazioni section.
+            writer.WriteEndElement()
             writer.WriteEndElement()
             writer.WriteEndElement()
             writer.WriteEndElement()
@@ -738,7 +740,7 @@ Partial Public Class XfrmReferto
                 writer.WriteStartElement("component")
                 writer.WriteAttributeString("typeCode", "COMP")
                 writer.WriteStartElement("section")
-                writer.WriteAttributeString("ID", "SUGGERIMENTI_MEDICO_PRESCRITTORE")
+                writer.WriteAttributeString("ID", "ACCERTAMENTI_CONTROLLI_CONSIGLIATI")
                 writer.WriteStartElement("code")
                 writer.WriteAttributeString("code", "80615-8")
                 writer.WriteAttributeString("codeSystem", "2.16.840.1.113883.6.1")

@@ -349,4 +349,27 @@ Partial Public Class ScreensTests
     Assert.Equal(2, CInt(srv.Leggi("Select Stanza1Serviti From EC_Numerazione Where Anno=@p0 And GiornoAnno=@p1", Date.Today.Year, Date.Today.DayOfYear).Rows(0)(0)))
   End Sub
 
+  <Fact>
+  Public Sub Referto_DocumentoCda_ElementiDelloSchemaHl7()
+    Dim cda As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".xml")
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmReferto)(inizio, "Creazione/Modifica Referto")
+        frm.txtMedico.PerformButtonClick(frm.txtMedico.Properties.Buttons(0))
+        frm.txtPaziente.PerformButtonClick(frm.txtPaziente.Properties.Buttons(0))
+        frm.WriteCda(cda)
+        frm.Close()
+      End Sub)
+    Dim doc As New Xml.XmlDocument
+    doc.Load(cda)
+    IO.File.Delete(cda)
+    Dim ns As New Xml.XmlNamespaceManager(doc.NameTable)
+    ns.AddNamespace("h", "urn:hl7-org:v3")
+    Assert.Equal("urn:hl7-org:v3 CDA.xsd", doc.DocumentElement.GetAttribute("schemaLocation", "http://www.w3.org/2001/XMLSchema-instance"))
+    For Each percorso As String In {"h:id", "h:versionNumber", "h:author/h:assignedAuthor", "h:custodian/h:assignedCustodian/h:representedCustodianOrganization",
+                                    "h:componentOf/h:encompassingEncounter", "h:component/h:structuredBody"}
+      Assert.NotNull(doc.DocumentElement.SelectSingleNode(percorso, ns))
+    Next
+  End Sub
+
 End Class
