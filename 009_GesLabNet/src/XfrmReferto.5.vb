@@ -92,6 +92,7 @@ Partial Public Class XfrmReferto
                 End With
             End While
         Catch ex As Exception
+            Messaggi.Errore("Errore in fase di lettura record:" & ex.Message, "Errore...")
         Finally
             sc.Close()
         End Try
@@ -163,7 +164,9 @@ Partial Public Class XfrmReferto
             'Nel campo FileRefertoDoc Va passato il documento INTEGRO
             'Sarà il gestionale che in fase di visualizzazione di generare il pdf
 
+            Dim tr As SqlTransaction = scRefert.BeginTransaction()
             cmd = New SqlCommand(st1 & St2, scRefert)
+            cmd.Transaction = tr
             cmd.Parameters.Add(New SqlParameter("@IdStruttura", Struttura.IdStruttura))
             ' The Tag values are the codes set by Cerca_Record_Medico. They are sent exactly as
             ' found on the control.
@@ -199,6 +202,7 @@ Partial Public Class XfrmReferto
             cmd.Parameters.Add(New SqlParameter("@NRE", _NRE))
 
             cmd.ExecuteNonQuery()
+            tr.Commit()
         Catch ex As Exception
             Messaggi.Errore("Attenzione!Errore in fase di salvataggio referto" & vbCrLf & ex.Message, "Errore...")
         Finally
@@ -346,6 +350,8 @@ Partial Public Class XfrmReferto
             sc = Nothing
         Catch ex As Exception
             Messaggi.Errore("Errore in fase di lettura record:" & ex.Message, "Errore...")
+        Finally
+            If sc IsNot Nothing Then sc.Close()
         End Try
 
     End Sub
@@ -358,6 +364,7 @@ Partial Public Class XfrmReferto
         Dim Store As New X509Store(StoreLocation.CurrentUser)
         Store.Open(OpenFlags.OpenExistingOnly)
         Dim Collection As X509Certificate2Collection = X509Certificate2UI.SelectFromCollection(Store.Certificates, Nothing, Nothing, X509SelectionFlag.SingleSelection)
+        Store.Close()
         For Each Certificate As X509Certificate2 In Collection
             If Certificate.HasPrivateKey = True Then Return Certificate
         Next
