@@ -127,6 +127,9 @@ Partial Public Class XfrmReferto
                     Me.DialogResult = DialogResult.OK
                     Me.Close()
                 End If
+            Else
+                editReferto.Dispose()
+                File.Delete(iDoc)
             End If
         Else
             Dim NomeFileReferto As String
@@ -220,7 +223,7 @@ Partial Public Class XfrmReferto
         Try
             cnn.Open()
             ' The table is dropped and recreated on every call, so any rows already in it are
-            ' lost. Errors are swallowed.
+            ' lost. Errors are reported to the user.
             Sql = "IF  EXISTS (SELECT * FROM sys.objects WHERE object_id = OBJECT_ID(N'[dbo].[" & NomeTabellaTmp & "]') AND type in (N'U'))"
             Sql = Sql & " DROP TABLE [dbo].[" & NomeTabellaTmp & "];"
             Sql = Sql & "CREATE TABLE [" & NomeTabellaTmp & "]("
@@ -254,6 +257,7 @@ Partial Public Class XfrmReferto
 
 
         Catch ex As Exception
+            Messaggi.Errore("Impossibile creare la tabella temporanea: " & ex.Message, "Errore...")
 
         Finally
             If cnn.State = ConnectionState.Open Then cnn.Close()
@@ -266,6 +270,7 @@ Partial Public Class XfrmReferto
         Dim id As String
         ' The id is held as a String, and the comparison below converts it to a number. Rows with
         ' an id of 0 or less are left alone.
+        If grdVista.GetDataRow(grdVista.FocusedRowHandle) Is Nothing Then Exit Sub
         id = grdVista.GetDataRow(grdVista.FocusedRowHandle).Item("iddettaglio")
         Dim cnn As New SqlConnection(GetConnectionString)
         If id > 0 Then
