@@ -61,18 +61,19 @@ Public Class XfrmTariffarioConvenzione
 
         ' 46 is the Delete key code.
         If e.KeyValue = 46 Then
+            If grdVista.GetFocusedDataRow() Is Nothing Then Return
             If Media.Base.Framework.Messaggi.SiNo("Vuoi eliminare la riga con ASL " & grdVista.GetFocusedDataRow(1).ToString & " e data " & grdVista.GetFocusedDataRow(3).ToString & " ?", "Messaggio...", MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 Return
             End If
             Try
                 Connection.Open()
                 ' Single quotes are doubled so the value stays inside the SQL literal.
-                Dim StrSql As String = "Delete From [ProgressiviFileC] Where IdProgressivo='" & grdVista.GetFocusedDataRow(0).ToString.Replace("'", "''") & "'"
+                Dim StrSql As String = "Delete From [Tariffe] Where codesa='" & grdVista.GetFocusedDataRow(0).ToString.Replace("'", "''") & "'"
 
                 EseguiComandoSql(Connection, StrSql, Nothing)
 
             Catch ex As Exception
-
+                Media.Base.Framework.Messaggi.Errore(ex.Message, "Attenzione!")
             Finally
                 If Connection.State = ConnectionState.Open Then
                     Connection.Close()
@@ -109,6 +110,10 @@ Public Class XfrmTariffarioConvenzione
 
         Catch Ex As Exception
             Media.Base.Framework.Messaggi.Errore("Errore in fase di salvataggio record" & vbCrLf & Ex.Message, "Attenzione!")
+        Finally
+            If Connection.State = ConnectionState.Open Then
+                Connection.Close()
+            End If
         End Try
         ' Moves focus to the next row after each save.
         grdVista.FocusedRowHandle = e.RowHandle + 1
@@ -135,6 +140,10 @@ Public Class XfrmTariffarioConvenzione
 
         Catch Ex As Exception
             Media.Base.Framework.Messaggi.Errore("Errore in fase di salvataggio record" & vbCrLf & Ex.Message, "Attenzione!")
+        Finally
+            If Connection.State = ConnectionState.Open Then
+                Connection.Close()
+            End If
         End Try
     End Sub
 
