@@ -109,9 +109,10 @@ Public Class XfrmTelematico
             If riposta.esitoChiamata = 0 Then
                 Dim bytes As Byte() = riposta.esitiPositivi.dettagliEsito.pdf
                 ' FileMode.Create overwrites a previous receipt for the same protocol.
-                Dim fs As FileStream = New FileStream(PercorsoPdf & "Ric_" & txtProtocollo.Text & ".pdf", FileMode.Create)
-                fs.Write(bytes, 0, bytes.Length)
-                fs.Close()
+                Using fs As FileStream = New FileStream(PercorsoPdf & "Ric_" & txtProtocollo.Text & ".pdf", FileMode.Create)
+                    fs.Write(bytes, 0, bytes.Length)
+                    fs.Close()
+                End Using
                 Try
 
                     Cursor = Cursors.Default
@@ -212,13 +213,16 @@ Public Class XfrmTelematico
                                                                    sslPolicyErrors As SslPolicyErrors)
                                                               Return sslPolicyErrors = SslPolicyErrors.None
                                                           End Function)
+        Dim zipScritto As Boolean = False
         Try
             riposta = infocerca.DettaglioErrori(richiesta)
             If riposta.esitoChiamata = 0 Then
                 Dim byteErrore As Byte() = riposta.esitiPositivi.dettagliEsito.csv
-                Dim stream As New FileStream(percorsoFile, FileMode.Create, FileAccess.Write)
-                stream.Write(byteErrore, 0, byteErrore.Length)
-                stream.Close()
+                Using stream As New FileStream(percorsoFile, FileMode.Create, FileAccess.Write)
+                    stream.Write(byteErrore, 0, byteErrore.Length)
+                    stream.Close()
+                End Using
+                zipScritto = True
                 Try
                     Cursor = Cursors.Default
                     DevExpress.XtraSplashScreen.SplashScreenManager.CloseForm(False)
@@ -243,7 +247,7 @@ Public Class XfrmTelematico
         DevExpress.XtraSplashScreen.SplashScreenManager.CloseForm(False)
         ' This message appears only when the zip was not written, for example when esitoChiamata
         ' is non-zero or the call threw.
-        If Not IO.File.Exists(percorsoFile) Then
+        If Not zipScritto Then
             Messaggi.Info("Nessun file presente", "Avviso")
         End If
     End Sub
