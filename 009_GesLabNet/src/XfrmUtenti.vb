@@ -89,7 +89,7 @@ Public Class XfrmUtenti
                         strSelectUpdate = strSelectUpdate & "Null,"
                     End If
                 End If
-                strSelectUpdate = strSelectUpdate & IIf(chkChangePwd.Checked, 1, 0).ToString & ")"
+                strSelectUpdate = strSelectUpdate & IIf(chkChangePwd.Checked, 1, 0).ToString & "); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)"
             Else
                 strSelectUpdate = "Update [Utenti]"
                 strSelectUpdate = strSelectUpdate & " SET [Utente] =@Utente,"
@@ -115,14 +115,16 @@ Public Class XfrmUtenti
             Cmd.CommandText = strSelectUpdate
             Cmd.Parameters.AddWithValue("@Utente", txtUser.Text)
             Cmd.Parameters.AddWithValue("@Password", txtPassword.Text)
-            Cmd.ExecuteNonQuery()
+            Dim NuovoId As Object = Cmd.ExecuteScalar()
             Cnn.Close()
+            If CLng(Val(lblId.Text)) = 0 AndAlso NuovoId IsNot Nothing AndAlso Not IsDBNull(NuovoId) Then lblId.Text = NuovoId.ToString
             Messaggi.Info("Dati utente salvati con successo", "Messaggio...")
             Call AbilitaDisabilitaCampi(True)
             SystemaToolBar("110011111")
         Catch ex As Exception
             Messaggi.Errore("Errore in fase di salvataggio record:" & ex.Message, "Attenzione!")
         Finally
+            If Cnn.State = ConnectionState.Open Then Cnn.Close()
         End Try
     End Sub
 
@@ -204,7 +206,7 @@ Public Class XfrmUtenti
     End Sub
 
     Private Sub btnAnnulla_Click(sender As Object, e As EventArgs) Handles btnAnnulla.Click
-        Call Cerca_Record(0, txtUser.Text)
+        Call Cerca_Record(CLng(Val(lblId.Text)), txtUser.Text)
         AbilitaDisabilitaCampi(True)
         SystemaToolBar("11001111")
     End Sub
@@ -285,7 +287,7 @@ Public Class XfrmUtenti
             End If
 
         Catch ex As Exception
-
+            Messaggi.Errore("Errore in fase di lettura record:" & ex.Message, "Attenzione!")
         End Try
     End Sub
     Private Sub btnScorriAvanti_Click(sender As Object, e As EventArgs) Handles btnScorriAvanti.Click
@@ -308,7 +310,10 @@ Public Class XfrmUtenti
     Private Sub XfrmUtenti_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Top = 0
         Me.Left = 0
-        If Not TestConnessione() Then Me.Close()
+        If Not TestConnessione() Then
+            Me.Close()
+            Return
+        End If
         Try
             Call InitData()
         Catch ex As Exception
@@ -332,7 +337,7 @@ Public Class XfrmUtenti
                 Call AddColumnsGridRicerca(6, "P. Iva", "PIva", 150, Global.DevExpress.Utils.FormatType.None, "", Global.DevExpress.XtraGrid.ColumnSortMode.DisplayText, True, False, 0, False, "")
                 Call AddColumnsGridRicerca(7, "C.F.Struttura", "CFProprietario", 150, Global.DevExpress.Utils.FormatType.None, "", Global.DevExpress.XtraGrid.ColumnSortMode.DisplayText, False, False, 0, False, "")
                 Call AddColumnsGridRicerca(8, "Nome Titolare", "NomeTitolare", 150, Global.DevExpress.Utils.FormatType.None, "", Global.DevExpress.XtraGrid.ColumnSortMode.DisplayText, False, False, 0, False, "")
-                Call AddColumnsGridRicerca(9, "CFTitolare", "Cod.Fisc.Tit.", 150, Global.DevExpress.Utils.FormatType.None, "", Global.DevExpress.XtraGrid.ColumnSortMode.DisplayText, False, False, 0, False, "")
+                Call AddColumnsGridRicerca(9, "Cod.Fisc.Tit.", "CFTitolare", 150, Global.DevExpress.Utils.FormatType.None, "", Global.DevExpress.XtraGrid.ColumnSortMode.DisplayText, False, False, 0, False, "")
                 Call AddColumnsGridRicerca(10, "C.Reg.", "CodiceRegione", 90, Global.DevExpress.Utils.FormatType.None, "", Global.DevExpress.XtraGrid.ColumnSortMode.DisplayText, False, False, 0, False, "")
                 Call AddColumnsGridRicerca(11, "Cod.ASL", "CodiceAsl", 90, Global.DevExpress.Utils.FormatType.None, "", Global.DevExpress.XtraGrid.ColumnSortMode.DisplayText, False, False, 0, False, "")
                 Call AddColumnsGridRicerca(12, "Cod.SSA", "CodiceSSA", 90, Global.DevExpress.Utils.FormatType.None, "", Global.DevExpress.XtraGrid.ColumnSortMode.DisplayText, False, False, 0, False, "")

@@ -140,6 +140,27 @@ Partial Public Class ScreensTests
   End Sub
 
   <Fact>
+  Public Sub Utenti_NuovoSalvatoDueVolte_UnaSolaRiga()
+    srv.Esegui("Delete From Utenti Where Utente='Mario'")
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmUtenti)(inizio, "Anagrafica Utenti")
+        frm.btnNuovo.PerformClick()
+        frm.txtUser.Text = "Mario"
+        frm.txtPassword.Text = "prova1"
+        frm.btnSalva.PerformClick()
+        frm.btnModifica.PerformClick()
+        frm.txtPassword.Text = "prova2"
+        frm.btnSalva.PerformClick()
+        frm.Close()
+      End Sub)
+    Dim righe As DataTable = srv.Leggi("Select Password From Utenti Where Utente='Mario'")
+    srv.Esegui("Delete From Utenti Where Utente='Mario'")
+    Assert.Equal(1, righe.Rows.Count)
+    Assert.Equal("prova2", righe.Rows(0)(0))
+  End Sub
+
+  <Fact>
   Public Sub GestioneRicetta_ElencoErogaTuttoESalva_ScriveIlDettaglioErogato()
     SeminaRicetta("1500A0000000001")
     Esegui(
