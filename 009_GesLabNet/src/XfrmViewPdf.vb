@@ -34,7 +34,7 @@ Public Class XfrmViewPdf
         Dim MySql As String
         Dim conn As New SqlClient.SqlConnection(GetConnectionString())
         Dim CMsql As New SqlClient.SqlCommand
-        Dim DRsql As SqlClient.SqlDataReader
+        Dim DRsql As SqlClient.SqlDataReader = Nothing
 
         Try
             conn.Open()
@@ -64,6 +64,9 @@ Public Class XfrmViewPdf
             ' opens with an empty viewer.
             Messaggi.Errore("Errore in fase di lettura record:" & ex.Message, "Messaggio...")
 
+        Finally
+            If DRsql IsNot Nothing Then DRsql.Close()
+            If conn IsNot Nothing Then conn.Close()
         End Try
 
     End Sub
