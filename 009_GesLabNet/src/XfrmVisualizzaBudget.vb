@@ -77,6 +77,9 @@ Public Class XfrmVisualizzaBudget
             End With
         Catch ex As Exception
 
+        Finally
+            If myReader IsNot Nothing Then myReader.Close()
+            ConnessioneDB.Close()
         End Try
 
         Condizione = "Select tmp.MeseCompetenza ,sum(tmp.NumEsami ) as TotEsami,SUM(tmp.Quotafissa) As QtaFissa,SUM(tmp.Franchigia) As Franchigia,sum(tmp.ValoreEsami) As EsamiLordo,(sum(tmp.ValoreEsami)-(SUM(tmp.Quotafissa) +SUM(tmp.Franchigia))) As EsamiNetto"
@@ -110,7 +113,7 @@ Public Class XfrmVisualizzaBudget
                 ConnessioneDB.Close()
             End With
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
 
         ' The year-so-far average uses the same zero-exam guard as the monthly one.
