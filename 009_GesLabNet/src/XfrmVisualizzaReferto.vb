@@ -91,7 +91,6 @@ Public Class XfrmVisualizzaReferto
                 ' and 3 leave the outcome label empty.
                 If DataReader("EsitoInvio").ToString = "1" Then
                     lblEsitoInvio.Text = "OK"
-                    btnElimina.Enabled = true
                 ElseIf DataReader("EsitoInvio").ToString = "2" Then
                     lblEsitoInvio.Text = "KO"
                 ElseIf DataReader("EsitoInvio").ToString = "3" Then
@@ -130,6 +129,8 @@ Public Class XfrmVisualizzaReferto
             Connection = Nothing
         Catch ex As Exception
             ' A failure part-way through leaves the fields read so far filled and the rest empty.
+            If DataReader IsNot Nothing Then DataReader.Close()
+            Connection.Close()
             Errore("Errore in fase di lettura record:" & ex.Message, "Errore...")
         End Try
 
@@ -215,7 +216,9 @@ Public Class XfrmVisualizzaReferto
         sampleClient.Endpoint.Behaviors.Add(New ClasseBasicAut.SenzaContestoBehavior)
         Try
             Response = sampleClient.cancellazioneMetadati(Request)
+            sampleClient.Close()
         Catch exDispatch As Exception
+            sampleClient.Abort()
             Errore("Errore in fase di collegamento al server Sogei" & vbCrLf &
                         exDispatch.Message, "Messaggio...")
             Cursor = Cursors.Default
@@ -256,7 +259,7 @@ Public Class XfrmVisualizzaReferto
         End If
     End Function
     ''' <summary>
-    ''' Fills Referto with the data the withdrawal request needs. It returns True even when no row
+    ''' Fills Referto with the data the withdrawal request needs. It returns False when no row
     ''' matched.
     ''' </summary>
     Private Function RefertoDaCancellare() As Boolean
@@ -276,6 +279,7 @@ Public Class XfrmVisualizzaReferto
             Command.CommandType = CommandType.Text
             Command.CommandText = strSQL
             DataReader = Command.ExecuteReader
+            Dim Trovato As Boolean = DataReader.HasRows
             While DataReader.Read
                 With Referto
                     .CFAutoreReferto = DataReader("CFAutore").ToString
@@ -289,7 +293,7 @@ Public Class XfrmVisualizzaReferto
             Connection.Close()
             DataReader = Nothing
             Connection = Nothing
-            Return True
+            Return Trovato
         Catch ex As Exception
             Errore("Errore in fase di lettura record:" & ex.Message, "Errore...")
             Return False
@@ -308,6 +312,7 @@ Public Class XfrmVisualizzaReferto
         'prompt the the user to select a certificate.
 
         Dim scollection = X509Certificate2UI.SelectFromCollection(store.Certificates, Nothing, Nothing, X509SelectionFlag.SingleSelection)
+        store.Close()
 
         Dim enumerator = scollection.GetEnumerator()
         While enumerator.MoveNext()
@@ -325,8 +330,8 @@ Public Class XfrmVisualizzaReferto
         If SiNo("Confermi la cancellazione del referto dalla piattaforma FSE", "Messaggio...", MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
         ' CancellaReferto reads the sender's tax code, role and document identifier from Referto,
         ' so this query must run first. Bridator inner joins need the doctor, the sender and both role
-        ' rows. If any of them is missing, no row is read and Referto keeps bridator earlier values.
-        RefertoDaCancellare()
+        ' rows. If any of them is missing, no row is read and nothing is sent.
+        If Not RefertoDaCancellare() Then Exit Sub
         ' The form closes only when the withdrawal succeeded.
         If CancellaReferto() Then Me.Close()
     End Sub
@@ -384,6 +389,7 @@ Public Class XfrmVisualizzaReferto
             Connection.Close()
             Connection = Nothing
         Catch ex As Exception
+            Connection.Close()
             Errore("Errore in fase di creazione file." & vbCrLf & ex.Message, "Errore...")
         End Try
     End Sub
