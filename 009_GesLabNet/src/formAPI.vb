@@ -74,17 +74,29 @@ Public Class formApi
         requestStream.Close()
 
         ' Ottenimento della risposta
-        Dim responseGetToken As WebResponse = requestGetToken.GetResponse()
+        Dim responseGetToken As WebResponse
+        Try
+            responseGetToken = requestGetToken.GetResponse()
+        Catch ex As WebException When ex.Response IsNot Nothing
+            ex.Response.Close()
+            Throw
+        End Try
 
-        requestStream = responseGetToken.GetResponseStream()
-        Dim reader As StreamReader = New StreamReader(requestStream)
-        Dim responseToString As String = reader.ReadToEnd()
+        Try
+            requestStream = responseGetToken.GetResponseStream()
+            Dim reader As StreamReader = New StreamReader(requestStream)
+            Try
+                Dim responseToString As String = reader.ReadToEnd()
 
-        ' Deserializza la risposta in oggetti
-        tok = JsonConvert.DeserializeObject(Of TokenResponse)(responseToString)
-        reader.Close()
-        requestStream.Close()
-        responseGetToken.Close()
+                ' Deserializza la risposta in oggetti
+                tok = JsonConvert.DeserializeObject(Of TokenResponse)(responseToString)
+            Finally
+                reader.Close()
+                requestStream.Close()
+            End Try
+        Finally
+            responseGetToken.Close()
+        End Try
     End Sub
 
     ''' <summary>
