@@ -58,7 +58,7 @@ Public Class frmBackup
         Catch mySqlException As SqlException
             ' Any SqlException with this number is shown as a permission refusal for
             ' backup/restore; every other number is shown raw with bridator message.
-            If mySqlException.Number = &H80040E14 Then
+            If mySqlException.Number = 262 OrElse mySqlException.Number = 2571 Then
                 Messaggi.Critico("Autorizzazione negata." + vbCrLf + "Le operazioni di backup/restore sono concesse solo" + vbCrLf + "al system administrator o al backup administrator." + vbCrLf + "Non si hanno i diritti necessari per effettuare quest'operazione", "Messaggio...")
             Else
                 Messaggi.Critico(mySqlException.Number & " --- " & mySqlException.Message, "Messaggio...")
@@ -89,7 +89,7 @@ Public Class frmBackup
             Cursor.Current = Cursors.Default
             Messaggi.Info("Operazione di ripristino eseguita con successo.", "Messaggio...")
         Catch mySqlException As SqlException
-            If mySqlException.Number = &H80040E14 Then
+            If mySqlException.Number = 3110 OrElse mySqlException.Number = 262 Then
                 Messaggi.Critico("Autorizzazione negata." + vbCrLf + "Le operazioni di backup/restore sono concesse solo" + vbCrLf + "al system administrator o al backup administrator." + vbCrLf + "Non si hanno i diritti necessari per effettuare quest'operazione", "Messaggio...")
             Else
                 Messaggi.Critico(mySqlException.Number & " --- " & mySqlException.Message, "Messaggio...")
