@@ -380,8 +380,8 @@ Partial Class frmEmail
         'mnuConfig
         '
         Me.mnuConfig.Name = "mnuConfig"
-        Me.mnuConfig.ShortcutKeyDisplayString = "Ctrl+C"
-        Me.mnuConfig.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.C), System.Windows.Forms.Keys)
+        Me.mnuConfig.ShortcutKeyDisplayString = "Ctrl+Shift+C"
+        Me.mnuConfig.ShortcutKeys = CType(((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Shift) Or System.Windows.Forms.Keys.C), System.Windows.Forms.Keys)
         Me.mnuConfig.Size = New System.Drawing.Size(76, 20)
         Me.mnuConfig.Text = "File Config"
         '
