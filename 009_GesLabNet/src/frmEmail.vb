@@ -30,14 +30,21 @@ Public Class frmEmail
             Exit Sub
         End If
         Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
-        Dim fromAddress As New System.Net.Mail.MailAddress(txtEmailMittente.Text, txtNomeMittente.Text)
-        If txtEmailDestinatario.Text <> "" Then
-            destAddress = New System.Net.Mail.MailAddress(txtEmailDestinatario.Text, txtNomeDestinatario.Text)
-        End If
+        Dim fromAddress As System.Net.Mail.MailAddress = Nothing
+        Try
+            fromAddress = New System.Net.Mail.MailAddress(txtEmailMittente.Text, txtNomeMittente.Text)
+            If txtEmailDestinatario.Text <> "" Then
+                destAddress = New System.Net.Mail.MailAddress(txtEmailDestinatario.Text, txtNomeDestinatario.Text)
+            End If
 
-        If txtCC.Text <> "" And chkConoscenza.Checked = True Then
-            ccAddress = New System.Net.Mail.MailAddress(txtCC.Text)
-        End If
+            If txtCC.Text <> "" And chkConoscenza.Checked = True Then
+                ccAddress = New System.Net.Mail.MailAddress(txtCC.Text)
+            End If
+        Catch exAddr As Exception
+            Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
+            Messaggi.Errore("Indirizzo email non valido." & Chr(13) & Chr(10) & "Impossibile inviare la mail", "Messaggio...")
+            Exit Sub
+        End Try
         mex = New System.Net.Mail.MailMessage
 
         With mex
@@ -84,10 +91,14 @@ Public Class frmEmail
                 smtpClient.Credentials = New System.Net.NetworkCredential(txtNomeUtente.Text, txtPasswUtente.Text)
             End If
             smtpClient.Send(mex)
-            ' Logging runs only after Send returns; an exception from it is reported by the
-            ' catches below even though the message has already gone.
-            Registra_Mail_Inviata()
-            Messaggi.Info("Email inviata con successo", "Messaggio...")
+            ' Logging runs only after Send returns; an exception from it is reported on its own,
+            ' since the message has already gone.
+            Try
+                Registra_Mail_Inviata()
+                Messaggi.Info("Email inviata con successo", "Messaggio...")
+            Catch eLog As Exception
+                Messaggi.Errore("Email inviata, ma impossibile registrare l'invio." & Chr(13) & Chr(10) & eLog.Message, "Messaggio...")
+            End Try
             'Catturiamo gli errori in fase invio-----------------------
         Catch eA As InvalidOperationException
             Messaggi.Errore("Non è stato specificato il nome Host del server", "Attenzione!")
@@ -251,6 +262,7 @@ Public Class frmEmail
 
         cn.ConnectionString = "Provider= Microsoft.Jet.OLEDB.4.0;Data Source=" & Application.StartupPath & "\Database\dbEmail.mdb ;User ID=admin;Password=;"
 
+        Try
         cn.Open()
 
         '-----Devo memorizzare l'inviio della mail per il web ----------------'
@@ -303,7 +315,10 @@ Public Class frmEmail
         cmd.Connection = cn
         cmd.ExecuteNonQuery()
 
+        Finally
+        cmd.Dispose()
         cn.Close()
+        End Try
         cn = Nothing
 
     End Sub
