@@ -35,49 +35,51 @@ Public Class frmProvavb
         Dim scope As String = "" ' Scopo dell'accesso
         Dim json As String = "{""bookingCode"": ""125345"",""contacts"": {""email"": ""info@lab.example"",""phoneNumber"": ""3330000000""},""details"": [{""admissionCode"": ""235600"",""curCode"": ""89520.001"",""prescriptionNumber"": ""1500A4723339000"",""scheduledDatetime"":""2023-07-03T14:40:38.895Z""}],  ""externalDiaryId"": ""6714623"",""personIdentifier"": ""RSSMRA80A01H501U"",""preBookingCode"": """",""supplyModeId"": ""A""}"
 
-        Dim httpClient As New HttpClient()
-        Dim httpClientToken As New HttpClient()
+        Using httpClient As New HttpClient(), httpClientToken As New HttpClient()
 
-        ' Cripta returns Object, so interpolation places each value's ToString() text into the
-        ' form body unchanged.
-        Dim requestBody As String = $"grant_type=client_credentials&client_id={clientid}&client_secret={clientsecret}&scope={scope}"
-        Dim requestContent As HttpContent = New StringContent(requestBody, Encoding.UTF8, "application/x-www-form-urlencoded")
-        ' .Result waits synchronously. A connection failure throws an AggregateException instead
-        ' of reaching the Else branch.
-        Dim tokenResponse As HttpResponseMessage = httpClientToken.PostAsync(tokenEndpoint, requestContent).Result
-        If tokenResponse.IsSuccessStatusCode Then
-            ' Deserializza la risposta JSON per ottenere il token di accesso
-            Dim tokenResponseContent As String = tokenResponse.Content.ReadAsStringAsync().Result
-            ' If the JSON has no access_token, the property stays Nothing and the Bearer header
-            ' carries no token.
-            Dim tokenData As OAuth2TokenResponse = JsonConvert.DeserializeObject(Of OAuth2TokenResponse)(tokenResponseContent)
+            ' Cripta returns Object, so interpolation places each value's ToString() text into the
+            ' form body unchanged.
+            Dim requestBody As String = $"grant_type=client_credentials&client_id={clientid}&client_secret={clientsecret}&scope={scope}"
+            Dim requestContent As HttpContent = New StringContent(requestBody, Encoding.UTF8, "application/x-www-form-urlencoded")
+            ' .Result waits synchronously. A connection failure throws an AggregateException instead
+            ' of reaching the Else branch.
+            Using tokenResponse As HttpResponseMessage = httpClientToken.PostAsync(tokenEndpoint, requestContent).Result
+                If tokenResponse.IsSuccessStatusCode Then
+                    ' Deserializza la risposta JSON per ottenere il token di accesso
+                    Dim tokenResponseContent As String = tokenResponse.Content.ReadAsStringAsync().Result
+                    ' If the JSON has no access_token, the property stays Nothing and the Bearer header
+                    ' carries no token.
+                    Dim tokenData As OAuth2TokenResponse = JsonConvert.DeserializeObject(Of OAuth2TokenResponse)(tokenResponseContent)
 
-            ' Usa il token di accesso per effettuare la chiamata all'API
-            httpClient.DefaultRequestHeaders.Authorization = New AuthenticationHeaderValue("Bearer", tokenData.access_token)
-            ' Default headers apply to every request on this client. A new client is created per
-            ' click, so the Accept value is not added twice.
-            httpClient.DefaultRequestHeaders.Accept.Add(New MediaTypeWithQualityHeaderValue("application/json"))
+                    ' Usa il token di accesso per effettuare la chiamata all'API
+                    httpClient.DefaultRequestHeaders.Authorization = New AuthenticationHeaderValue("Bearer", tokenData.access_token)
+                    ' Default headers apply to every request on this client. A new client is created per
+                    ' click, so the Accept value is not added twice.
+                    httpClient.DefaultRequestHeaders.Accept.Add(New MediaTypeWithQualityHeaderValue("application/json"))
 
-            ' Creazione della richiesta POST
-            Dim request As New HttpRequestMessage(HttpMethod.Post, url)
-            request.Content = New StringContent(json, Encoding.UTF8, "application/json")
+                    ' Creazione della richiesta POST
+                    Dim request As New HttpRequestMessage(HttpMethod.Post, url)
+                    request.Content = New StringContent(json, Encoding.UTF8, "application/json")
 
-            ' GetAwaiter().GetResult() rethrows the original exception rather than wrapping it in
-            ' an AggregateException.
-            Dim response As HttpResponseMessage = httpClient.SendAsync(request).GetAwaiter().GetResult()
+                    ' GetAwaiter().GetResult() rethrows the original exception rather than wrapping it in
+                    ' an AggregateException.
+                    Using response As HttpResponseMessage = httpClient.SendAsync(request).GetAwaiter().GetResult()
 
-            If response.IsSuccessStatusCode Then
-                ' La richiesta è stata completata con successo
-                Dim responseContent As String = response.Content.ReadAsStringAsync().Result
-                MessageBox.Show("La chiamata POST è stata completata con successo. Risposta: " & responseContent)
-            Else
-                ' La richiesta ha restituito un codice di stato non riuscito
-                MessageBox.Show("La chiamata POST ha restituito un codice di stato non riuscito: " & response.StatusCode.ToString())
-            End If
-        Else
-            ' Impossibile ottenere il token di accesso
-            MessageBox.Show("Impossibile ottenere il token di accesso OAuth 2.0: " & tokenResponse.StatusCode.ToString())
-        End If
+                        If response.IsSuccessStatusCode Then
+                            ' La richiesta è stata completata con successo
+                            Dim responseContent As String = response.Content.ReadAsStringAsync().Result
+                            MessageBox.Show("La chiamata POST è stata completata con successo. Risposta: " & responseContent)
+                        Else
+                            ' La richiesta ha restituito un codice di stato non riuscito
+                            MessageBox.Show("La chiamata POST ha restituito un codice di stato non riuscito: " & response.StatusCode.ToString())
+                        End If
+                    End Using
+                Else
+                    ' Impossibile ottenere il token di accesso
+                    MessageBox.Show("Impossibile ottenere il token di accesso OAuth 2.0: " & tokenResponse.StatusCode.ToString())
+                End If
+            End Using
+        End Using
 
 
     End Sub
@@ -121,15 +123,21 @@ Public Class frmProvavb
     End Function
 
 
-    Private Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click
-        ' Each click replaces the previous client.
-        _httpClient = New HttpClient() With {
-            .BaseAddress = New Uri("https://localhost:44369")
-        }
+    Private Async Sub Button3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button3.Click
+        ' The first click creates the client; later clicks reuse it.
+        If _httpClient Is Nothing Then
+            _httpClient = New HttpClient() With {
+                .BaseAddress = New Uri("https://localhost:44369")
+            }
+        End If
 
-        ' The Task is not awaited. The handler returns before the token arrives, and any exception
-        ' stays inside the Task.
-        GetAccessToken("IlTuoClientId", "LaTuaChiaveSegreta")
+        ' The Task is awaited, and its outcome is reported in a message box.
+        Try
+            Await GetAccessToken("IlTuoClientId", "LaTuaChiaveSegreta")
+            MessageBox.Show("Token di accesso ottenuto.")
+        Catch ex As Exception
+            MessageBox.Show("Impossibile ottenere il token di accesso: " & ex.Message)
+        End Try
 
     End Sub
 
@@ -145,39 +153,41 @@ Public Class frmProvavb
         Dim tokenEndpoint As String = "https://auth-sanita.cdp-sanita.soresa.it/auth/realms/prod/protocol/openid-connect/token"
 
         Dim scope As String = "" ' Scopo dell'accesso
-        Dim httpClient As New HttpClient()
-        Dim httpClientToken As New HttpClient()
+        Using httpClient As New HttpClient(), httpClientToken As New HttpClient()
 
-        ' Unlike Button2, this body sends no scope parameter.
-        Dim requestBody As String = $"grant_type=client_credentials&client_id={"YOUR_CLIENT_ID"}&client_secret={"YOUR_CLIENT_SECRET"}"
-        Dim requestContent As HttpContent = New StringContent(requestBody, Encoding.UTF8, "application/x-www-form-urlencoded")
-        Dim tokenResponse As HttpResponseMessage = httpClientToken.PostAsync(tokenEndpoint, requestContent).Result
-        If tokenResponse.IsSuccessStatusCode Then
-            ' Deserializza la risposta JSON per ottenere il token di accesso
-            Dim tokenResponseContent As String = tokenResponse.Content.ReadAsStringAsync().Result
-            Dim tokenData As OAuth2TokenResponse = JsonConvert.DeserializeObject(Of OAuth2TokenResponse)(tokenResponseContent)
+            ' Unlike Button2, this body sends no scope parameter.
+            Dim requestBody As String = $"grant_type=client_credentials&client_id={"YOUR_CLIENT_ID"}&client_secret={"YOUR_CLIENT_SECRET"}"
+            Dim requestContent As HttpContent = New StringContent(requestBody, Encoding.UTF8, "application/x-www-form-urlencoded")
+            Using tokenResponse As HttpResponseMessage = httpClientToken.PostAsync(tokenEndpoint, requestContent).Result
+                If tokenResponse.IsSuccessStatusCode Then
+                    ' Deserializza la risposta JSON per ottenere il token di accesso
+                    Dim tokenResponseContent As String = tokenResponse.Content.ReadAsStringAsync().Result
+                    Dim tokenData As OAuth2TokenResponse = JsonConvert.DeserializeObject(Of OAuth2TokenResponse)(tokenResponseContent)
 
-            ' Usa il token di accesso per effettuare la chiamata all'API
-            httpClient.DefaultRequestHeaders.Authorization = New AuthenticationHeaderValue("Bearer", tokenData.access_token)
-            httpClient.DefaultRequestHeaders.Accept.Add(New MediaTypeWithQualityHeaderValue("application/json"))
+                    ' Usa il token di accesso per effettuare la chiamata all'API
+                    httpClient.DefaultRequestHeaders.Authorization = New AuthenticationHeaderValue("Bearer", tokenData.access_token)
+                    httpClient.DefaultRequestHeaders.Accept.Add(New MediaTypeWithQualityHeaderValue("application/json"))
 
-            ' Creazione della richiesta GET
-            Dim request As New HttpRequestMessage(HttpMethod.Get, url)
+                    ' Creazione della richiesta GET
+                    Dim request As New HttpRequestMessage(HttpMethod.Get, url)
 
-            Dim response As HttpResponseMessage = httpClient.SendAsync(request).GetAwaiter().GetResult()
+                    Using response As HttpResponseMessage = httpClient.SendAsync(request).GetAwaiter().GetResult()
 
-            If response.IsSuccessStatusCode Then
-                ' La richiesta è stata completata con successo
-                Dim responseContent As String = response.Content.ReadAsStringAsync().Result
-                MessageBox.Show("La chiamata POST è stata completata con successo. Risposta: " & responseContent)
-            Else
-                ' La richiesta ha restituito un codice di stato non riuscito
-                MessageBox.Show("La chiamata POST ha restituito un codice di stato non riuscito: " & response.StatusCode.ToString())
-            End If
-        Else
-            ' Impossibile ottenere il token di accesso
-            MessageBox.Show("Impossibile ottenere il token di accesso OAuth 2.0: " & tokenResponse.StatusCode.ToString())
-        End If
+                        If response.IsSuccessStatusCode Then
+                            ' La richiesta è stata completata con successo
+                            Dim responseContent As String = response.Content.ReadAsStringAsync().Result
+                            MessageBox.Show("La chiamata POST è stata completata con successo. Risposta: " & responseContent)
+                        Else
+                            ' La richiesta ha restituito un codice di stato non riuscito
+                            MessageBox.Show("La chiamata POST ha restituito un codice di stato non riuscito: " & response.StatusCode.ToString())
+                        End If
+                    End Using
+                Else
+                    ' Impossibile ottenere il token di accesso
+                    MessageBox.Show("Impossibile ottenere il token di accesso OAuth 2.0: " & tokenResponse.StatusCode.ToString())
+                End If
+            End Using
+        End Using
 
 
     End Sub
