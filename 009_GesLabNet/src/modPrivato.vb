@@ -520,7 +520,7 @@ Module modPrivato
                     Do
                         testo = sr.ReadToEnd
                         Leggi_File_Versione = testo.Trim
-                    Loop While Leggi_File_Versione = ""
+                    Loop While Leggi_File_Versione = "" AndAlso Not sr.EndOfStream
                     sr.Close()
                 End Using
             Catch DsException As Exception
@@ -581,7 +581,7 @@ Module modPrivato
                 If s = "" Then
                     s &= j.ToString
                 Else
-                    s &= j.ToString
+                    s &= ", " & j.ToString
                 End If
             Next
             s &= "."
@@ -609,6 +609,10 @@ Module modPrivato
             TotRighi = cmd.ExecuteScalar
         Catch ex As Exception
             Errore("Si è verificato un errore in fase di creazione della vista: " & ex.Message, "Attenzione!")
+        Finally
+            cmd.Dispose()
+            If cnn.State = ConnectionState.Open Then cnn.Close()
+            cnn.Dispose()
         End Try
     End Sub
 
@@ -679,7 +683,7 @@ Module modPrivato
         ElseIf strTesto.ToString.Trim = "" Then
             CercaTesto = "''"
         Else
-            CercaTesto = "'" & strTesto & "'"
+            CercaTesto = "'" & Apici(strTesto) & "'"
         End If
     End Function
 
@@ -728,7 +732,7 @@ Module modPrivato
             Next
             objDT.Clear()
         Catch ex As Exception
-
+            Errore(ex.Message, "Attenzione!")
         End Try
         Return bEsiste
     End Function
@@ -1055,9 +1059,13 @@ Module modPrivato
                 strQry = strQry & "''"
             End If
             strQry = strQry & ");"
-            EseguiComandoSql(cnn, strQry, Nothing)
+            Using cmdCartella As New SqlClient.SqlCommand(strQry, cnn)
+                cmdCartella.CommandTimeout = 0
+                cmdCartella.ExecuteNonQuery()
+            End Using
             CreaCartellaClinica = True
         Catch ex As Exception
+            Errore("Errore: " & ex.Message, "Attenzione!")
             CreaCartellaClinica = False
         Finally
             If cnn.State = ConnectionState.Open Then cnn.Close()
