@@ -384,6 +384,10 @@ Public Class XfrmAppuntamentoCUP
         Dim data As DateTime
         Dim ds As DataSet
         ' Column 6 is scheduledDateTime. A focused row is needed here.
+        If grdVista.GetDataRow(grdVista.FocusedRowHandle) Is Nothing Then
+            cn.Dispose()
+            Exit Sub
+        End If
         data = Convert.ToDateTime(grdVista.GetDataRow(grdVista.FocusedRowHandle)(6))
         sSql = "Select MediciStruttura.Nominativo AS MedicoNominativo, Appuntamenti.Soggetto, Appuntamenti.Descrizione, Appuntamenti.StartTime, Appuntamenti.Location, Appuntamenti.ContactInfo,"
         sSql &= " Appuntamenti.IdPaziente"
@@ -444,8 +448,8 @@ Public Class XfrmAppuntamentoCUP
 
             'Prima di iniziare la scrittura dell'appuntamento, si va a eliminare eventuali prenotazioni provvisorie presenti
             If Not modPrivato.Notifica._preBooking = "" Then
-                sSql = "Delete NotificheCUPTesta Where bookingCode='" & Replace(modPrivato.Notifica._bookingCode, "'", "''") & "';"
-                sSql &= "Delete NotificheCUPCorpo Where bookingCode='" & Replace(modPrivato.Notifica._bookingCode, "'", "''") & "';"
+                sSql = "Delete NotificheCUPTestata Where bookingCode='" & Replace(modPrivato.Notifica._preBooking, "'", "''") & "';"
+                sSql &= "Delete NotificheCUPCorpo Where bookingCode='" & Replace(modPrivato.Notifica._preBooking, "'", "''") & "';"
                 cm.CommandText = sSql
                 cm.ExecuteNonQuery()
             End If
@@ -507,7 +511,7 @@ Public Class XfrmAppuntamentoCUP
             tr.Commit()
             Me.Close()
         Catch ex As Exception
-            tr.Rollback()
+            If tr IsNot Nothing Then tr.Rollback()
             Messaggi.Errore("Errore in fase di scrittura appuntamento" & vbCrLf & ex.Message, "Errore...")
         Finally
             If cn.State = ConnectionState.Open Then cn.Close()
@@ -563,11 +567,11 @@ Public Class XfrmAppuntamentoCUP
                 sSql &= "'" & Replace(modPrivato.Notifica._personIdentifier, "'", "''") & "',"
                 sSql &= "0,0,Null,'',0,'',0,"
                 sSql &= "'" & Replace(modPrivato.Notifica._contactphoneNumber, "'", "''") & ";" & Replace(modPrivato.Notifica._contactEmail, "'", "''") & "',"
-                sSql &= IIf(Notifica._NomePaziente.Trim = "", modPrivato.Notifica._IdPaziente, "0").ToString & ","
+                sSql &= IIf(Notifica._NomePaziente.Trim <> "", modPrivato.Notifica._IdPaziente, "0").ToString & ","
                 sSql &= "'',"
                 sSql &= "'" & Replace(modPrivato.Notifica._bookingCode, "'", "''") & "',"
-                sSql &= "'" & Replace(modPrivato.NotificaDettaglio._curCode, "'", "''") & "',"
-                sSql &= "'')"
+                sSql &= "'',"
+                sSql &= "'" & Replace(modPrivato.NotificaDettaglio._curCode, "'", "''") & "')"
 
                 cm.CommandText = sSql
                 cm.ExecuteNonQuery()
@@ -701,7 +705,7 @@ Public Class XfrmAppuntamentoCUP
     ''' <summary>
     ''' Fetches the prescription from the e-prescription service and writes RicetteErogate, bridator
     ''' detail rows and, if needed, the patient, all in the caller's transaction. Returns -1 when
-    ''' the endpoint is invalid, the call fails or any later step throws.
+    ''' the endpoint is invalid or the call fails. Any later error is thrown to the caller.
     ''' </summary>
     Private Function PresaInCarico(ModalitaIn As Integer, ByVal cn As SqlConnection, ByVal transazione As SqlTransaction) As Integer
         Dim sSql As String = ""
@@ -782,19 +786,19 @@ Public Class XfrmAppuntamentoCUP
                             .prescrizioneFruita = IIf(Not IsNothing(risposta.prescrizioneFruita), risposta.prescrizioneFruita, Nothing)
                             .tipoErogazioneSpec = IIf(Not IsNothing(risposta.tipoErogazioneSpec), risposta.tipoErogazioneSpec, Nothing)
                             .codEsitoVisualizzazione = IIf(Not IsNothing(risposta.codEsitoVisualizzazione), risposta.codEsitoVisualizzazione, Nothing)
-                            .codASL = IIf(Not IsNothing(risposta.codASLAo), risposta.codASLAo, Nothing)
+                            .codASL = IIf(Not IsNothing(risposta.codASLAo), risposta.codASLAo, "")
                             .classePriorita = IIf(Not IsNothing(risposta.classePriorita), risposta.classePriorita, "P")
                             .CodiceDiagnosiPrincipale = IIf(Not IsNothing(risposta.codDiagnosi), risposta.codDiagnosi, "")
                             .TipoRicetta = "E"
                             .CodiceMedicoASL = ""
                             .CodIstat = ""
-                            ' With no ASL code, the picker reopens until a CodIstat is chosen, so
-                            ' the user cannot go on without one. The caller's transaction stays
-                            ' open while the dialog is shown.
+                            ' With no ASL code, the picker reopens until a CodIstat is chosen or it
+                            ' is closed without a choice. The caller's transaction stays open while
+                            ' the dialog is shown.
                             If sRicetta.codASL.Trim = "" Then
                                 Do
                                     RilevaCodiceISTAT(1)
-                                Loop While sRicetta.CodIstat = ""
+                                Loop While sRicetta.CodIstat = "" AndAlso RigaGriglia(0) <> "0"
                             Else
                                 RilevaCodiceISTAT(2)
                             End If
@@ -1077,8 +1081,8 @@ Public Class XfrmAppuntamentoCUP
             ' 0 does not mean that a prescription was stored.
             Return 0
         Catch ex As Exception
-            ' Any error after the call is dropped without a message. The caller only sees -1.
-            Return -1
+            ' Any error after the call is passed on, so the caller undoes its transaction.
+            Throw
         End Try
     End Function
     ''' <summary>
@@ -1089,7 +1093,7 @@ Public Class XfrmAppuntamentoCUP
         cm.Parameters.AddWithValue(nome, If(valore Is Nothing, "", CStr(valore)))
     End Sub
     ''' <summary>
-    ''' Flag 1 opens a picker of comuni by ASL and region. Flag 2 takes the first ISTAT code for the
+    ''' Flag 1 opens a picker of comuni by region, and by ASL when known. Flag 2 takes the first ISTAT code for the
     ''' ASL and region. Flag 3 turns the ISTAT code held in Paziente.Localita into a comune name.
     ''' The region is the first three characters of the NRE. Each lookup uses bridator own connection,
     ''' outside the caller's transaction.
@@ -1101,7 +1105,8 @@ Public Class XfrmAppuntamentoCUP
         Dim sCodIstat As String = ""
         If Flag = 1 Then
             sSql = "SELECT [idComune],[CodReg],[Regione],codASL,DenominazioneASL,CodISTAT,Comune FROM [Comuni]"
-            sSql &= " Where codASL='" & Replace(modPrivato.sRicetta.codASL, "'", "''") & "' And codReg='" & Replace(Mid(modPrivato.sRicetta.Nre, 1, 3), "'", "''") & "'"
+            sSql &= " Where codReg='" & Replace(Mid(modPrivato.sRicetta.Nre, 1, 3), "'", "''") & "'"
+            If modPrivato.sRicetta.codASL.Trim <> "" Then sSql &= " And codASL='" & Replace(modPrivato.sRicetta.codASL, "'", "''") & "'"
             modPrivato.AddColumnsGridRicerca(0, "Cod.Reg.", "CodReg", 70, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, True, False, 0, False, "")
             modPrivato.AddColumnsGridRicerca(1, "Regione", "Regione", 130, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, True, False, 0, False, "")
             modPrivato.AddColumnsGridRicerca(2, "Cod. ASL", "codASL", 70, DevExpress.Utils.FormatType.None, "", DevExpress.XtraGrid.ColumnSortMode.DisplayText, True, False, 0, False, "")
@@ -1217,8 +1222,8 @@ Public Class XfrmAppuntamentoCUP
     End Sub
     ''' <summary>
     ''' Inserts the patient and an empty clinical record only when no patient has this fiscal code.
-    ''' It then sets Notifica._IdPaziente and _NomePaziente. Errors are shown, not rethrown, so the
-    ''' caller goes on.
+    ''' It then sets Notifica._IdPaziente and _NomePaziente. Errors are shown and rethrown, so the
+    ''' caller undoes its transaction.
     ''' </summary>
     Private Sub SalvaPaziente(ByVal cn As SqlConnection, ByVal tr As SqlTransaction)
         Dim sSql As String = ""
@@ -1261,6 +1266,7 @@ Public Class XfrmAppuntamentoCUP
             End If
         Catch ex As Exception
             Messaggi.Errore("Errore in fase di salvataggio paziente" & vbCrLf & ex.Message, "Attenzione!")
+            Throw
         End Try
     End Sub
 #End Region

@@ -388,6 +388,56 @@ Public Class ServicesTests
   End Sub
 
   <Fact>
+  Public Sub NotificaCUP_PreAppuntamento_CodiceEsameNellaSuaColonnaEPazienteCollegato()
+    srv.Esegui("Delete From NotificheCUPTestata;Delete From NotificheCUPCorpo;Delete From Appuntamenti;Delete From Pazienti Where CFPaziente='BNCLRA85C41F839K'")
+    srv.Esegui("Update MediciStruttura Set IdAgendaCUP='AG1'")
+    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente,Obsoleto) Values('Bianchi Laura','BNCLRA85C41F839K',0)")
+    srv.Esegui("Insert Into NotificheCUPTestata(TipoMovimento,bookingCode,contactEmail,contactphoneNumber,externalDiaryId,personIdentifier,supplyModeId,DataNotifica) " &
+               "Values(2,'PRE501','bianchi@example.it','081777','AG1','BNCLRA85C41F839K','1',@p0)", Date.Now)
+    srv.Esegui("Insert Into NotificheCUPCorpo(idTestata,bookingCode,admissionCode,curCode,prescriptionNumber,scheduledDateTime) " &
+               "Values((Select max(idProg) From NotificheCUPTestata),'PRE501','','89.7','',@p0)", Date.Today.AddDays(1).AddHours(11))
+    Dim idPaziente As Object = srv.Leggi("Select IdPaziente From Pazienti Where CFPaziente='BNCLRA85C41F839K'").Rows(0)(0)
+    Try
+      Esegui(
+        Sub(inizio)
+          Dim frm = ApriNotificaCUP(inizio)
+          frm.btnSalva.PerformClick()
+          If Not frm.IsDisposed Then frm.Close()
+        End Sub)
+    Finally
+      ' gli altri test scelgono il primo paziente dell'elenco
+      srv.Esegui("Delete From Pazienti Where CFPaziente='BNCLRA85C41F839K'")
+    End Try
+    Dim appuntamento As DataRow = srv.Leggi("Select * From Appuntamenti Where CodicePrenotazione='PRE501'").Rows(0)
+    Assert.Equal("89.7", appuntamento("CurCode"))
+    Assert.Equal("", appuntamento("CodiceAccettazione"))
+    Assert.Equal(idPaziente, appuntamento("IdPaziente"))
+  End Sub
+
+  <Fact>
+  Public Sub NotificaCUP_AppuntamentoDaPrenotazioneProvvisoria_SalvaETogliLaProvvisoria()
+    servizi.Prescrivi("1500A0000000601", "RSSMRA80A01F839W", "89.7|Visita generale|25.50")
+    srv.Esegui("Delete From NotificheCUPTestata;Delete From NotificheCUPCorpo;Delete From Appuntamenti;Delete From RicetteErogate Where Nre='1500A0000000601'")
+    srv.Esegui("Update MediciStruttura Set IdAgendaCUP='AG1'")
+    srv.Esegui("Insert Into NotificheCUPTestata(TipoMovimento,bookingCode,externalDiaryId,personIdentifier,supplyModeId,DataNotifica) Values(2,'PRE601','AG1','RSSMRA80A01F839W','1',@p0)", Date.Now.AddHours(-1))
+    srv.Esegui("Insert Into NotificheCUPCorpo(idTestata,bookingCode,admissionCode,curCode,prescriptionNumber,scheduledDateTime) " &
+               "Values((Select max(idProg) From NotificheCUPTestata),'PRE601','','89.7','',@p0)", Date.Today.AddDays(1).AddHours(12))
+    srv.Esegui("Insert Into NotificheCUPTestata(TipoMovimento,bookingCode,externalDiaryId,personIdentifier,supplyModeId,preBookingCode,DataNotifica) Values(1,'PR601','AG1','RSSMRA80A01F839W','1','PRE601',@p0)", Date.Now)
+    srv.Esegui("Insert Into NotificheCUPCorpo(idTestata,bookingCode,admissionCode,curCode,prescriptionNumber,scheduledDateTime) " &
+               "Values((Select max(idProg) From NotificheCUPTestata),'PR601','ACC601','89.7','1500A0000000601',@p0)", Date.Today.AddDays(1).AddHours(12))
+    Esegui(
+      Sub(inizio)
+        Dim frm = ApriNotificaCUP(inizio)
+        Assert.Equal("PR601", frm.txtbookingCode.Text)
+        frm.btnSalva.PerformClick()
+        If Not frm.IsDisposed Then frm.Close()
+      End Sub)
+    Assert.Equal(1, srv.Leggi("Select * From Appuntamenti Where CodicePrenotazione='PR601'").Rows.Count)
+    Assert.Equal(0, srv.Leggi("Select * From NotificheCUPTestata Where bookingCode='PRE601'").Rows.Count)
+    Assert.True(CBool(srv.Leggi("Select NotificaLavorata From NotificheCUPTestata Where bookingCode='PR601'").Rows(0)(0)))
+  End Sub
+
+  <Fact>
   Public Sub Ricetta_InvioTotaleErogatoEAnnullamento_SulServizioEInArchivio()
     servizi.Prescrivi("1500A0000000401", "RSSMRA80A01F839W", "89.7|Visita generale|25.50", "90.62|Emocromo|4.50")
     dialoghi(GetType(XfrmPresaInCarico)) =
