@@ -220,7 +220,8 @@ Public Class xfrmExportFattureToXML
             ' This runs before the EsportatoB2B update, and the two updates share no transaction.
             ' If the second update fails, the counter has already advanced while the document is
             ' still not marked as exported.
-            dbCommand.CommandText = ("Update Proprietari SET ProgressivoInvioFE=ProgressivoInvioFE+1")
+            dbCommand.CommandText = ("Update Proprietari SET ProgressivoInvioFE=ProgressivoInvioFE+1 Where IdProprietario=@IdProprietario")
+            dbCommand.Parameters.AddWithValue("@IdProprietario", Struttura.IdStruttura)
             dbCommand.CommandType = CommandType.Text
             dbCommand.Connection = dbConnection
             dbCommand.ExecuteNonQuery()
@@ -318,6 +319,7 @@ Public Class xfrmExportFattureToXML
                     .DescrizioneCorpo += IIf(ValoreCampo(Of String).Value(dbRead("DescEsame6"), "") <> "", vbCrLf & ValoreCampo(Of String).Value(dbRead("DescEsame6"), ""), "")
                     .DescrizioneCorpo += IIf(ValoreCampo(Of String).Value(dbRead("DescEsame7"), "") <> "", vbCrLf & ValoreCampo(Of String).Value(dbRead("DescEsame7"), ""), "")
                     .DescrizioneCorpo += IIf(ValoreCampo(Of String).Value(dbRead("DescEsame8"), "") <> "", vbCrLf & ValoreCampo(Of String).Value(dbRead("DescEsame8"), ""), "")
+                    .DescrizioneCorpo += IIf(ValoreCampo(Of String).Value(dbRead("DescEsame9"), "") <> "", vbCrLf & ValoreCampo(Of String).Value(dbRead("DescEsame9"), ""), "")
 
                 End With
                 fgOK = True
@@ -682,7 +684,7 @@ Public Class xfrmExportFattureToXML
 
 
         fgOK = True
-        If iError < 0 Then
+        If iError > 0 Then
             fgOK = False
         End If
         Return fgOK

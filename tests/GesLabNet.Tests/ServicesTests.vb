@@ -508,6 +508,36 @@ Public Class ServicesTests
     Assert.True(CBool(srv.Leggi("Select EsportatoB2B From DocumentiFiscali").Rows(0)(0)))
   End Sub
 
+  <Fact>
+  Public Sub FattureXml_NoveEsamiConDueStrutture_NonoEsameInFatturaEContatoreDellaSolaStruttura()
+    srv.Esegui("Delete From DocumentiFiscali;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W';Delete From Proprietari Where Codice='S2'")
+    srv.Esegui("Update Proprietari Set RegimeFiscaleFE='RF01',Indirizzo='Via Toledo 10',Cap='80134',Pr='NA',Telefono='081000',Email='centro@example.it'")
+    srv.Esegui("Insert Into Proprietari(Codice,RagioneSociale,Localita,ProgressivoInvioFE) Values('S2','Altro Centro','Napoli',5)")
+    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente,Indirizzo,Cap,Localita,Provincia) Values('Rossi Mario','RSSMRA80A01F839W','Via Roma 1','80100','Napoli','NA')")
+    srv.Esegui("Insert Into DocumentiFiscali(TipoDocumento,IdStruttura,dataEmissione,repartoDoc,numDocumento,dataPagamento,flagPagamentoAnticipato,flagOperazione,cfPaziente,importoEsami,importoTicket,diniegoInvioFattura,Bollo,TipoPagamento,Trasferito,EsportatoB2B," &
+               "CodiceEsame1,DescEsame1,CodiceEsame2,DescEsame2,CodiceEsame3,DescEsame3,CodiceEsame4,DescEsame4,CodiceEsame5,DescEsame5,CodiceEsame6,DescEsame6,CodiceEsame7,DescEsame7,CodiceEsame8,DescEsame8,CodiceEsame9,DescEsame9) " &
+               "Values('F',1,@p0,'',8,@p0,0,'I','RSSMRA80A01F839W',90,0,0,0,1,0,0,'1','Esame 1','2','Esame 2','3','Esame 3','4','Esame 4','5','Esame 5','6','Esame 6','7','Esame 7','8','Esame 8','9','Glicemia')", Date.Today)
+    For Each f As String In Directory.GetFiles(FileProgramma("XML", ""), "IT01234567890_*.xml")
+      File.Delete(f)
+    Next
+    Try
+      Esegui(
+        Sub(inizio)
+          Dim frm = Apri(Of xfrmExportFattureToXML)(inizio)
+          frm.dtEmissioneDA.DateTime = Date.Today
+          frm.dtEmissioneA.DateTime = Date.Today
+          frm.btnFiltra.PerformClick()
+          frm.grdFatture.FocusedRowHandle = 0
+          frm.btnExport.PerformClick()
+          frm.Close()
+        End Sub)
+      Assert.Contains("Glicemia", File.ReadAllText(Directory.GetFiles(FileProgramma("XML", ""), "IT01234567890_*.xml").Single()))
+      Assert.Equal(5, CInt(srv.Leggi("Select ProgressivoInvioFE From Proprietari Where Codice='S2'").Rows(0)(0)))
+    Finally
+      srv.Esegui("Delete From Proprietari Where Codice='S2'")
+    End Try
+  End Sub
+
   ''' <summary>Un PDF di una pagina, come lo salva un programma di scrittura.</summary>
   Private Shared Function PdfSemplice(testo As String) As Byte()
     Dim oggetti As String() = {"<< /Type /Catalog /Pages 2 0 R >>", "<< /Type /Pages /Kids [3 0 R] /Count 1 >>",
