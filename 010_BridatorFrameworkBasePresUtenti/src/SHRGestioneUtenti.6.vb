@@ -152,7 +152,7 @@ Partial Public Class SHRGestioneUtenti
 
         Dim bRC As Boolean
 
-        If TypeName(sNameField) = "Integer" Then
+        If TypeName(sValore) = "Integer" Then
 
             bRC = objUser.Programs(strProgramKey).SetAttribute(sNameField, CInt(sValore))
 
