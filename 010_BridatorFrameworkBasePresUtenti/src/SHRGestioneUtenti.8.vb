@@ -239,10 +239,13 @@ Partial Public Class SHRGestioneUtenti
         Try
             appKey = "SOFTWARE\AutoSetupInfo_Unif\InstalledProcInfo\RootPath"
             rkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(appKey)
-            ' If the key or value is missing, the exception is caught and an empty string is
-            ' returned. The WOW6432Node lookup is tried only when the first value is present
-            ' but empty.
-            sRetVal = rkey.GetValue(sDrive).ToString()
+            ' If the first key or value is missing or empty, the WOW6432Node lookup is tried.
+            ' If that also fails, the exception is caught and an empty string is returned.
+            If rkey IsNot Nothing Then
+                sRetVal = rkey.GetValue(sDrive, String.Empty).ToString()
+                rkey.Close()
+                rkey = Nothing
+            End If
             If sRetVal = String.Empty Then
 
                 ' Verifichiamo nella chiave WOW6432Node
@@ -250,9 +253,10 @@ Partial Public Class SHRGestioneUtenti
                 rkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(appKey)
                 sRetVal = rkey.GetValue(sDrive).ToString()
             End If
-            rkey.Close()
         Catch ex As Exception
 
+        Finally
+            If rkey IsNot Nothing Then rkey.Close()
         End Try
         GetPathRootSetup = sRetVal
     End Function
