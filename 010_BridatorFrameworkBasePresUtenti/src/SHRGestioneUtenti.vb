@@ -158,7 +158,7 @@ Partial Public Class SHRGestioneUtenti
         Set(ByVal Value As String)
             _strUserNameCloud = Value
             _objMappUser.UserNameCloud = Value
-            _objInterface.CurrentUser.NameCloud = Value
+            _objInterface.CurrentUser.UsernameCloud = Value
         End Set
     End Property
 
