@@ -179,6 +179,7 @@ Public Class BNWebBrowser
 	Private Sub _XML_Load(ByVal objStyle As StyleSheet_Type.Sheet_Type)
 		' Carico il Browser
 		_bolHtmlForced = False
+		If objStyle = StyleSheet_Type.Sheet_Type.Assosoftware AndAlso String.IsNullOrEmpty(_strFileXml_1) Then objStyle = StyleSheet_Type.Sheet_Type.Ministeriale
 		Select Case objStyle
 			' The browser loads the XML carrying the stylesheet instruction. Resetting
 			' _bolHtmlForced lets DocumentCompleted fall back to the in-memory HTML again for the
@@ -243,7 +244,7 @@ Public Class BNWebBrowser
 								  & strOthers
 
 		Else
-			lstLines.Insert(1, String.Format("<?xml-stylesheet type=""text/xsl"" href=""{0}""?>", strPathStyle))
+			lstLines.Insert(0, String.Format("<?xml-stylesheet type=""text/xsl"" href=""{0}""?>", strPathStyle))
 		End If
 
 		' Create the xml file
@@ -285,8 +286,9 @@ Public Class BNWebBrowser
 		' message is shown.
 		Dim intRetry As Integer = 0
 		While intRetry < 10
+			Dim excelEngine As Syncfusion.XlsIO.ExcelEngine = Nothing
 			Try
-				Dim excelEngine As New Syncfusion.XlsIO.ExcelEngine
+				excelEngine = New Syncfusion.XlsIO.ExcelEngine
 
 				Dim application As Syncfusion.XlsIO.IApplication = excelEngine.Excel
 				Dim workbook As Syncfusion.XlsIO.IWorkbook = application.Workbooks.Open(strFileXml)
@@ -310,6 +312,7 @@ Public Class BNWebBrowser
 				excelEngine.Dispose()
 
 			Catch ex As Exception
+				If excelEngine IsNot Nothing Then excelEngine.Dispose()
 				intRetry += 1
 				Threading.Thread.Sleep(100)
 				Continue While
@@ -459,7 +462,7 @@ Public Class BNWebBrowser
 				' Rimuovo tabpage allegati
 				tbc.TabPages.RemoveByKey(TabPageAttachments.Name)
 			Case 1
-				If (trwAttachments.Nodes(0).Nodes Is Nothing) Then
+				If (trwAttachments.Nodes(0).Nodes.Count = 0) Then
 					tbcAttachments.Visible = False
 					If (trwAttachments.SelectedNode Is Nothing) Then treeNodePref = trwAttachments.Nodes(0)
 				End If
@@ -568,7 +571,7 @@ Public Class BNWebBrowser
 				' Rimuovo tabpage allegati
 				tbc.TabPages.RemoveByKey(TabPageAttachments.Name)
 			Case 1
-				If (trwAttachments.Nodes(0).Nodes Is Nothing) Then
+				If (trwAttachments.Nodes(0).Nodes.Count = 0) Then
 					tbcAttachments.Visible = False
 					If (trwAttachments.SelectedNode Is Nothing) Then treeNodePref = trwAttachments.Nodes(0)
 				End If
@@ -751,17 +754,23 @@ Public Class BNWebBrowser
 						Dim strFilePDF As String = String.Format("{0}\{1}.pdf", New FileInfo(_strFileNameAllegato).DirectoryName, Now.Ticks)
 
 						Dim excelEngine As New Syncfusion.XlsIO.ExcelEngine
-						Dim application As Syncfusion.XlsIO.IApplication = excelEngine.Excel
-						Dim workbook As Syncfusion.XlsIO.IWorkbook = application.Workbooks.Open(_strFileNameAllegato, Syncfusion.XlsIO.ExcelOpenType.Automatic)
+						Try
+							Dim application As Syncfusion.XlsIO.IApplication = excelEngine.Excel
+							Dim workbook As Syncfusion.XlsIO.IWorkbook = application.Workbooks.Open(_strFileNameAllegato, Syncfusion.XlsIO.ExcelOpenType.Automatic)
 
-						Dim oPdf As New Syncfusion.ExcelToPdfConverter.ExcelToPdfConverter(workbook)
-						Dim oDoc As Syncfusion.Pdf.PdfDocument = oPdf.Convert
-						oDoc.Save(strFilePDF)
+							Dim oPdf As New Syncfusion.ExcelToPdfConverter.ExcelToPdfConverter(workbook)
+							Dim oDoc As Syncfusion.Pdf.PdfDocument = oPdf.Convert
+							oDoc.Save(strFilePDF)
 
-						excelEngine.Dispose()
-						oDoc.Close()
-						oDoc.Dispose()
-						oPdf.Dispose()
+							oDoc.Close()
+							oDoc.Dispose()
+							oPdf.Dispose()
+						Catch ex As Exception
+							MessageBox.Show("Errore durante la lettura dell'allegato", _strTITOLO_MSG, MessageBoxButtons.OK, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button1, MessageBoxOptions.DefaultDesktopOnly)
+							Return
+						Finally
+							excelEngine.Dispose()
+						End Try
 						Try
 							pdvViewPDF.Load(strFilePDF)
 						Catch ex As Exception
@@ -1371,10 +1380,12 @@ Public Class BNWebBrowser
 	''' </summary>
 	Private Sub _TransformXMLToHTML(ByVal intNumStyle As Integer, ByVal inputXmlPath As String, ByVal inputXsltPath As String)
 
+		Dim xsltCodifica As StreamReader = Nothing
+		Dim xmlCodifica As StreamReader = Nothing
 		Try
 			Dim myXslTrans As XslCompiledTransform = New XslCompiledTransform()
 
-			Dim xsltCodifica As StreamReader = New System.IO.StreamReader(inputXsltPath, System.Text.Encoding.Default, True)
+			xsltCodifica = New System.IO.StreamReader(inputXsltPath, System.Text.Encoding.Default, True)
 
 			Using xsltReader As XmlReader = XmlReader.Create(xsltCodifica)
 				myXslTrans.Load(xsltReader)
@@ -1382,7 +1393,7 @@ Public Class BNWebBrowser
 
 			Dim results As New StringWriter
 
-			Dim xmlCodifica As StreamReader = New StreamReader(inputXmlPath, System.Text.Encoding.Default, True)
+			xmlCodifica = New StreamReader(inputXmlPath, System.Text.Encoding.Default, True)
 
 			Using objXmlReader As XmlReader = XmlReader.Create(xmlCodifica)
 				myXslTrans.Transform(objXmlReader, Nothing, results)
@@ -1403,6 +1414,9 @@ Public Class BNWebBrowser
 			Else
 				_strFileHtml_1 = ""
 			End If
+		Finally
+			If xsltCodifica IsNot Nothing Then xsltCodifica.Close()
+			If xmlCodifica IsNot Nothing Then xmlCodifica.Close()
 		End Try
 
 	End Sub

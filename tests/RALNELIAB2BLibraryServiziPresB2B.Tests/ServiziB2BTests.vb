@@ -238,4 +238,15 @@ Public Class ServiziB2BTests
     Assert.Contains("Laboratorio Analisi Srl", CStr(aobj(2)))
     Assert.True(CBool(JObject.Parse(File.ReadAllText(strOut))("Data")))
   End Sub
+
+  <Fact>
+  Public Sub ViewFile_SemplificataColSecondoStile_MostraLaFattura()
+    ' La fattura semplificata ha il solo primo stile: il secondo richiesto mostra quello.
+    Dim strIn As String = Path.Combine(_f.Lavoro, "view_sempl.json")
+    Dim strSemplificata As String = Path.Combine(Path.GetDirectoryName(_f.Fattura), "IT01234567897_00002.xml")
+    File.WriteAllText(strIn, New JObject(New JProperty("Style", "Assosoftware"), New JProperty("FullFileName", strSemplificata), New JProperty("Size", "800, 600"), New JProperty("Location", "10, 10")).ToString())
+    Dim strTesto As String = CStr(_f.EseguiNelProcesso(Function(x) x.Controls.Find("txtHtml", True).Single().Text, "/ViewFile", "/" & strIn, "/" & Path.Combine(_f.Lavoro, "view_sempl_out.json")))
+
+    Assert.Contains("Prelievo a domicilio", strTesto)
+  End Sub
 End Class
