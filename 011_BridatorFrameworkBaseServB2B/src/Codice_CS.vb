@@ -248,7 +248,7 @@ Public Class BulkImport
 
             ' If the response is empty, the default BulkImportResponse_Type is returned.
             If byt IsNot Nothing Then
-                Dim strBuffer As String = System.Text.Encoding.Default.GetString(byt)
+                Dim strBuffer As String = System.Text.Encoding.UTF8.GetString(byt)
                 objResult = DirectCast(_Json_Deserialize({strBuffer, GetType(BulkImportResponse_Type)}), BulkImportResponse_Type)
             End If
         Catch ex As Net.WebException
@@ -276,7 +276,10 @@ Public Class BulkImport
         Dim strError As String = objEx.Message
         If objEx.Response IsNot Nothing Then
             Dim strRes As String = ""
-            strRes = New IO.StreamReader(objEx.Response.GetResponseStream, System.Text.Encoding.UTF8).ReadToEnd()
+            Using objReader As New IO.StreamReader(objEx.Response.GetResponseStream, System.Text.Encoding.UTF8)
+                strRes = objReader.ReadToEnd()
+            End Using
+            objEx.Response.Close()
             If Not String.IsNullOrEmpty(strRes) Then
                 strError &= vbNewLine & " " & strRes
             End If
