@@ -28,7 +28,7 @@ Public Class FOLExportDeadlines
     Public ReadOnly Property AuthorizationError() As String
         Get
             Dim result As String = String.Empty
-            If Not _objOAuth Is Nothing AndAlso Not String.IsNullOrEmpty(_objOAuth.token) AndAlso Not String.IsNullOrEmpty(_objOAuth.details) Then result = _objOAuth.details
+            If Not _objOAuth Is Nothing AndAlso Not String.IsNullOrEmpty(_objOAuth.details) Then result = _objOAuth.details
             Return result
         End Get
     End Property
@@ -257,8 +257,12 @@ Public Class FOLExportDeadlines
         Dim response As String = ex.Message
 
         If Not ex.Response Is Nothing Then
-            Dim details As String = New StreamReader(ex.Response.GetResponseStream, Encoding.UTF8).ReadToEnd
-            If Not String.IsNullOrEmpty(details) Then response = IIf(isLOGIN, details, String.Concat(response, vbNewLine, " ", details)).ToString()
+            Using errResponse As WebResponse = ex.Response
+                Using errReader As New StreamReader(errResponse.GetResponseStream, Encoding.UTF8)
+                    Dim details As String = errReader.ReadToEnd
+                    If Not String.IsNullOrEmpty(details) Then response = IIf(isLOGIN, details, String.Concat(response, vbNewLine, " ", details)).ToString()
+                End Using
+            End Using
         End If
 
         Return New Exception(response)
