@@ -11,11 +11,11 @@ Friend Class HtmlToCsv
     ''' </summary>
     Friend Shared Sub ExtractCsvFromHtml(ByVal WebBro As Object, ByVal PathFileCsv As String)
         Try
-            ' If the old file cannot be deleted, the method returns without writing, so the
-            ' existing file stays as it is.
+            ' If the old file cannot be deleted, the exception is passed to the caller and
+            ' nothing is written.
             If System.IO.File.Exists(PathFileCsv) Then System.IO.File.Delete(PathFileCsv)
         Catch ex As Exception
-            Return
+            Throw
         End Try
 
         Dim CsvContent As String = String.Empty
