@@ -80,9 +80,10 @@ Public Class MimeType
 
             Dim IstreamForFileData As IO.FileStream = IO.File.OpenRead(strFileName)
 
-            ' In a file shorter than 256 bytes the rest of the buffer stays zero, and those zeros
-            ' are still sniffed.
-            IstreamForFileData.Read(abytesFileData, 0, 256)
+            ' In a file shorter than 256 bytes the buffer is cut to the bytes read, so only those
+            ' bytes are sniffed.
+            Dim iBytesRead As Integer = IstreamForFileData.Read(abytesFileData, 0, 256)
+            ReDim Preserve abytesFileData(iBytesRead - 1)
             IstreamForFileData.Close()
 
         Catch Expt As Exception
@@ -120,7 +121,7 @@ Public Class MimeType
 
     Private Shared Function _GetMimeFromBytes(ByVal abytData As Byte()) As String
 
-        Dim lDataSize As Integer = 256
+        Dim lDataSize As Integer = Math.Min(256, abytData.Length)
         Dim pchDefault As String = "None"
         Dim pchMime As String
 
