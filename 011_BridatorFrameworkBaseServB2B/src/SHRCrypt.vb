@@ -25,7 +25,9 @@ Friend Class SHRCrypt
     End Function
 
     Friend Shared Function Encrypt(plainBytes As Byte(), rijndaelManaged As RijndaelManaged) As Byte()
-        Return rijndaelManaged.CreateEncryptor.TransformFinalBlock(plainBytes, 0, plainBytes.Length)
+        Using encryptor As ICryptoTransform = rijndaelManaged.CreateEncryptor
+            Return encryptor.TransformFinalBlock(plainBytes, 0, plainBytes.Length)
+        End Using
     End Function
 
     Friend Shared Function Decrypt(encryptedData As Byte(), rijndaelManaged As RijndaelManaged) As Byte()
@@ -40,15 +42,17 @@ Friend Class SHRCrypt
 
     Friend Shared Function EncryptUserAndPassword(strUser As String, strPassword As String) As String
         Dim UserAndPassFormat As String = strUser & ">>>" & strPassword
-        Dim objCrypt As RijndaelManaged = SHRCrypt.GetRijndaelManaged(SHRCrypt.strKEY)
-        Dim bytesEncrypt As Byte() = SHRCrypt.Encrypt(System.Text.Encoding.UTF8.GetBytes(UserAndPassFormat), objCrypt)
-        Return Convert.ToBase64String(bytesEncrypt)
+        Using objCrypt As RijndaelManaged = SHRCrypt.GetRijndaelManaged(SHRCrypt.strKEY)
+            Dim bytesEncrypt As Byte() = SHRCrypt.Encrypt(System.Text.Encoding.UTF8.GetBytes(UserAndPassFormat), objCrypt)
+            Return Convert.ToBase64String(bytesEncrypt)
+        End Using
     End Function
 
     Friend Shared Function EncryptValue(strValue As String) As String
-        Dim objCrypt As RijndaelManaged = SHRCrypt.GetRijndaelManaged(SHRCrypt.strKEY)
-        Dim bytesEncrypt As Byte() = SHRCrypt.Encrypt(System.Text.Encoding.UTF8.GetBytes(strValue), objCrypt)
-        Return Convert.ToBase64String(bytesEncrypt)
+        Using objCrypt As RijndaelManaged = SHRCrypt.GetRijndaelManaged(SHRCrypt.strKEY)
+            Dim bytesEncrypt As Byte() = SHRCrypt.Encrypt(System.Text.Encoding.UTF8.GetBytes(strValue), objCrypt)
+            Return Convert.ToBase64String(bytesEncrypt)
+        End Using
     End Function
 
 End Class
