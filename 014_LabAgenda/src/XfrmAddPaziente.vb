@@ -65,6 +65,7 @@ Public Class XfrmAddPaziente
             Return False
 
         Catch ex As Exception
+            Throw
         Finally
             If cn.State = ConnectionState.Open Then cn.Close()
         End Try
@@ -75,7 +76,14 @@ Public Class XfrmAddPaziente
 
         ' The duplicate check runs before the required-field check, so a known tax code is
         ' reported even when other fields are blank.
-        If EsistenzaCF() Then
+        Dim _esiste As Boolean
+        Try
+            _esiste = EsistenzaCF()
+        Catch ex As Exception
+            Messaggi.Info("Errore in fase di verifica codice fiscale:" & ex.Message, "Attenzione!")
+            Exit Sub
+        End Try
+        If _esiste Then
             Messaggi.Info("Paziente già presente in anagrafica", "Attenzione!")
             Exit Sub
         End If
@@ -143,7 +151,7 @@ Public Class XfrmAddPaziente
             Messaggi.Info("Errore in fase di salvataggio record:" & ex.Message, "Attenzione!")
 
         Finally
-
+            cn.Dispose()
         End Try
 
 
