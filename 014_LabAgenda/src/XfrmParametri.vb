@@ -2,12 +2,14 @@ Imports System.IO
 Imports DevExpress.XtraScheduler
 
 Public Class XfrmParametri
+    Private mErroreScrittura As Boolean
     Private Sub btnSalva_Click(sender As Object, e As EventArgs) Handles btnSalva.Click
 
         '
         ' SCRIVE IL FILE PARAMETRI APPLICATIVI
         '
         Write_File_Parametri()
+        If mErroreScrittura Then Return
 
         '
         ' AGGIORNA L'AGENDA
@@ -23,6 +25,7 @@ Public Class XfrmParametri
         '
         System.IO.File.Delete(Application.StartupPath + "\" + PRIVATO.NomeFileParametri)
         '
+        mErroreScrittura = False
         Try
             Using sw As New StreamWriter(Application.StartupPath + "\" + PRIVATO.NomeFileParametri)
                 '
@@ -47,6 +50,7 @@ Public Class XfrmParametri
             '
             '
         Catch ex As Exception
+            mErroreScrittura = True
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Messaggio...")
         End Try
 
