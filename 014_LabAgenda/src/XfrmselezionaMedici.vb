@@ -22,6 +22,8 @@ Public Class XfrmselezionaMedici
                 .ValueMember = "IdMedico"
             End With
         Catch ex As Exception
+            btnOk.Enabled = False
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
             If m_Conn.State = ConnectionState.Open Then m_Conn.Close()
