@@ -9,9 +9,14 @@ Public Class MediaBaseFrameworkTests
     Assert.Equal("'L''Aquila'", FunzioniSQL.ValQ("L'Aquila", FunzioniSQL.Tipo_Campo.Stringa))
     Assert.Equal("''", FunzioniSQL.ValQ(DBNull.Value, FunzioniSQL.Tipo_Campo.Stringa))
     Assert.Equal("'12.50'", FunzioniSQL.ValQ("12,50", FunzioniSQL.Tipo_Campo.Numero))
-    Assert.Equal("'05-03-2024'", FunzioniSQL.ValQ(New Date(2024, 3, 5), FunzioniSQL.Tipo_Campo.Data))
+    Assert.Equal("'20240305'", FunzioniSQL.ValQ(New Date(2024, 3, 5), FunzioniSQL.Tipo_Campo.Data))
     Assert.Equal("NULL", FunzioniSQL.ValQ(New Date(1800, 1, 1), FunzioniSQL.Tipo_Campo.Data))
     Assert.Equal("'1'", FunzioniSQL.ValQ(True, FunzioniSQL.Tipo_Campo.Booleano))
+  End Sub
+
+  <Fact>
+  Public Sub ValQ_OraLettaDaUnaColonnaTime()
+    Assert.Equal("'08:30:00'", FunzioniSQL.ValQ(New TimeSpan(8, 30, 0), FunzioniSQL.Tipo_Campo.Ora))
   End Sub
 
   <Fact>
@@ -36,6 +41,12 @@ Public Class MediaBaseFrameworkTests
     Finally
       Threading.Thread.CurrentThread.CurrentCulture = old
     End Try
+  End Sub
+
+  <Fact>
+  Public Sub Formatta_InteroELungoZero()
+    Assert.Equal("0", Formattazione.Formatta("0", Formattazione.TipoFor.CampoInteger))
+    Assert.Equal("0", Formattazione.Formatta("0", Formattazione.TipoFor.CampoLong))
   End Sub
 
   <Fact>
