@@ -411,7 +411,7 @@ Public Class XfrmPresaInCarico
                             DateComp = sRicetta.dataCompilazione
                             ' Dates in year 2001 or earlier are stored as Null.
                             If DateComp.Year > 2001 Then
-                                strSql = strSql & "'" & DateComp.ToString("dd-MM-yyyy") & "',"
+                                strSql = strSql & "'" & DateComp.ToString("yyyyMMdd") & "',"
                             Else
                                 strSql = strSql & "Null,"
                             End If
@@ -422,7 +422,7 @@ Public Class XfrmPresaInCarico
                             strSql = strSql & "Null,"
                         Else
                             If DataSpedizione.Year > 2001 Then
-                                strSql = strSql & "'" & DataSpedizione.ToString("dd-MM-yyyy") & "',"
+                                strSql = strSql & "'" & DataSpedizione.ToString("yyyyMMdd") & "',"
                             Else
                                 strSql = strSql & "Null,"
                             End If
@@ -529,7 +529,7 @@ Public Class XfrmPresaInCarico
                             Else
                                 DateComp = ris.ElencoDettagliPrescrVisualErogato(g).dataIniErog
                                 If DateComp.Year > 2001 Then
-                                    strSql = strSql & "'" & DateComp.ToString("dd-MM-yyyy HH:mm:ss") & "',"
+                                    strSql = strSql & "'" & DateComp.ToString("yyyyMMdd HH:mm:ss") & "',"
                                 Else
                                     strSql = strSql & "Null,"
                                 End If
@@ -559,7 +559,7 @@ Public Class XfrmPresaInCarico
                             Else
                                 DateComp = ris.ElencoDettagliPrescrVisualErogato(g).dataPrenotazione
                                 If DateComp.Year > 2001 Then
-                                    strSql = strSql & "'" & DateComp.ToString("dd-MM-yyyy HH:mm:ss") & "',"
+                                    strSql = strSql & "'" & DateComp.ToString("yyyyMMdd HH:mm:ss") & "',"
                                 Else
                                     strSql = strSql & "Null,"
                                 End If

@@ -837,11 +837,9 @@ Public Class XfrmAppuntamentoCUP
                             sSql &= "Null,"
                         Else
                             With sRicetta.dataCompilazione
-                                ' Dates up to the year 2001 are stored as NULL. The 'dd-MM-yyyy'
-                                ' literal is read according to the SQL Server session's date
-                                ' format.
+                                ' Dates up to the year 2001 are stored as NULL.
                                 If .Year > 2001 Then
-                                    sSql &= "'" & .ToString("dd-MM-yyyy") & "',"
+                                    sSql &= "'" & .ToString("yyyyMMdd") & "',"
                                 Else
                                     sSql &= "Null,"
                                 End If
@@ -986,7 +984,7 @@ Public Class XfrmAppuntamentoCUP
                             Else
                                 With CDate(risposta.ElencoDettagliPrescrVisualErogato(x).dataIniErog)
                                     If .Year > 2001 Then
-                                        sSql &= "'" & .ToString("dd-MM-yyyy HH:mm:ss") & "',"
+                                        sSql &= "'" & .ToString("yyyyMMdd HH:mm:ss") & "',"
                                     Else
                                         sSql &= "Null,"
                                     End If
@@ -1023,7 +1021,7 @@ Public Class XfrmAppuntamentoCUP
                             Else
                                 With CDate(risposta.ElencoDettagliPrescrVisualErogato(x).dataPrenotazione)
                                     If .Year > 2001 Then
-                                        sSql &= "'" & .ToString("dd-MM-yyyy HH:mm:ss") & "',"
+                                        sSql &= "'" & .ToString("yyyyMMdd HH:mm:ss") & "',"
                                     Else
                                         sSql &= "Null,"
                                     End If
