@@ -839,6 +839,8 @@ Public Class ServiziB2B
       Dim objStream As Stream = objEx.Response.GetResponseStream()
       Dim sr As New StreamReader(objStream, Encoding.UTF8)
       strError = sr.ReadToEnd()
+      sr.Close()
+      objEx.Response.Close()
 
       'NOTA: se è una LOGIN il contenuto della risposta sostituisce il messaggio,
       'altrimenti viene concatenato al messaggio per ulteriori informazioni
