@@ -351,7 +351,7 @@ Public Class XfrmPresaInCarico
                             .prescrizioneFruita = CStr(IIf(Not IsNothing(ris.prescrizioneFruita) = True, ris.prescrizioneFruita, Nothing))
                             .tipoErogazioneSpec = CStr(IIf(Not IsNothing(ris.tipoErogazioneSpec) = True, ris.tipoErogazioneSpec, Nothing))
                             .codEsitoVisualizzazione = CStr(IIf(Not IsNothing(ris.codEsitoVisualizzazione) = True, ris.codEsitoVisualizzazione, Nothing))
-                            .codASL = CStr(IIf(Not IsNothing(ris.codASLAo) = True, ris.codASLAo, Nothing))
+                            .codASL = CStr(IIf(Not IsNothing(ris.codASLAo) = True, ris.codASLAo, ""))
                             ' A missing priority class defaults to "P".
                             .classePriorita = CStr(IIf(Not IsNothing(ris.classePriorita) = True, ris.classePriorita, "P"))
                             .CodiceDiagnosiPrincipale = CStr(IIf(Not IsNothing(ris.codDiagnosi) = True, ris.codDiagnosi, ""))
