@@ -166,6 +166,7 @@ Partial Public Class XfrmBudgetAnnuali
         ' The form closes when the connection test fails.
         If Not TestConnessione() Then
             Me.Close()
+            Exit Sub
         End If
 
         lblStruttura.Text = Struttura.NomeStruttura

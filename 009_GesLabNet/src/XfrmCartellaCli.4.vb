@@ -232,7 +232,7 @@ Partial Public Class XfrmCartellaCli
     Private Sub XfrmCartellaCli_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Top = 0
         Me.Left = 0
-        If Not TestConnessione() Then Me.Close()
+        If Not TestConnessione() Then Me.Close() : Exit Sub
         CreaTmpTab()
         CreaAzionePerTestoDenti()
         AbilitaDisabilitaCampi(True)

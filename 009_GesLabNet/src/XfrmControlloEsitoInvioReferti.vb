@@ -244,6 +244,7 @@ Public Class XfrmControlloEsitoInvioReferti
 
         If TestConnessione() = False Then
             Me.Close()
+            Exit Sub
         End If
         If Utente.IdAzienda <> 0 And Utente.TipoUtente = 2 Then
             Call Leggi_Struttura(Utente.IdAzienda)

@@ -72,6 +72,7 @@ Public Class XfrmCreaFileC
         Me.Top = 0 : Me.Left = 0
         If Not TestConnessione() Then
             Me.Close()
+            Exit Sub
         End If
         Struttura.CodiceBrancaTetti = ""
         If Utente.IdAzienda <> 0 And Utente.TipoUtente = 2 Then

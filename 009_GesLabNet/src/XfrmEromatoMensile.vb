@@ -200,7 +200,7 @@ Public Class XfrmEromatoMensile
         Me.Top = 0
         Me.Left = 0
 
-        If Not TestConnessione() Then Me.Close()
+        If Not TestConnessione() Then Me.Close() : Exit Sub
 
         Dim annoCorrente As Integer = DateTime.Now.Year
 

@@ -77,7 +77,7 @@ Public Class XfrmFirmaMassiva
         Me.Top = 0
         Me.Left = 0
 
-        If Not TestConnessione() Then Me.Close()
+        If Not TestConnessione() Then Me.Close() : Exit Sub
         If Utente.IdAzienda <> 0 And Utente.TipoUtente = 2 Then
             Leggi_Struttura(Utente.IdAzienda)
         End If

@@ -188,7 +188,7 @@ Partial Class XfrmGiornata
     Private Sub XfrmGiornata_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Me.Top = 0
         Me.Left = 0
-        If Not TestConnessione() Then Me.Close()
+        If Not TestConnessione() Then Me.Close() : Exit Sub
         dtAppuntamento.DateTime = Date.Today
         chkAllMedici.Checked = (Utente.IdMedico = 0)
         LeggiConfigurazione()

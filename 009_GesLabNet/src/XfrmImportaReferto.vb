@@ -46,7 +46,7 @@ Public Class XfrmImportaReferto
         End Set
     End Property
     Private Sub XfrmReferto_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        If TestConnessione() = False Then Me.Close()
+        If TestConnessione() = False Then Me.Close() : Exit Sub
         'Gestione Esecuzione da Utente Amministrativo/IdAzienda
         If Utente.IdAzienda <> 0 And Utente.TipoUtente = 2 Then
             Leggi_Struttura(Utente.IdAzienda)

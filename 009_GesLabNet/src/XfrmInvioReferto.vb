@@ -22,7 +22,7 @@ Public Class XfrmInvioReferto
 
         Me.Top = 0 : Me.Left = 0
 
-        If TestConnessione() = False Then Me.Close()
+        If TestConnessione() = False Then Me.Close() : Exit Sub
 
         ' The structure is loaded only for users of type 2 with a company id. Otherwise Struttura
         ' keeps whatever it already held.

@@ -341,6 +341,7 @@ Public Class XfrmManutenzioneReferti
         Me.Left = 0
         If Not TestConnessione() Then
             Me.Close()
+            Exit Sub
         End If
 
         ' Struttura is read only for this user type. Every other user needs Struttura already set,

@@ -241,7 +241,7 @@ Public Class XfrmPresaInCarico
         ' Struttura is loaded only for a user with a non-zero IdAzienda and TipoUtente 2. A failed
         ' TestConnessione closes the form.
         If Utente.IdAzienda <> 0 And Utente.TipoUtente = 2 Then Leggi_Struttura(Utente.IdAzienda)
-        If TestConnessione() = False Then Me.Close()
+        If TestConnessione() = False Then Me.Close() : Exit Sub
         ' The combo's values are CodProcesso, later selected through Val(statoProcesso).
         LoadCombo(cmbprocesso, "Processi", "Select * From tabStatoProcesso order by CodProcesso", "DescProcesso", "CodProcesso")
         cmbprocesso.SelectedIndex = -1
