@@ -751,6 +751,8 @@ Public Class XfrmAppuntamentoCUP
         Catch ex As Exception
             Messaggi.Errore("Errore in fase di collegamento al server Sogei" & vbCrLf & ex.Message, "Attenzione!")
             Return -1
+        Finally
+            If client.State = System.ServiceModel.CommunicationState.Faulted Then client.Abort() Else client.Close()
         End Try
         Try
             If Not risposta Is Nothing Then
