@@ -659,7 +659,7 @@ Public Class XfrmImportaReferto
             ' There is one file per user in the program folder. A missing or unreadable file falls
             ' back to the program folder, as does an empty one below.
             Using SR As StreamReader = New StreamReader(Application.StartupPath & "\" & Utente.idUtente.ToString & "_CartellaReferti.Ini")
-                strTestoLetto = SR.ReadToEnd()
+                strTestoLetto = SR.ReadToEnd().TrimEnd(ControlChars.Cr, ControlChars.Lf)
                 SR.Close()
             End Using
         Catch ex As Exception
