@@ -226,6 +226,7 @@ Public Class XfrmControlloEsitoInvioReferti
 
         Dim collection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection = _
              X509Certificate2UI.SelectFromCollection(store.Certificates, Nothing, Nothing, System.Security.Cryptography.X509Certificates.X509SelectionFlag.SingleSelection)
+        store.Close()
 
         Dim enumerator As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator = collection.GetEnumerator()
         While enumerator.MoveNext()

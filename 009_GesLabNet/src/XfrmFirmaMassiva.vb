@@ -453,6 +453,7 @@ Public Class XfrmFirmaMassiva
         ' Cancelling the dialog gives an empty collection, and Nothing is returned. Only a
         ' certificate with a private key is returned.
         Dim certs As X509Certificate2Collection = X509Certificate2UI.SelectFromCollection(store.Certificates, Nothing, Nothing, X509SelectionFlag.SingleSelection)
+        store.Close()
         For Each item As X509Certificate2 In certs
             If item.HasPrivateKey Then Return item
         Next

@@ -394,6 +394,7 @@ Public Class XfrmImportaReferto
         ' The dialog allows one choice and returns an empty collection on cancel, which yields
         ' Nothing.
         Dim col As X509Certificate2Collection = X509Certificate2UI.SelectFromCollection(xStore.Certificates, Nothing, Nothing, X509SelectionFlag.SingleSelection)
+        xStore.Close()
         For Each cert As X509Certificate2 In col
             ' A certificate without a private key cannot sign, so it is refused like a cancel.
             If cert.HasPrivateKey Then

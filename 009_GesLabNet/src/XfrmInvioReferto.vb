@@ -400,6 +400,7 @@ Public Class XfrmInvioReferto
         ' The user picks a single certificate from the CurrentUser personal store. Cancelling, or
         ' picking one without a private key, returns Nothing.
         Dim certcollection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection = X509Certificate2UI.SelectFromCollection(store.Certificates, Nothing, Nothing, System.Security.Cryptography.X509Certificates.X509SelectionFlag.SingleSelection)
+        store.Close()
         Dim objenum As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator = certcollection.GetEnumerator()
         Do While (objenum.MoveNext())
             If objenum.Current.HasPrivateKey Then

@@ -503,6 +503,7 @@ Public Class XfrmResponsabiliInvioReferto
         store.Open(OpenFlags.OpenExistingOnly)
 
         Dim fCollection = X509Certificate2UI.SelectFromCollection(store.Certificates, Nothing, Nothing, X509SelectionFlag.SingleSelection)
+        store.Close()
 
         For Each x509 As X509Certificate2 In fCollection
             If x509.HasPrivateKey Then
