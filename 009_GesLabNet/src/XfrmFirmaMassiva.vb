@@ -77,7 +77,7 @@ Public Class XfrmFirmaMassiva
         Me.Top = 0
         Me.Left = 0
 
-        If Not TestConnessione() Then Me.Close()
+        If Not TestConnessione() Then Me.Close() : Exit Sub
         If Utente.IdAzienda <> 0 And Utente.TipoUtente = 2 Then
             Leggi_Struttura(Utente.IdAzienda)
         End If
@@ -453,6 +453,7 @@ Public Class XfrmFirmaMassiva
         ' Cancelling the dialog gives an empty collection, and Nothing is returned. Only a
         ' certificate with a private key is returned.
         Dim certs As X509Certificate2Collection = X509Certificate2UI.SelectFromCollection(store.Certificates, Nothing, Nothing, X509SelectionFlag.SingleSelection)
+        store.Close()
         For Each item As X509Certificate2 In certs
             If item.HasPrivateKey Then Return item
         Next

@@ -46,7 +46,7 @@ Public Class XfrmImportaReferto
         End Set
     End Property
     Private Sub XfrmReferto_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        If TestConnessione() = False Then Me.Close()
+        If TestConnessione() = False Then Me.Close() : Exit Sub
         'Gestione Esecuzione da Utente Amministrativo/IdAzienda
         If Utente.IdAzienda <> 0 And Utente.TipoUtente = 2 Then
             Leggi_Struttura(Utente.IdAzienda)
@@ -394,6 +394,7 @@ Public Class XfrmImportaReferto
         ' The dialog allows one choice and returns an empty collection on cancel, which yields
         ' Nothing.
         Dim col As X509Certificate2Collection = X509Certificate2UI.SelectFromCollection(xStore.Certificates, Nothing, Nothing, X509SelectionFlag.SingleSelection)
+        xStore.Close()
         For Each cert As X509Certificate2 In col
             ' A certificate without a private key cannot sign, so it is refused like a cancel.
             If cert.HasPrivateKey Then
@@ -659,7 +660,7 @@ Public Class XfrmImportaReferto
             ' There is one file per user in the program folder. A missing or unreadable file falls
             ' back to the program folder, as does an empty one below.
             Using SR As StreamReader = New StreamReader(Application.StartupPath & "\" & Utente.idUtente.ToString & "_CartellaReferti.Ini")
-                strTestoLetto = SR.ReadToEnd()
+                strTestoLetto = SR.ReadToEnd().TrimEnd(ControlChars.Cr, ControlChars.Lf)
                 SR.Close()
             End Using
         Catch ex As Exception

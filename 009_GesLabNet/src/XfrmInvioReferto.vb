@@ -22,7 +22,7 @@ Public Class XfrmInvioReferto
 
         Me.Top = 0 : Me.Left = 0
 
-        If TestConnessione() = False Then Me.Close()
+        If TestConnessione() = False Then Me.Close() : Exit Sub
 
         ' The structure is loaded only for users of type 2 with a company id. Otherwise Struttura
         ' keeps whatever it already held.
@@ -400,6 +400,7 @@ Public Class XfrmInvioReferto
         ' The user picks a single certificate from the CurrentUser personal store. Cancelling, or
         ' picking one without a private key, returns Nothing.
         Dim certcollection As System.Security.Cryptography.X509Certificates.X509Certificate2Collection = X509Certificate2UI.SelectFromCollection(store.Certificates, Nothing, Nothing, System.Security.Cryptography.X509Certificates.X509SelectionFlag.SingleSelection)
+        store.Close()
         Dim objenum As System.Security.Cryptography.X509Certificates.X509Certificate2Enumerator = certcollection.GetEnumerator()
         Do While (objenum.MoveNext())
             If objenum.Current.HasPrivateKey Then

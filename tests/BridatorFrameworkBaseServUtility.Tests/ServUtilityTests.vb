@@ -40,6 +40,15 @@ Public Class ServUtilityTests
   End Sub
 
   <Fact>
+  Public Sub FileIni_SezioneConMaiuscoleESpaziERigaConSpazi()
+    Dim strIni As String = Path.Combine(_strDir, "spazi.ini")
+    File.WriteAllText(strIni, " [DRIVE] " & vbCrLf & "  ArchiviUNC = X:  " & vbCrLf & "Altra=1" & vbCrLf)
+    Assert.True(GestFileIni.PutFileINI("Drive", "ArchiviUNC", strIni, "Y:"))
+    Assert.True(GestFileIni.PutFileINI("Drive", "Nuova", strIni, "Z:"))
+    Assert.Equal(" [DRIVE] " & vbCrLf & "Nuova=Z:" & vbCrLf & "ArchiviUNC=Y:" & vbCrLf & "Altra=1" & vbCrLf, File.ReadAllText(strIni))
+  End Sub
+
+  <Fact>
   Public Sub Zip_ComprimeElencaVerificaEDecomprime()
     Dim strSrc As String = Path.Combine(_strDir, "src")
     Directory.CreateDirectory(Path.Combine(strSrc, "sub"))
@@ -125,6 +134,19 @@ Public Class ServUtilityTests
     GestioneDataSet.CancellaRighe(ds, "S520Messaggi")
     Assert.Equal(0, ds.S520Messaggi.Select().Length)
     Assert.Throws(Of Bridator.Framework.Base.Serv_Eccezioni.ServiziException)(Sub() GestioneDataSet.CancellaRighe(ds, "NonEsiste"))
+  End Sub
+
+  <Fact>
+  Public Sub DataTable_SelectOrdinataPerStatoEPosizioneRiga()
+    Dim ds As New dsS520Messaggi
+    ds.S520Messaggi.Rows.Add("A", 0, 16, 0, "uno")
+    ds.S520Messaggi.Rows.Add("B", 0, 64, 0, "due")
+    ds.AcceptChanges()
+    Assert.Equal("B", GestioneDataTable.EseguiSelect(ds.S520Messaggi, "", "S520_Icon DESC")(0)("PK_ID"))
+    ds.S520Messaggi.FindByKey("A").Delete()
+    Dim adrCancellate() As DataRow = GestioneDataTable.EseguiSelect(ds.S520Messaggi, "", "", DataViewRowState.Deleted)
+    Assert.Equal(DataRowState.Deleted, Assert.Single(adrCancellate).RowState)
+    Assert.Equal(-1, GestioneDataTable.RetPositionRow(ds.S520Messaggi, ds.S520Messaggi.NewRow()))
   End Sub
 
   <Fact>

@@ -123,6 +123,44 @@ Partial Public Class ScreensTests
   End Sub
 
   <Fact>
+  Public Sub BudgetAnnuali_NuovoSalvato_MostraLIdDelRecord()
+    srv.Esegui("Delete From BudgetAnnuale")
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmBudgetAnnuali)(inizio, "Budget Annuali")
+        frm.btnNuovo.PerformClick()
+        frm.txtNumEsami.EditValue = 120
+        frm.txtBudgetLordo.EditValue = 6000D
+        frm.txtBudgetNetto.EditValue = 5000D
+        frm.txtBudgetFRegione.EditValue = 1000D
+        frm.btnSalva.PerformClick()
+        Assert.Equal(srv.Leggi("Select Id From BudgetAnnuale").Rows(0)(0).ToString(), frm.lblId.Text)
+        frm.btnChiudi.PerformClick()
+      End Sub)
+  End Sub
+
+  <Fact>
+  Public Sub Utenti_NuovoSalvatoDueVolte_UnaSolaRiga()
+    srv.Esegui("Delete From Utenti Where Utente='Mario'")
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmUtenti)(inizio, "Anagrafica Utenti")
+        frm.btnNuovo.PerformClick()
+        frm.txtUser.Text = "Mario"
+        frm.txtPassword.Text = "prova1"
+        frm.btnSalva.PerformClick()
+        frm.btnModifica.PerformClick()
+        frm.txtPassword.Text = "prova2"
+        frm.btnSalva.PerformClick()
+        frm.Close()
+      End Sub)
+    Dim righe As DataTable = srv.Leggi("Select Password From Utenti Where Utente='Mario'")
+    srv.Esegui("Delete From Utenti Where Utente='Mario'")
+    Assert.Equal(1, righe.Rows.Count)
+    Assert.Equal("prova2", righe.Rows(0)(0))
+  End Sub
+
+  <Fact>
   Public Sub GestioneRicetta_ElencoErogaTuttoESalva_ScriveIlDettaglioErogato()
     SeminaRicetta("1500A0000000001")
     Esegui(
@@ -330,6 +368,29 @@ Partial Public Class ScreensTests
         frm.Close()
       End Sub)
     Assert.Equal(2, CInt(srv.Leggi("Select Stanza1Serviti From EC_Numerazione Where Anno=@p0 And GiornoAnno=@p1", Date.Today.Year, Date.Today.DayOfYear).Rows(0)(0)))
+  End Sub
+
+  <Fact>
+  Public Sub Referto_DocumentoCda_ElementiDelloSchemaHl7()
+    Dim cda As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid.ToString("N") & ".xml")
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmReferto)(inizio, "Creazione/Modifica Referto")
+        frm.txtMedico.PerformButtonClick(frm.txtMedico.Properties.Buttons(0))
+        frm.txtPaziente.PerformButtonClick(frm.txtPaziente.Properties.Buttons(0))
+        frm.WriteCda(cda)
+        frm.Close()
+      End Sub)
+    Dim doc As New Xml.XmlDocument
+    doc.Load(cda)
+    IO.File.Delete(cda)
+    Dim ns As New Xml.XmlNamespaceManager(doc.NameTable)
+    ns.AddNamespace("h", "urn:hl7-org:v3")
+    Assert.Equal("urn:hl7-org:v3 CDA.xsd", doc.DocumentElement.GetAttribute("schemaLocation", "http://www.w3.org/2001/XMLSchema-instance"))
+    For Each percorso As String In {"h:id", "h:versionNumber", "h:author/h:assignedAuthor", "h:custodian/h:assignedCustodian/h:representedCustodianOrganization",
+                                    "h:componentOf/h:encompassingEncounter", "h:component/h:structuredBody"}
+      Assert.NotNull(doc.DocumentElement.SelectSingleNode(percorso, ns))
+    Next
   End Sub
 
 End Class
