@@ -2,7 +2,7 @@ Imports GesLab.Net
 Imports Microsoft.Win32
 
 ''' <summary>
-''' Le voci del ribbon della finestra principale (frmInizio.5.vb): maschere figlie a istanza unica,
+''' Le voci del ribbon della finestra principale (frmInizio.Ribbon.vb): maschere figlie a istanza unica,
 ''' archivi sulla griglia generica, nuovo accesso, temi, verifica aggiornamenti, chiusura.
 ''' </summary>
 Partial Public Class ScreensTests

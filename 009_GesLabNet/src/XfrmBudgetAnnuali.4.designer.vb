@@ -1,4 +1,0 @@
-Partial Class XfrmBudgetAnnuali
-    Inherits DevExpress.XtraEditors.XtraForm
-
-End Class
