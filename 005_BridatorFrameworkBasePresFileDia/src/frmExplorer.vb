@@ -586,12 +586,12 @@ Public Class frmExplorer
     Private Sub _MakelvwContextMenu()
         '-- Instanzea le variabili
         Dim bolItalian As Boolean = IsItalianOS()
-        Dim ctxmnuInfo As New MenuItem(CType(IIf(bolItalian, "Informazioni aggiuntive", "Additional information"), String).ToString, New EventHandler(AddressOf _ContextMenulvwOnClick))
-        Dim ctxmnuCopy As New MenuItem(CType(IIf(bolItalian, "Copia", "Copy"), String).ToString, New EventHandler(AddressOf _ContextMenulvwOnClick))
-        Dim ctxmnuPaste As New MenuItem(CType(IIf(bolItalian, "Incolla", "Paste"), String).ToString, New EventHandler(AddressOf _ContextMenulvwOnClick))
-        Dim ctxmnuDelete As New MenuItem(CType(IIf(bolItalian, "Cancella", "Delete"), String).ToString, New EventHandler(AddressOf _ContextMenulvwOnClick))
-        Dim ctxmnuRename As New MenuItem(CType(IIf(bolItalian, "Rinomina", "Rename"), String).ToString, New EventHandler(AddressOf _ContextMenulvwOnClick))
-        Dim ctxmnuZip As New MenuItem(CType(IIf(bolItalian, "Crea zip", "Make zip"), String).ToString, New EventHandler(AddressOf _ContextMenulvwOnClick))
+        Dim ctxmnuInfo As New MenuItem(CType(IIf(bolItalian, "Informazioni aggiuntive", "Additional information"), String), New EventHandler(AddressOf _ContextMenulvwOnClick))
+        Dim ctxmnuCopy As New MenuItem(CType(IIf(bolItalian, "Copia", "Copy"), String), New EventHandler(AddressOf _ContextMenulvwOnClick))
+        Dim ctxmnuPaste As New MenuItem(CType(IIf(bolItalian, "Incolla", "Paste"), String), New EventHandler(AddressOf _ContextMenulvwOnClick))
+        Dim ctxmnuDelete As New MenuItem(CType(IIf(bolItalian, "Cancella", "Delete"), String), New EventHandler(AddressOf _ContextMenulvwOnClick))
+        Dim ctxmnuRename As New MenuItem(CType(IIf(bolItalian, "Rinomina", "Rename"), String), New EventHandler(AddressOf _ContextMenulvwOnClick))
+        Dim ctxmnuZip As New MenuItem(CType(IIf(bolItalian, "Crea zip", "Make zip"), String), New EventHandler(AddressOf _ContextMenulvwOnClick))
 
         '-- Costruisce il menu contestuale
         _ctxlvwMenu = New ContextMenu
@@ -673,15 +673,15 @@ Public Class frmExplorer
                         Exit Sub
 
                     Case 1
-                        strMsgCaption = CType(IIf(IsItalianOS(), "Elimina File", "Delete File"), String).ToString
-                        strMessage = CType(IIf(IsItalianOS(), "Eliminare", "Delete"), String).ToString & " {0}?"
+                        strMsgCaption = CType(IIf(IsItalianOS(), "Elimina File", "Delete File"), String)
+                        strMessage = CType(IIf(IsItalianOS(), "Eliminare", "Delete"), String) & " {0}?"
                         ' One item is named in the message, while several are described only by
                         ' their count.
                         strName = lvwExplorer.SelectedItems(0).Name
 
                     Case Else
-                        strMsgCaption = CType(IIf(IsItalianOS(), "Eliminazione di più file", "Delete multiple items"), String).ToString
-                        strMessage = CType(IIf(IsItalianOS(), "Eliminare {0} elementi?", "Delete {0} items?"), String).ToString
+                        strMsgCaption = CType(IIf(IsItalianOS(), "Eliminazione di più file", "Delete multiple items"), String)
+                        strMessage = CType(IIf(IsItalianOS(), "Eliminare {0} elementi?", "Delete {0} items?"), String)
                         strName = lvwExplorer.SelectedItems.Count.ToString
                 End Select
 
@@ -707,12 +707,12 @@ Public Class frmExplorer
 
         '-- Instanzea le variabili
         Dim bolItalian As Boolean = IsItalianOS()
-        Dim ctxmnuFolderCopy As New MenuItem(CType(IIf(bolItalian, "Copia cartella", "Copy folder"), String).ToString, New EventHandler(AddressOf _ContextMenutvwOnClick))
-        Dim ctxmnuFolderPaste As New MenuItem(CType(IIf(bolItalian, "Incolla cartella", "Paste folder"), String).ToString, New EventHandler(AddressOf _ContextMenutvwOnClick))
-        Dim ctxmnuFolderDelete As New MenuItem(CType(IIf(bolItalian, "Cancella cartella", "Delete folder"), String).ToString, New EventHandler(AddressOf _ContextMenutvwOnClick))
-        Dim ctxmnuFolderNew As New MenuItem(CType(IIf(bolItalian, "Crea cartella", "New folder"), String).ToString, New EventHandler(AddressOf _ContextMenutvwOnClick))
-        Dim ctxmnuFolderRename As New MenuItem(CType(IIf(bolItalian, "Rinomina cartella", "Rename folder"), String).ToString, New EventHandler(AddressOf _ContextMenutvwOnClick))
-        Dim ctxmnuFolderZip As New MenuItem(CType(IIf(bolItalian, "Crea zip", "Make zip"), String).ToString, New EventHandler(AddressOf _ContextMenutvwOnClick))
+        Dim ctxmnuFolderCopy As New MenuItem(CType(IIf(bolItalian, "Copia cartella", "Copy folder"), String), New EventHandler(AddressOf _ContextMenutvwOnClick))
+        Dim ctxmnuFolderPaste As New MenuItem(CType(IIf(bolItalian, "Incolla cartella", "Paste folder"), String), New EventHandler(AddressOf _ContextMenutvwOnClick))
+        Dim ctxmnuFolderDelete As New MenuItem(CType(IIf(bolItalian, "Cancella cartella", "Delete folder"), String), New EventHandler(AddressOf _ContextMenutvwOnClick))
+        Dim ctxmnuFolderNew As New MenuItem(CType(IIf(bolItalian, "Crea cartella", "New folder"), String), New EventHandler(AddressOf _ContextMenutvwOnClick))
+        Dim ctxmnuFolderRename As New MenuItem(CType(IIf(bolItalian, "Rinomina cartella", "Rename folder"), String), New EventHandler(AddressOf _ContextMenutvwOnClick))
+        Dim ctxmnuFolderZip As New MenuItem(CType(IIf(bolItalian, "Crea zip", "Make zip"), String), New EventHandler(AddressOf _ContextMenutvwOnClick))
 
         '-- Costruisce il menu contestuale
         _ctxtvwMenu = New ContextMenu
@@ -786,8 +786,8 @@ Public Class frmExplorer
                 _NewFolder(tvwExplorer.SelectedNode)
 
             Case etvwContextMenu.DeleteFolder
-                Dim strMsgCaption As String = CType(IIf(IsItalianOS(), "Elimina Cartella", "Delete Folder"), String).ToString
-                Dim strMessage As String = CType(IIf(IsItalianOS(), "Eliminare DEFINITIVAMENTE la cartella [{0}] e TUTTO il suo contenuto?", "Permanently DELETE the folder [{0}] and ALL of bridator contents?"), String).ToString
+                Dim strMsgCaption As String = CType(IIf(IsItalianOS(), "Elimina Cartella", "Delete Folder"), String)
+                Dim strMessage As String = CType(IIf(IsItalianOS(), "Eliminare DEFINITIVAMENTE la cartella [{0}] e TUTTO il suo contenuto?", "Permanently DELETE the folder [{0}] and ALL of bridator contents?"), String)
 
                 If MessageBox.Show(String.Format(strMessage, tvwExplorer.SelectedNode.Text), strMsgCaption, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
                     Cursor = Cursors.WaitCursor
