@@ -39,8 +39,8 @@ sql() {
 case "$PROGRAM" in
   geslab)
     DATA=${DATA:-/tmp/geslab-data}; mkdir -p "$DATA/servizi/dem"
-    build 009_GesLabNet/src/GesLabNet.vbproj stubs/Services/ServicesStub.csproj
-    BIN=009_GesLabNet/src/bin/Release/net48
+    build GesLab.Net/src/GesLabNet.vbproj stubs/Services/ServicesStub.csproj
+    BIN=GesLab.Net/src/bin/Release/net48
     sed -i "s/^Server=[^\r]*/Server=127.0.0.1,$SQL_PORT/I; /^Servizi=/Id" "$BIN/GesLab.Ini"
     printf 'Servizi=http://127.0.0.1:%s\r\n' "$SERVICES_PORT" >> "$BIN/GesLab.Ini"
     # the certificate that encrypts PINs and tax codes; its key goes to the stand-in
@@ -55,24 +55,24 @@ case "$PROGRAM" in
     ;;
   agenda)
     DATA=${DATA:-/tmp/geslab-data}; mkdir -p "$DATA"
-    build 014_LabAgenda/src/LabAgenda.vbproj
-    BIN=014_LabAgenda/src/bin/Release/net48
+    build LabAgenda/src/LabAgenda.vbproj
+    BIN=LabAgenda/src/bin/Release/net48
     sed -i "s/^SERVER=[^\r]*/SERVER=127.0.0.1,$SQL_PORT/I" "$BIN/GesLab.Ini"
     sql
     run "$BIN/LabAgenda.exe" "$@"
     ;;
   mail)
     DATA=${DATA:-/tmp/geslab-data}; mkdir -p "$DATA/servizi" "$DATA/Temp"
-    build 009_GesLabNet/src/GesLabNet.vbproj stubs/Services/ServicesStub.csproj
+    build GesLab.Net/src/GesLabNet.vbproj stubs/Services/ServicesStub.csproj
     start posta 25 dotnet stubs/Services/bin/Release/net10.0/ServicesStub.dll --port "$SERVICES_PORT" --data "$DATA/servizi" --smtp 25
     cd "$DATA"   # frmEmail reads the caller's Temp\<operator>_FileEmail.txt from the current folder
-    run "$ROOT/009_GesLabNet/src/bin/Release/net48/GesLab.Net.exe" "$@"
+    run "$ROOT/GesLab.Net/src/bin/Release/net48/GesLab.Net.exe" "$@"
     ;;
   b2b)
     DATA=${DATA:-/tmp/b2b-data}; mkdir -p "$DATA/hub/inbox" "$DATA/tmp"
     export TMPDIR=$DATA/tmp   # the tool caches the hub login there: it belongs to this stand-in's data
-    build 001_RALNELIAB2BLibraryServiziPresB2B/src/RALNELIAB2BLibraryServiziPresB2B.vbproj stubs/Services/ServicesStub.csproj stubs/DoapAnagrafica/DoapAnagrafica.vbproj
-    BIN=$ROOT/001_RALNELIAB2BLibraryServiziPresB2B/src/bin/Release/net48
+    build RALNELIA.B2B.Library.Servizi.Pres_B2BInterop/src/RALNELIAB2BLibraryServiziPresB2B.vbproj stubs/Services/ServicesStub.csproj stubs/DoapAnagrafica/DoapAnagrafica.vbproj
+    BIN=$ROOT/RALNELIA.B2B.Library.Servizi.Pres_B2BInterop/src/bin/Release/net48
     CONFIG=$BIN/RALNELIA.B2B.Library.Servizi.Pres_B2BInterop.exe.config
     sed -i "s#127\.0\.0\.1:[0-9]*#127.0.0.1:$SERVICES_PORT#g" "$CONFIG"
     trap 'for p in "${PIDS[@]}"; do kill "$p" 2>/dev/null; done; sed -i "s#127\.0\.0\.1:[0-9]*#127.0.0.1:8731#g" "$CONFIG"' EXIT

@@ -1,5 +1,5 @@
 // Stand-in for ComponentAce ZipForge.NET (commercial, not served by any registry): only the members that
-// GestZip (002_BridatorFrameworkBaseServUtility) and clsGestZip (005_BridatorFrameworkBasePresFileDia) call.
+// GestZip (Bridator.Framework.Base.Serv_Utility) and clsGestZip (Bridator.Framework.Base.Pres_FileDialog) call.
 // Archives are read and written by DotNetZip (Ionic.Zip, NuGet DotNetZip 1.16.0).
 using System;
 using System.Collections.Generic;

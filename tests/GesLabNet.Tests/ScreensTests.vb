@@ -334,7 +334,7 @@ Partial Public Class ScreensTests
     Do Until IO.File.Exists(IO.Path.Combine(cartella, "GesLab.sln"))
       cartella = IO.Path.GetDirectoryName(cartella)
     Loop
-    cartella = IO.Path.Combine(cartella, "009_GesLabNet", "src", "bin", "Release", "net48", "Backup")
+    cartella = IO.Path.Combine(cartella, "GesLab.Net", "src", "bin", "Release", "net48", "Backup")
     Esegui(
       Sub(inizio)
         PercorsoBackup = cartella & "\"

@@ -246,7 +246,7 @@ Public Class ServicesTests
                  "Values('F',1,@p0,'',@p1,@p0,'','',@p0,0,'I',@p2,20,10,0,0,1,0)", Date.Today, doc(0), doc(1))
     Next
     Directory.CreateDirectory(FileProgramma("XMLSchema", ""))
-    File.Copy(Path.Combine(Radice(), "009_GesLabNet", "src", "XMLSchema", "730_precompilata.xsd"), FileProgramma("XMLSchema", "730_precompilata.xsd"), True)
+    File.Copy(Path.Combine(Radice(), "GesLab.Net", "src", "XMLSchema", "730_precompilata.xsd"), FileProgramma("XMLSchema", "730_precompilata.xsd"), True)
     ' la ricevuta si stampa col layout che la compilazione mette in Report\ accanto al programma
     File.Copy(Path.Combine(Path.GetDirectoryName(GetType(ServicesTests).Assembly.Location), "Report", "rptRicevutaInvio.repx"), FileProgramma("Report", "rptRicevutaInvio.repx"), True)
     Dim protocollo As String = Nothing, ricevutaAperta As String = Nothing, aperto As String = Path.Combine(servizi.Dati, "aperto.txt")

@@ -34,7 +34,7 @@ Public Class ServiziFixture
     Lavoro = Path.Combine(Path.GetTempPath(), "B2BTests_" & Guid.NewGuid().ToString("N"))
     CartellaExe = Path.Combine(Lavoro, "exe")
     Directory.CreateDirectory(CartellaExe)
-    For Each strFile As String In Directory.GetFiles(Path.Combine(Radice, "001_RALNELIAB2BLibraryServiziPresB2B", "src", "bin", "Release", "net48"))
+    For Each strFile As String In Directory.GetFiles(Path.Combine(Radice, "RALNELIA.B2B.Library.Servizi.Pres_B2BInterop", "src", "bin", "Release", "net48"))
       File.Copy(strFile, Path.Combine(CartellaExe, Path.GetFileName(strFile)))
     Next
     Dim strConfig As String = Path.Combine(CartellaExe, NOME_EXE & ".config")
