@@ -147,7 +147,7 @@ Public Class ServiziB2B
         If objFound Is Nothing Then
           Dim strLoginTicketUrl As String = objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='API_GetTicket']").Attributes.ItemOf("value").Value
           'Richiesta di autenticazione che restituisce un ticket
-          Dim strPostLoginData As String = String.Format("grant_type=password&username={0}&password={1}&service={2}/", strUsername, Web.HttpUtility.HtmlEncode(strPassword), objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='API_LoginService']").Attributes.ItemOf("value").Value)
+          Dim strPostLoginData As String = String.Format("grant_type=password&username={0}&password={1}&service={2}/", strUsername, Web.HttpUtility.UrlEncode(strPassword), objConfigD.DocumentElement.SelectSingleNode("/configuration/appSettings/add[@key='API_LoginService']").Attributes.ItemOf("value").Value)
           ' The ticket returned here becomes the whole body of the validation request.
           Dim strTicket As String = _GetRequest(Of String)(strPostLoginData, strLoginTicketUrl, True)
 

@@ -95,7 +95,7 @@ public class B2BHub : IService
     }
 
     private static Dictionary<string, string> ParseForm(string body) =>
-        body.Split('&').Select(p => p.Split('=', 2)).Where(p => p.Length == 2).GroupBy(p => p[0]).ToDictionary(g => g.Key, g => WebUtility.HtmlDecode(g.First()[1]));
+        body.Split('&').Select(p => p.Split('=', 2)).Where(p => p.Length == 2).GroupBy(p => p[0]).ToDictionary(g => g.Key, g => WebUtility.UrlDecode(g.First()[1]));
 
     // ---- names and uploads -----------------------------------------------------------------------
 

@@ -94,6 +94,13 @@ Public Class ServiziB2BTests
   End Sub
 
   <Fact>
+  Public Sub Login_PasswordConCaratteriSpeciali()
+    ' La password va nel modulo di login codificata come un form, con & e < come ogni altro carattere.
+    Dim r As JObject = _f.Esegui("BookFileName", "{""CountryCode"":""IT"",""TaxId"":""01234567897""}", "utente2", "&segreta<1>")
+    Assert.True(CBool(r("success")), r.ToString())
+  End Sub
+
+  <Fact>
   Public Sub BookFileName_Univoco_InvioFermoAlControlloStatiPDS()
     Dim strSoggetto As String = "{""CountryCode"":""IT"",""TaxId"":""01234567897""}"
     Dim r1 As JObject = _f.Esegui("BookFileName", strSoggetto, UTENTE, PASSWORD)
