@@ -254,6 +254,11 @@ Public Class ServiziB2B
           _objOAuthErr.error = ex.Message
           _objOAuthErr.error_description = ex.Message
         End Try
+        ' The PDS states were not loaded: SendFile, ImportFile and GetStatiPDS return this error.
+        _objStatiPDS = New ExtStatiPDS_Response
+        _objStatiPDS.Success = False
+        _objStatiPDS.Error = _objOAuthErr.error
+        _objStatiPDS.ErrorDescription = _objOAuthErr.error_description
       End Try
 
       Dim strKey As String = ""

@@ -94,10 +94,17 @@ Public Class ServiziB2BTests
   End Sub
 
   <Fact>
-  Public Sub Login_PasswordConCaratteriSpeciali()
+  Public Sub Login_PasswordConCaratteriSpeciali_LoginFallito_StatiConErrore()
     ' La password va nel modulo di login codificata come un form, con & e < come ogni altro carattere.
     Dim r As JObject = _f.Esegui("BookFileName", "{""CountryCode"":""IT"",""TaxId"":""01234567897""}", "utente2", "&segreta<1>")
     Assert.True(CBool(r("success")), r.ToString())
+
+    ' Chi usa la libreria senza guardare Authorization riceve dagli stati PDS l'errore del login.
+    Dim objB2B As Object = Activator.CreateInstance(Assembly.LoadFrom(Path.Combine(_f.CartellaExe, "Bridator.Framework.Base.Serv_B2B.dll")).GetType("Bridator.Framework.Base.Serv_B2B.ServiziB2B"),
+                                                    Path.Combine(_f.CartellaExe, ServiziFixture.NOME_EXE & ".config"), UTENTE, "")
+    Dim objStati As Object = objB2B.GetStatiPDS()
+    Assert.False(CBool(objStati.success))
+    Assert.Equal("Credenziali non valide", CStr(objStati.Error.error_description))
   End Sub
 
   <Fact>
