@@ -201,11 +201,13 @@ Public Class GestioneChm
         If blnModSetUp Then
             _dsChm = New dsS540Chm
             _dsChm.EnforceConstraints = False
-            _dsChm.ReadXml(_FileRichiami(strPathProcedura))
+            Dim strFilePuntatori As String = _FileRichiami(strPathProcedura)
+            If Not String.IsNullOrEmpty(strFilePuntatori) Then _dsChm.ReadXml(strFilePuntatori)
         ElseIf _dsChm Is Nothing Then
             _dsChm = New dsS540Chm
             _dsChm.EnforceConstraints = False
-            _dsChm.ReadXml(_FileRichiami(strPathProcedura))
+            Dim strFilePuntatori As String = _FileRichiami(strPathProcedura)
+            If Not String.IsNullOrEmpty(strFilePuntatori) Then _dsChm.ReadXml(strFilePuntatori)
         End If
         Dim strPagHtm As String = String.Empty
         Dim drwS540 As dsS540Chm.S540ChmRow = Nothing

@@ -126,6 +126,33 @@ Public Class PresUtilityTests
   End Sub
 
   <Fact>
+  Public Sub Guida_SenzaFileDeiRichiami_ApreIlManualeDallIndice()
+    ' Senza CHM.Xml la guida lo dice e apre il manuale senza pagina; il lanciatore scrive i suoi argomenti.
+    Dim strRadice As String = Path.Combine(Path.GetTempPath(), "fw006_" & Guid.NewGuid.ToString("N"))
+    Dim strProc As String = strRadice & "\EVOL-STD\PROVA"
+    Directory.CreateDirectory(strProc & "\Manuale")
+    File.WriteAllText(strProc & "\Manuale\Index.htm", "<html/>")
+    Directory.CreateDirectory(strRadice & "\EVOL-STD\MelrotroMenu")
+    Dim strLancio As String = strRadice & "/EVOL-STD/MelrotroMenu/Bridator.MelrotroMenu.Base.Pres_Sheet.exe"
+    File.WriteAllText(strLancio, "#!/bin/sh" & vbLf & "echo ""$@"" > """ & strRadice & "/argomenti.txt""" & vbLf)
+    Process.Start("chmod", "+x """ & strLancio & """").WaitForExit()
+    Try
+      Using objRisp As New Risposta(DialogResult.OK)
+        GestioneChm.ShowHelp(strProc, GestioneChm.TipoHtm.Manuale)
+        Assert.Contains("File di configurazione della guida (CHM.Xml) non trovato.", objRisp.Testi)
+      End Using
+      Dim strArgomenti As String = Path.Combine(strRadice, "argomenti.txt")
+      For intAttesa As Integer = 1 To 50
+        If File.Exists(strArgomenti) AndAlso File.ReadAllText(strArgomenti).Contains("False") Then Exit For
+        Threading.Thread.Sleep(100)
+      Next
+      Assert.EndsWith("Index.htm False 1", File.ReadAllText(strArgomenti).Trim)
+    Finally
+      Directory.Delete(strRadice, True)
+    End Try
+  End Sub
+
+  <Fact>
   Public Sub AppDomain_EsegueUnMetodoInUnNuovoDominioConLaConfigurazione()
     Dim strBase As String = AppDomain.CurrentDomain.BaseDirectory
     Dim strCfg As String = Path.Combine(Path.GetTempPath(), "fw006_" & Guid.NewGuid.ToString("N") & ".config")
