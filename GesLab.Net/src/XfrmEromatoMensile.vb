@@ -226,7 +226,7 @@ Public Class XfrmEromatoMensile
 
     ''' <summary>
     ''' TipoRicevuta picks one archive from the same response: 1 for transaction receipts, 2 for
-    ''' operation receipts, 3 for zipCsvOperazioni and 4 for zipCsvTransazioni.
+    ''' operation receipts, 3 for zipCsvTransazioni and 4 for zipCsvOperazioni.
     ''' </summary>
     Private Sub Preleva_Ricevuta(TipoRicevuta As Integer)
         Dim AllegatoZippato As Byte()
@@ -287,9 +287,9 @@ Public Class XfrmEromatoMensile
                         ElseIf TipoRicevuta = 2 Then
                             AllegatoZippato = risposta.zipRicevutaOperazioni
                         ElseIf TipoRicevuta = 3 Then
-                            AllegatoZippato = risposta.zipCsvOperazioni
-                        ElseIf TipoRicevuta = 4 Then
                             AllegatoZippato = risposta.zipCsvTransazioni
+                        ElseIf TipoRicevuta = 4 Then
+                            AllegatoZippato = risposta.zipCsvOperazioni
                         End If
 
 

@@ -211,7 +211,7 @@ Public Class ServicesTests
   Public Sub ErogatoMensile_ReportEdRicevuteSac_DelleRicetteInCaricoNelMese()
     servizi.Prescrivi("1500A0000000201", "RSSMRA80A01F839W", "89.7|Visita generale|25.50")
     Dim mese As String = Date.Today.ToString("yyyyMM")
-    For Each nome As String In {"ReportErogato_" & mese & ".csv", "RicevutaTransazioni_" & mese & ".pdf", "RicevutaOperazioni_" & mese & ".pdf"}
+    For Each nome As String In {"ReportErogato_" & mese & ".csv", "RicevutaTransazioni_" & mese & ".pdf", "RicevutaOperazioni_" & mese & ".pdf", "Transazioni_" & mese & ".csv", "Operazioni_" & mese & ".csv"}
       File.Delete(FileProgramma("Temp", nome))
     Next
     File.Delete(Path.Combine(servizi.Dati, "aperto.txt"))
@@ -228,6 +228,9 @@ Public Class ServicesTests
         frm.btnPrelevaCsv.PerformClick()
         frm.btnPdfTransazioni.PerformClick()
         frm.btnPdfOperazioni.PerformClick()
+        ' il dettaglio CSV delle transazioni (pulsante nascosto nel designer)
+        frm.btnCsvTransazioni.Visible = True
+        frm.btnCsvTransazioni.PerformClick()
         Attendi(Function() File.Exists(Path.Combine(servizi.Dati, "aperto.txt")))
         frm.Close()
       End Sub)
@@ -235,6 +238,8 @@ Public Class ServicesTests
     Assert.Contains("1500A0000000201;RSSMRA80A01F839W;5;", File.ReadAllText(FileProgramma("Temp", "ReportErogato_" & mese & ".csv")))
     Assert.StartsWith("%PDF", File.ReadAllText(FileProgramma("Temp", "RicevutaTransazioni_" & mese & ".pdf")))
     Assert.Contains("1500A0000000201;89.7;1;25.50", File.ReadAllText(FileProgramma("Temp", "RicevutaOperazioni_" & mese & ".pdf")))
+    Assert.Contains("1500A0000000201;RSSMRA80A01F839W;", File.ReadAllText(FileProgramma("Temp", "Transazioni_" & mese & ".csv")))
+    Assert.False(File.Exists(FileProgramma("Temp", "Operazioni_" & mese & ".csv")))
   End Sub
 
   <Fact>
