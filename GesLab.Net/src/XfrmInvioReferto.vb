@@ -72,8 +72,9 @@ Public Class XfrmInvioReferto
                 If IsDBNull(dtrLinee("CodiceFiscale")) = False Then _CodiceFiscaleResponsabile = dtrLinee("CodiceFiscale") Else _CodiceFiscaleResponsabile = ""
                 If IsDBNull(dtrLinee("PinCode")) = False Then _PincodeResponsabile = dtrLinee("PinCode") Else _PincodeResponsabile = ""
                 If IsDBNull(dtrLinee("Valore")) = False Then _RuoloResponsabile = dtrLinee("Valore") Else _RuoloResponsabile = ""
-                ' When Certificato is null or empty, m_CNS_Cert keeps the certificate it held
-                ' before, possibly from a previously chosen responsible.
+                ' When Certificato is null or empty, m_CNS_Cert stays empty and btnInvia asks the
+                ' user for a certificate.
+                m_CNS_Cert = Nothing
                 If IsDBNull(dtrLinee("Certificato")) = False Then
                     If dtrLinee("Certificato").ToString <> "" Then
                         m_CNS_Cert = New System.Security.Cryptography.X509Certificates.X509Certificate2(Convert.FromBase64String(dtrLinee("Certificato").ToString))
@@ -159,7 +160,8 @@ Public Class XfrmInvioReferto
         If Messaggi.SiNo("Confermi l'invio dei referti selezionati?", "Messaggio...", MessageBoxIcon.Question) = DialogResult.No Then Exit Sub
         Dim i As Integer = 0
         ' A certificate read from the responsible's Certificato column takes precedence. Otherwise
-        ' the user picks one, and it stays cached in m_CNS_Cert for the following sends.
+        ' the user picks one, and it stays cached in m_CNS_Cert for the following sends of this
+        ' responsible.
         If IsNothing(m_CNS_Cert) = True Then
             m_CNS_Cert = GetCertificate()
             If m_CNS_Cert Is Nothing Then
@@ -171,8 +173,8 @@ Public Class XfrmInvioReferto
             Dim rowsMedicinali = grdVista.GetSelectedRows 'contiene le righe selezionate
             Dim drRiga As DataRow
             ' Each selected row is read and sent on bridator own. LeggiReferto and InviaReferto report
-            ' their own errors, so one failure does not stop the rest. i counts only the sends
-            ' that returned True.
+            ' their own errors (a report without its joined row is skipped), so one failure does not
+            ' stop the rest. i counts only the sends that returned True.
             For Each Riga As Integer In rowsMedicinali
                 drRiga = grdVista.GetDataRow(Riga)
                 ' Rows with IdReferto 0 are skipped.
@@ -200,8 +202,8 @@ Public Class XfrmInvioReferto
     End Sub
     ''' <summary>
     ''' Fills the shared Referto field for one report. Inner joins mean a report without a matching
-    ''' doctor, role or patient yields no row. A DBNull date or PDF makes the conversion throw, and
-    ''' the function returns False.
+    ''' doctor, role or patient yields no row, and the function returns False. A DBNull date or PDF
+    ''' makes the conversion throw, and the function returns False.
     ''' </summary>
     Private Function LeggiReferto(ByVal Id As Integer) As Boolean
         Dim cnn As New SqlConnection(GetConnectionString)
@@ -223,6 +225,7 @@ Public Class XfrmInvioReferto
             cmd.CommandType = CommandType.Text
             cmd.CommandText = sSQL
             r = cmd.ExecuteReader()
+            Dim Trovato As Boolean = r.HasRows
             While r.Read()
                 With Referto
                     .Data = CDate(r("DataReferto"))
@@ -239,7 +242,7 @@ Public Class XfrmInvioReferto
                 End With
             End While
             r.Close() : cnn.Close() : r = Nothing : cnn = Nothing
-            Return True
+            Return Trovato
         Catch ex As Exception
             Messaggi.Errore("Errore in fase di lettura record:" & ex.Message, "Errore...")
             Return False

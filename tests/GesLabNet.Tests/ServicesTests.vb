@@ -824,6 +824,70 @@ Public Class ServicesTests
     Assert.Equal("", righe.Rows(1)(0))
   End Sub
 
+  ''' <summary>Il paziente Rossi Mario, il medico col ruolo AAS e il responsabile d'invio Dott. Verdi col suo certificato; nessun referto.</summary>
+  Private Sub ResponsabileColCertificato()
+    srv.Esegui("Delete From Referti;Delete From ResponsabiliInvioReferto;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
+    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
+    srv.Esegui("Update MediciStruttura Set CodiceFiscale='VRDLCU70A01F839G', IdRuolo=(Select IdRuolo From FSE_Ruoli Where Valore='AAS')")
+    srv.Esegui("Insert Into ResponsabiliInvioReferto(IdStruttura,Nominativo,CodiceFiscale,PinCode,IdRuolo,Obsoleto,Certificato) Values(1,'Dott. Verdi','VRDLCU70A01F839G','1234',(Select IdRuolo From FSE_Ruoli Where Valore='AAS'),0,@p0)", servizi.CertificatoPfx)
+  End Sub
+
+  ''' <summary>Un referto firmato del medico, da inviare.</summary>
+  Private Sub RefertoDaInviare()
+    Dim firmato As Byte() = Text.Encoding.ASCII.GetBytes("%PDF-1.4" & vbLf & "<</Type /Sig /Filter /Adobe.PPKLite /SubFilter /adbe.pkcs7.detached /ByteRange [0 10 20 30] /Contents <00>>>" & vbLf & "%%EOF")
+    srv.Esegui("Insert Into Referti(IdStruttura,IdMedicoRefertante,DataReferto,Oscuramento,CFPaziente,FileRefertoPdf,Inviato,Cancellato,TipologiaStrutturaProdDoc,ClassificazionePratica,TipologiaAttivitaStruttura,LivelloConfidenzialita) " &
+               "Values(1,(Select min(idMedico) From MediciStruttura),@p0,0,'RSSMRA80A01F839W',@p1,0,0,'Ospedale','AD_PSC001','CON','N')", Date.Today, firmato)
+  End Sub
+
+  ''' <summary>Al posto del responsabile scelto c'è il Dott. Bianchi, senza certificato in archivio: lo si sceglie nel campo.</summary>
+  Private Sub ScegliResponsabileSenzaCertificato(campo As DevExpress.XtraEditors.ButtonEdit)
+    srv.Esegui("Delete From ResponsabiliInvioReferto")
+    srv.Esegui("Insert Into ResponsabiliInvioReferto(IdStruttura,Nominativo,CodiceFiscale,PinCode,IdRuolo,Obsoleto,Certificato) Values(1,'Dott. Bianchi','BNCGNN70A01F839K','5678',(Select IdRuolo From FSE_Ruoli Where Valore='AAS'),0,'')")
+    campo.PerformButtonClick(campo.Properties.Buttons(0))
+    dialoghi(GetType(GesLab.Net.X509Certificate2UI)) = AddressOf ScegliCertificato
+  End Sub
+
+  <Fact>
+  Public Sub InvioReferti_SceltoPoiUnResponsabileSenzaCertificato_ChiedeIlCertificatoDellUtente()
+    ResponsabileColCertificato()
+    RefertoDaInviare()
+    Esegui(
+      Sub(inizio)
+        Dim invio = Apri(Of XfrmInvioReferto)(inizio)
+        invio.txtResponsabileInvio.PerformButtonClick(invio.txtResponsabileInvio.Properties.Buttons(0))
+        ScegliResponsabileSenzaCertificato(invio.txtResponsabileInvio)
+        invio.btnFiltra.PerformClick()
+        invio.grdVista.FocusedRowHandle = 0
+        invio.btnInvia.PerformClick()
+        invio.Close()
+      End Sub)
+    Assert.False(dialoghi.ContainsKey(GetType(GesLab.Net.X509Certificate2UI)))
+  End Sub
+
+  <Fact>
+  Public Sub InvioReferti_RefertoDelMedicoSenzaRuolo_NonPartaColRefertoPrecedente()
+    ResponsabileColCertificato()
+    RefertoDaInviare()
+    Esegui(
+      Sub(inizio)
+        Dim invio = Apri(Of XfrmInvioReferto)(inizio)
+        invio.txtResponsabileInvio.PerformButtonClick(invio.txtResponsabileInvio.Properties.Buttons(0))
+        For i As Integer = 1 To 2
+          If i = 2 Then
+            srv.Esegui("Update MediciStruttura Set IdRuolo=NULL")
+            RefertoDaInviare()
+          End If
+          invio.btnFiltra.PerformClick()
+          invio.grdVista.FocusedRowHandle = 0
+          invio.btnInvia.PerformClick()
+        Next
+        invio.Close()
+      End Sub)
+    Dim referti As DataTable = srv.Leggi("Select Inviato From Referti Order By IdReferto")
+    Assert.True(CBool(referti.Rows(0)("Inviato")))
+    Assert.False(CBool(referti.Rows(1)("Inviato")))
+  End Sub
+
   Private Shared Function Radice() As String
     Radice = Path.GetDirectoryName(GetType(ServicesTests).Assembly.Location)
     Do Until File.Exists(Path.Combine(Radice, "GesLab.sln"))
