@@ -20,6 +20,7 @@ Public Class XfrmControlloEsitoInvioReferti
         Dim Stream64 As String
 
         Try
+            m_CNS_Cert = Nothing
             cnn.Open()
             Sql = "Select Certificato from ResponsabiliInvioReferto where IdResponsabile=@IdResponsabile"
             cmm.Connection = cnn
@@ -102,6 +103,7 @@ Public Class XfrmControlloEsitoInvioReferti
             cmm.CommandType = CommandType.Text
             cmm.CommandText = sql
             rdr = cmm.ExecuteReader
+            Dim Trovato As Boolean = rdr.HasRows
 
             Do While rdr.Read
                 With Referto
@@ -115,7 +117,7 @@ Public Class XfrmControlloEsitoInvioReferti
             cnn.Close()
             rdr = Nothing
             cnn = Nothing
-            Return True
+            Return Trovato
         Catch e As Exception
             Messaggi.Errore("Errore in fase di lettura record:" & e.Message, "Errore...")
             Return False

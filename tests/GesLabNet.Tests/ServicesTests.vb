@@ -865,6 +865,21 @@ Public Class ServicesTests
   End Sub
 
   <Fact>
+  Public Sub ControlloEsito_SceltoPoiUnResponsabileSenzaCertificato_ChiedeIlCertificatoDellUtente()
+    ResponsabileColCertificato()
+    Esegui(
+      Sub(inizio)
+        Dim controllo = Apri(Of XfrmControlloEsitoInvioReferti)(inizio)
+        controllo.txtResponsabileInvio.PerformButtonClick(controllo.txtResponsabileInvio.Properties.Buttons(0))
+        controllo.btnEsegui.PerformClick()
+        ScegliResponsabileSenzaCertificato(controllo.txtResponsabileInvio)
+        controllo.btnEsegui.PerformClick()
+        controllo.Close()
+      End Sub)
+    Assert.False(dialoghi.ContainsKey(GetType(GesLab.Net.X509Certificate2UI)))
+  End Sub
+
+  <Fact>
   Public Sub InvioReferti_RefertoDelMedicoSenzaRuolo_NonPartaColRefertoPrecedente()
     ResponsabileColCertificato()
     RefertoDaInviare()
@@ -886,6 +901,33 @@ Public Class ServicesTests
     Dim referti As DataTable = srv.Leggi("Select Inviato From Referti Order By IdReferto")
     Assert.True(CBool(referti.Rows(0)("Inviato")))
     Assert.False(CBool(referti.Rows(1)("Inviato")))
+  End Sub
+
+  <Fact>
+  Public Sub ControlloEsito_ResponsabileSenzaRuolo_NonDaAlRefertoLEsitoDelPrecedente()
+    ResponsabileColCertificato()
+    RefertoDaInviare()
+    Esegui(
+      Sub(inizio)
+        Dim invio = Apri(Of XfrmInvioReferto)(inizio)
+        invio.txtResponsabileInvio.PerformButtonClick(invio.txtResponsabileInvio.Properties.Buttons(0))
+        Dim controllo = Apri(Of XfrmControlloEsitoInvioReferti)(inizio)
+        controllo.txtResponsabileInvio.PerformButtonClick(controllo.txtResponsabileInvio.Properties.Buttons(0))
+        For i As Integer = 1 To 2
+          If i = 2 Then RefertoDaInviare()
+          invio.btnFiltra.PerformClick()
+          invio.grdVista.FocusedRowHandle = 0
+          invio.btnInvia.PerformClick()
+          If i = 2 Then srv.Esegui("Update ResponsabiliInvioReferto Set IdRuolo=NULL")
+          controllo.btnEsegui.PerformClick()
+        Next
+        controllo.Close()
+        invio.Close()
+      End Sub)
+    Dim referti As DataTable = srv.Leggi("Select Inviato, EsitoInvio, RiferimentoDocumento From Referti Order By IdReferto")
+    Assert.Equal(1, CInt(referti.Rows(0)("EsitoInvio")))
+    Assert.True(CBool(referti.Rows(1)("Inviato")))
+    Assert.NotEqual(referti.Rows(0)("RiferimentoDocumento"), referti.Rows(1)("RiferimentoDocumento"))
   End Sub
 
   Private Shared Function Radice() As String
