@@ -179,7 +179,7 @@ Public Class XfrmVisualizzaReferto
         Request.TipoAttivita = "DELETE" 'valore fisso
         Request.IdentificativoApplicativoRichiedente = "APP_ID_PLACEHOLDER"
         Request.FornitoreApplicativoRichiedente = "Regione Campania"
-        Request.FornitoreApplicativoRichiedente = "0.1"
+        Request.VersioneApplicativoRichiedente = "0.1"
         ' New String(0) {} creates a one-element array, because 0 is the upper bound. Index 0
         ' holds the document identifier.
         Request.IdentificativoDocumento = New String(0) {}
