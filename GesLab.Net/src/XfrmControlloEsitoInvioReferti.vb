@@ -20,7 +20,6 @@ Public Class XfrmControlloEsitoInvioReferti
         Dim Stream64 As String
 
         Try
-            m_CNS_Cert = Nothing
             cnn.Open()
             Sql = "Select Certificato from ResponsabiliInvioReferto where IdResponsabile=@IdResponsabile"
             cmm.Connection = cnn
@@ -324,6 +323,7 @@ Public Class XfrmControlloEsitoInvioReferti
         If Val(RigaGriglia(0)) <> 0 Then
             txtResponsabileInvio.Text = RigaGriglia(1).ToString
             txtResponsabileInvio.Tag = RigaGriglia(0)
+            m_CNS_Cert = Nothing
             gridVista.DataSource = Nothing
         End If
     End Sub
