@@ -102,6 +102,7 @@ Public Class XfrmControlloEsitoInvioReferti
             cmm.CommandType = CommandType.Text
             cmm.CommandText = sql
             rdr = cmm.ExecuteReader
+            Dim Trovato As Boolean = rdr.HasRows
 
             Do While rdr.Read
                 With Referto
@@ -115,7 +116,7 @@ Public Class XfrmControlloEsitoInvioReferti
             cnn.Close()
             rdr = Nothing
             cnn = Nothing
-            Return True
+            Return Trovato
         Catch e As Exception
             Messaggi.Errore("Errore in fase di lettura record:" & e.Message, "Errore...")
             Return False
@@ -322,6 +323,7 @@ Public Class XfrmControlloEsitoInvioReferti
         If Val(RigaGriglia(0)) <> 0 Then
             txtResponsabileInvio.Text = RigaGriglia(1).ToString
             txtResponsabileInvio.Tag = RigaGriglia(0)
+            m_CNS_Cert = Nothing
             gridVista.DataSource = Nothing
         End If
     End Sub
