@@ -240,6 +240,9 @@ Public Class XfrmImportaReferto
     Private Sub Cerca_Referto()
         Dim cn As New SqlConnection(GetConnectionString)
         Dim cmd As New SqlCommand
+        ' A search without a match leaves nothing from an earlier search to replace.
+        _IdReferto = 0
+        imageRefertoPdf = Nothing
         Try
             cn.Open()
             ' An unsent row matches on structure, doctor, patient tax code and the three

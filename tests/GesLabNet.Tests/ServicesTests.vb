@@ -611,6 +611,31 @@ Public Class ServicesTests
   End Sub
 
   <Fact>
+  Public Sub Referto_AltroPazienteDopoUnSalvataggioNonRiuscito_IlRefertoDaInviareDelPrimoResta()
+    Dim nonFirmato As String = Path.Combine(servizi.Dati, "nonfirmato.pdf")
+    IO.File.WriteAllBytes(nonFirmato, PdfSemplice("Esame da firmare"))
+    Try
+      ImportaReferto(
+        Sub(importa)
+          For Each campo In {importa.txtMedico, importa.txtPaziente, importa.txtModalita, importa.txtClassificazione, importa.txtTipologiaAttivita, importa.txtConfidenzialita}
+            campo.PerformButtonClick(campo.Properties.Buttons(0))
+          Next
+          srv.Esegui("Insert Into Referti(IdStruttura,IdMedicoRefertante,DataReferto,Oscuramento,CFPaziente,FileRefertoPdf,Inviato,Cancellato,TipologiaStrutturaProdDoc,ClassificazionePratica,TipologiaAttivitaStruttura,LivelloConfidenzialita) " &
+                     "Values(1,@p0,@p1,0,'RSSMRA80A01F839W',@p2,0,0,@p3,@p4,@p5,'N')", importa.txtMedico.Tag, Date.Today, PdfSemplice("Esame nella norma"),
+                     importa.txtModalita.Tag, importa.txtClassificazione.Tag, importa.txtTipologiaAttivita.Tag)
+          ' il primo salvataggio non riesce (PDF senza firma, Firma spenta); poi si sceglie un altro paziente
+          importa.txtFileReferto.Text = nonFirmato
+          importa.chkFirma.Checked = False
+          importa.btnEsegui.PerformClick()
+          srv.Esegui("Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W';Insert Into Pazienti(Nominativo,CFPaziente) Values('Neri Paola','NRIPLA85A41F839X')")
+        End Sub)
+    Finally
+      srv.Esegui("Delete From Pazienti Where Nominativo='Neri Paola'")
+    End Try
+    Assert.Equal(1, CInt(srv.Leggi("Select count(*) From Referti Where CFPaziente='RSSMRA80A01F839W'").Rows(0)(0)))
+  End Sub
+
+  <Fact>
   Public Sub FileC_RicettaErogataNelGiorno_ScriveAnagraficaEPrestazioniESegnaIlDettaglio()
     srv.Esegui("Delete From RicetteErogate;Delete From RicetteErogateDett")
     srv.Esegui("Insert Into RicetteErogate(IdErogatore,Nre,CfAssistito,CognomeMedico,NomeMedico,CfMedico,CodAsl,statoProcesso,prescrizioneFruita,tipoErogazioneSpec,quotaFissa,Franchigia," &
