@@ -90,7 +90,7 @@ Public Class XfrmImportaReferto
                 With Paziente
                     .IdPaziente = dr("IdPaziente")
                     If Not IsDBNull(dr("Nominativo")) Then .Nominativo = dr("Nominativo")
-                    If Not IsDBNull(dr("CFPaziente")) Then .CodFisc = dr("CFPaziente")
+                    If Not IsDBNull(dr("CFPaziente")) Then .CodFisc = dr("CFPaziente") Else .CodFisc = ""
                     txtPaziente.Text = .Nominativo
                 End With
             End While

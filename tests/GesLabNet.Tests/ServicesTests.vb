@@ -611,6 +611,20 @@ Public Class ServicesTests
   End Sub
 
   <Fact>
+  Public Sub Referto_PazienteSenzaCodiceFiscaleDopoUnoCheLoHa_NonSalvatoSulPrimo()
+    Try
+      Dim referto As DataRow = ImportaReferto(
+        Sub(importa)
+          importa.txtPaziente.PerformButtonClick(importa.txtPaziente.Properties.Buttons(0))
+          srv.Esegui("Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W';Insert Into Pazienti(Nominativo) Values('Neri Paola')")
+        End Sub)
+      Assert.Equal("", referto("CFPaziente"))
+    Finally
+      srv.Esegui("Delete From Pazienti Where Nominativo='Neri Paola'")
+    End Try
+  End Sub
+
+  <Fact>
   Public Sub Referto_AltroPazienteDopoUnSalvataggioNonRiuscito_IlRefertoDaInviareDelPrimoResta()
     Dim nonFirmato As String = Path.Combine(servizi.Dati, "nonfirmato.pdf")
     IO.File.WriteAllBytes(nonFirmato, PdfSemplice("Esame da firmare"))
