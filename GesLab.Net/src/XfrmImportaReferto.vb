@@ -460,6 +460,7 @@ Public Class XfrmImportaReferto
         'In this case we want to read entire file. 
         'So supplying total number of bytes.
         data = br.ReadBytes(CInt(numBytes))
+        br.Close()
         Return data
     End Function
     Private Sub Azzera_Campi()
