@@ -277,9 +277,9 @@ Public Class XfrmFirmaMassiva
                     ' Every file name is built as PercorsoPdf\<Id>RefertoPDF.PDF and
                     ' <Id>RefertoPDF_Sign.PDF (Id 125 gives "125RefertoPDF.PDF" and
                     ' "125RefertoPDF_Sign.PDF"). LeggiReferto and SalvaReferto build the same
-                    ' names, so all three must change together. Only a return of 0 lets the signed
-                    ' file be written back.
-                    If SignPDF(Certificato, PercorsoPdf & "\" & drRow("IdReferto").ToString & "RefertoPDF.PDF", PercorsoPdf & "\" & drRow("IdReferto").ToString & "RefertoPDF_Sign.PDF") = 0 Then
+                    ' names, so all three must change together. A report whose unsigned file was not
+                    ' written is skipped, and only a return of 0 lets the signed file be written back.
+                    If IO.File.Exists(PercorsoPdf & "\" & drRow("IdReferto").ToString & "RefertoPDF.PDF") AndAlso SignPDF(Certificato, PercorsoPdf & "\" & drRow("IdReferto").ToString & "RefertoPDF.PDF", PercorsoPdf & "\" & drRow("IdReferto").ToString & "RefertoPDF_Sign.PDF") = 0 Then
                         SalvaReferto(drRow("IdReferto"))
                     End If
 
@@ -413,8 +413,9 @@ Public Class XfrmFirmaMassiva
         Dim objCmd As New SqlClient.SqlCommand
         Dim sSql As String = "Select FileRefertoPdf From Referti  Where IdReferto=" & Id.ToString
 
-        ' This removes a signed file left from an earlier pass, so the only _Sign file present for
-        ' this Id is the one produced now.
+        ' This removes the unsigned and signed files left from an earlier pass, so the only files
+        ' present for this Id are the ones produced now.
+        If IO.File.Exists(PercorsoPdf & "\" & Id.ToString & "RefertoPDF.PDF") = True Then IO.File.Delete(PercorsoPdf & "\" & Id.ToString & "RefertoPDF.PDF")
         If IO.File.Exists(PercorsoPdf & "\" & Id.ToString & "RefertoPDF_Sign.PDF") = True Then IO.File.Delete(PercorsoPdf & "\" & Id.ToString & "RefertoPDF_Sign.PDF")
 
 

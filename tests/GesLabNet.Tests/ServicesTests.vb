@@ -766,6 +766,33 @@ Public Class ServicesTests
   End Sub
 
   <Fact>
+  Public Sub FirmaMassiva_RefertoNonLeggibileConVecchioFileSulDisco_NonFirmatoEGliAltriFirmati()
+    srv.Esegui("Delete From Referti;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
+    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
+    srv.Esegui("Update MediciStruttura Set CodiceFiscale='VRDLCU70A01F839G'")
+    srv.Esegui("Insert Into Referti(IdStruttura,IdMedicoRefertante,DataReferto,Oscuramento,CFPaziente,Inviato,Cancellato) " &
+               "Values(1,(Select min(idMedico) From MediciStruttura),@p0,0,'RSSMRA80A01F839W',0,0)", Date.Today.AddDays(-1))
+    srv.Esegui("Insert Into Referti(IdStruttura,IdMedicoRefertante,DataReferto,Oscuramento,CFPaziente,FileRefertoPdf,Inviato,Cancellato) " &
+               "Values(1,(Select min(idMedico) From MediciStruttura),@p0,0,'RSSMRA80A01F839W',@p1,0,0)", Date.Today, PdfSemplice("Esame nella norma"))
+    Dim referti As DataTable = srv.Leggi("Select IdReferto From Referti Order By DataReferto")
+    IO.File.WriteAllBytes(Path.Combine(Application.StartupPath, "Pdf", referti.Rows(0)(0).ToString & "RefertoPDF.PDF"), PdfSemplice("Esame vecchio"))
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmFirmaMassiva)(inizio)
+        frm.txtMedicoRefertante.PerformButtonClick(frm.txtMedicoRefertante.Properties.Buttons(0))
+        frm.rdFiltro.SelectedIndex = 0
+        frm.btnFiltra.PerformClick()
+        frm.gridVista.SelectAll()
+        dialoghi(GetType(GesLab.Net.X509Certificate2UI)) = AddressOf ScegliCertificato
+        frm.btnFirma.PerformClick()
+        frm.Close()
+      End Sub)
+    Dim pdf As DataTable = srv.Leggi("Select FileRefertoPdf From Referti Order By DataReferto")
+    Assert.Equal(DBNull.Value, pdf.Rows(0)(0))
+    Assert.Contains("/ByteRange", Text.Encoding.ASCII.GetString(CType(pdf.Rows(1)(0), Byte())))
+  End Sub
+
+  <Fact>
   Public Sub Referto_CaricatoSulFascicolo_CancellatoDallaPiattaformaColCertificatoDellUtente()
     srv.Esegui("Delete From Referti;Delete From ResponsabiliInvioReferto;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
     srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
