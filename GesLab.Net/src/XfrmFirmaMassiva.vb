@@ -266,11 +266,9 @@ Public Class XfrmFirmaMassiva
         Try
             For Each ipos As Integer In grdVista.GetSelectedRows
                 drRow = grdVista.GetDataRow(ipos)
-                ' Rows with IdReferto 0 are skipped and not counted. The count includes reports
-                ' whose signing returned -1.
+                ' Rows with IdReferto 0 are skipped. Only the reports signed here are counted.
                 If drRow("IdReferto") <> 0 Then
 
-                    ictReferti += 1
                     'Recupera referto da database in salvato in locale su file pdf
                     LeggiReferto(drRow("IdReferto"))
 
@@ -281,6 +279,7 @@ Public Class XfrmFirmaMassiva
                     ' written is skipped, and only a return of 0 lets the signed file be written back.
                     If IO.File.Exists(PercorsoPdf & "\" & drRow("IdReferto").ToString & "RefertoPDF.PDF") AndAlso SignPDF(Certificato, PercorsoPdf & "\" & drRow("IdReferto").ToString & "RefertoPDF.PDF", PercorsoPdf & "\" & drRow("IdReferto").ToString & "RefertoPDF_Sign.PDF") = 0 Then
                         SalvaReferto(drRow("IdReferto"))
+                        ictReferti += 1
                     End If
 
 

@@ -790,6 +790,7 @@ Public Class ServicesTests
     Dim pdf As DataTable = srv.Leggi("Select FileRefertoPdf From Referti Order By DataReferto")
     Assert.Equal(DBNull.Value, pdf.Rows(0)(0))
     Assert.Contains("/ByteRange", Text.Encoding.ASCII.GetString(CType(pdf.Rows(1)(0), Byte())))
+    Assert.Contains("N° 1 referti firmati con successo.", Messaggi)
   End Sub
 
   <Fact>
