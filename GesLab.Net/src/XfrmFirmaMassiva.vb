@@ -266,21 +266,20 @@ Public Class XfrmFirmaMassiva
         Try
             For Each ipos As Integer In grdVista.GetSelectedRows
                 drRow = grdVista.GetDataRow(ipos)
-                ' Rows with IdReferto 0 are skipped and not counted. The count includes reports
-                ' whose signing returned -1.
+                ' Rows with IdReferto 0 are skipped. Only the reports signed here are counted.
                 If drRow("IdReferto") <> 0 Then
 
-                    ictReferti += 1
                     'Recupera referto da database in salvato in locale su file pdf
                     LeggiReferto(drRow("IdReferto"))
 
                     ' Every file name is built as PercorsoPdf\<Id>RefertoPDF.PDF and
                     ' <Id>RefertoPDF_Sign.PDF (Id 125 gives "125RefertoPDF.PDF" and
                     ' "125RefertoPDF_Sign.PDF"). LeggiReferto and SalvaReferto build the same
-                    ' names, so all three must change together. Only a return of 0 lets the signed
-                    ' file be written back.
-                    If SignPDF(Certificato, PercorsoPdf & "\" & drRow("IdReferto").ToString & "RefertoPDF.PDF", PercorsoPdf & "\" & drRow("IdReferto").ToString & "RefertoPDF_Sign.PDF") = 0 Then
+                    ' names, so all three must change together. A report whose unsigned file was not
+                    ' written is skipped, and only a return of 0 lets the signed file be written back.
+                    If IO.File.Exists(PercorsoPdf & "\" & drRow("IdReferto").ToString & "RefertoPDF.PDF") AndAlso SignPDF(Certificato, PercorsoPdf & "\" & drRow("IdReferto").ToString & "RefertoPDF.PDF", PercorsoPdf & "\" & drRow("IdReferto").ToString & "RefertoPDF_Sign.PDF") = 0 Then
                         SalvaReferto(drRow("IdReferto"))
+                        ictReferti += 1
                     End If
 
 
@@ -413,8 +412,9 @@ Public Class XfrmFirmaMassiva
         Dim objCmd As New SqlClient.SqlCommand
         Dim sSql As String = "Select FileRefertoPdf From Referti  Where IdReferto=" & Id.ToString
 
-        ' This removes a signed file left from an earlier pass, so the only _Sign file present for
-        ' this Id is the one produced now.
+        ' This removes the unsigned and signed files left from an earlier pass, so the only files
+        ' present for this Id are the ones produced now.
+        If IO.File.Exists(PercorsoPdf & "\" & Id.ToString & "RefertoPDF.PDF") = True Then IO.File.Delete(PercorsoPdf & "\" & Id.ToString & "RefertoPDF.PDF")
         If IO.File.Exists(PercorsoPdf & "\" & Id.ToString & "RefertoPDF_Sign.PDF") = True Then IO.File.Delete(PercorsoPdf & "\" & Id.ToString & "RefertoPDF_Sign.PDF")
 
 

@@ -90,7 +90,7 @@ Public Class XfrmImportaReferto
                 With Paziente
                     .IdPaziente = dr("IdPaziente")
                     If Not IsDBNull(dr("Nominativo")) Then .Nominativo = dr("Nominativo")
-                    If Not IsDBNull(dr("CFPaziente")) Then .CodFisc = dr("CFPaziente")
+                    If Not IsDBNull(dr("CFPaziente")) Then .CodFisc = dr("CFPaziente") Else .CodFisc = ""
                     txtPaziente.Text = .Nominativo
                 End With
             End While
@@ -240,6 +240,9 @@ Public Class XfrmImportaReferto
     Private Sub Cerca_Referto()
         Dim cn As New SqlConnection(GetConnectionString)
         Dim cmd As New SqlCommand
+        ' A search without a match leaves nothing from an earlier search to replace.
+        _IdReferto = 0
+        imageRefertoPdf = Nothing
         Try
             cn.Open()
             ' An unsent row matches on structure, doctor, patient tax code and the three
@@ -457,6 +460,7 @@ Public Class XfrmImportaReferto
         'In this case we want to read entire file. 
         'So supplying total number of bytes.
         data = br.ReadBytes(CInt(numBytes))
+        br.Close()
         Return data
     End Function
     Private Sub Azzera_Campi()

@@ -616,6 +616,45 @@ Public Class ServicesTests
   End Sub
 
   <Fact>
+  Public Sub Referto_PazienteSenzaCodiceFiscaleDopoUnoCheLoHa_NonSalvatoSulPrimo()
+    Try
+      Dim referto As DataRow = ImportaReferto(
+        Sub(importa)
+          importa.txtPaziente.PerformButtonClick(importa.txtPaziente.Properties.Buttons(0))
+          srv.Esegui("Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W';Insert Into Pazienti(Nominativo) Values('Neri Paola')")
+        End Sub)
+      Assert.Equal("", referto("CFPaziente"))
+    Finally
+      srv.Esegui("Delete From Pazienti Where Nominativo='Neri Paola'")
+    End Try
+  End Sub
+
+  <Fact>
+  Public Sub Referto_AltroPazienteDopoUnSalvataggioNonRiuscito_IlRefertoDaInviareDelPrimoResta()
+    Dim nonFirmato As String = Path.Combine(servizi.Dati, "nonfirmato.pdf")
+    IO.File.WriteAllBytes(nonFirmato, PdfSemplice("Esame da firmare"))
+    Try
+      ImportaReferto(
+        Sub(importa)
+          For Each campo In {importa.txtMedico, importa.txtPaziente, importa.txtModalita, importa.txtClassificazione, importa.txtTipologiaAttivita, importa.txtConfidenzialita}
+            campo.PerformButtonClick(campo.Properties.Buttons(0))
+          Next
+          srv.Esegui("Insert Into Referti(IdStruttura,IdMedicoRefertante,DataReferto,Oscuramento,CFPaziente,FileRefertoPdf,Inviato,Cancellato,TipologiaStrutturaProdDoc,ClassificazionePratica,TipologiaAttivitaStruttura,LivelloConfidenzialita) " &
+                     "Values(1,@p0,@p1,0,'RSSMRA80A01F839W',@p2,0,0,@p3,@p4,@p5,'N')", importa.txtMedico.Tag, Date.Today, PdfSemplice("Esame nella norma"),
+                     importa.txtModalita.Tag, importa.txtClassificazione.Tag, importa.txtTipologiaAttivita.Tag)
+          ' il primo salvataggio non riesce (PDF senza firma, Firma spenta); poi si sceglie un altro paziente
+          importa.txtFileReferto.Text = nonFirmato
+          importa.chkFirma.Checked = False
+          importa.btnEsegui.PerformClick()
+          srv.Esegui("Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W';Insert Into Pazienti(Nominativo,CFPaziente) Values('Neri Paola','NRIPLA85A41F839X')")
+        End Sub)
+    Finally
+      srv.Esegui("Delete From Pazienti Where Nominativo='Neri Paola'")
+    End Try
+    Assert.Equal(1, CInt(srv.Leggi("Select count(*) From Referti Where CFPaziente='RSSMRA80A01F839W'").Rows(0)(0)))
+  End Sub
+
+  <Fact>
   Public Sub FileC_RicettaErogataNelGiorno_ScriveAnagraficaEPrestazioniESegnaIlDettaglio()
     srv.Esegui("Delete From RicetteErogate;Delete From RicetteErogateDett")
     srv.Esegui("Insert Into RicetteErogate(IdErogatore,Nre,CfAssistito,CognomeMedico,NomeMedico,CfMedico,CodAsl,statoProcesso,prescrizioneFruita,tipoErogazioneSpec,quotaFissa,Franchigia," &
@@ -729,6 +768,34 @@ Public Class ServicesTests
     Dim pdf As String = Text.Encoding.ASCII.GetString(CType(referto("FileRefertoPdf"), Byte()))
     Assert.Contains("Esame nella norma", pdf)
     Assert.Contains("/ByteRange", pdf)
+  End Sub
+
+  <Fact>
+  Public Sub FirmaMassiva_RefertoNonLeggibileConVecchioFileSulDisco_NonFirmatoEGliAltriFirmati()
+    srv.Esegui("Delete From Referti;Delete From Pazienti Where CFPaziente='RSSMRA80A01F839W'")
+    srv.Esegui("Insert Into Pazienti(Nominativo,CFPaziente) Values('Rossi Mario','RSSMRA80A01F839W')")
+    srv.Esegui("Update MediciStruttura Set CodiceFiscale='VRDLCU70A01F839G'")
+    srv.Esegui("Insert Into Referti(IdStruttura,IdMedicoRefertante,DataReferto,Oscuramento,CFPaziente,Inviato,Cancellato) " &
+               "Values(1,(Select min(idMedico) From MediciStruttura),@p0,0,'RSSMRA80A01F839W',0,0)", Date.Today.AddDays(-1))
+    srv.Esegui("Insert Into Referti(IdStruttura,IdMedicoRefertante,DataReferto,Oscuramento,CFPaziente,FileRefertoPdf,Inviato,Cancellato) " &
+               "Values(1,(Select min(idMedico) From MediciStruttura),@p0,0,'RSSMRA80A01F839W',@p1,0,0)", Date.Today, PdfSemplice("Esame nella norma"))
+    Dim referti As DataTable = srv.Leggi("Select IdReferto From Referti Order By DataReferto")
+    IO.File.WriteAllBytes(Path.Combine(Application.StartupPath, "Pdf", referti.Rows(0)(0).ToString & "RefertoPDF.PDF"), PdfSemplice("Esame vecchio"))
+    Esegui(
+      Sub(inizio)
+        Dim frm = Apri(Of XfrmFirmaMassiva)(inizio)
+        frm.txtMedicoRefertante.PerformButtonClick(frm.txtMedicoRefertante.Properties.Buttons(0))
+        frm.rdFiltro.SelectedIndex = 0
+        frm.btnFiltra.PerformClick()
+        frm.gridVista.SelectAll()
+        dialoghi(GetType(GesLab.Net.X509Certificate2UI)) = AddressOf ScegliCertificato
+        frm.btnFirma.PerformClick()
+        frm.Close()
+      End Sub)
+    Dim pdf As DataTable = srv.Leggi("Select FileRefertoPdf From Referti Order By DataReferto")
+    Assert.Equal(DBNull.Value, pdf.Rows(0)(0))
+    Assert.Contains("/ByteRange", Text.Encoding.ASCII.GetString(CType(pdf.Rows(1)(0), Byte())))
+    Assert.Contains("N° 1 referti firmati con successo.", Messaggi)
   End Sub
 
   <Fact>
