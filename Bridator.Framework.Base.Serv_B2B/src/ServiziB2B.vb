@@ -787,10 +787,10 @@ Public Class ServiziB2B
         objHttpReq.Headers.Add(HttpRequestHeader.Authorization, String.Format("Bearer {0}", _objOAuth.access_token))
         objHttpReq.Accept = "application/json"
         objHttpReq.ContentType = "application/json"
-        bytData = Encoding.Default.GetBytes(_Json_Serialize(New Object() {aParam}).ToString())
+        bytData = Encoding.UTF8.GetBytes(_Json_Serialize(New Object() {aParam}).ToString())
       End If
-      ' ContentLength must be set before GetRequestStream; it counts the Encoding.Default bytes
-      ' that are then written.
+      ' ContentLength must be set before GetRequestStream; it counts the encoded bytes that are
+      ' then written.
       objHttpReq.ContentLength = bytData.Length
       Using objReq As System.IO.Stream = objHttpReq.GetRequestStream()
         objReq.Write(bytData, 0, bytData.Length)

@@ -44,7 +44,7 @@ public class B2BHub : IService
 
         Ingest();
         string[] parts = path.Substring(5).Split('/', 2);
-        JsonNode req = ctx.Request.HttpMethod == "POST" ? JsonNode.Parse(Program.ReadBody(ctx, Encoding.Latin1)) : null;
+        JsonNode req = ctx.Request.HttpMethod == "POST" ? JsonNode.Parse(Program.ReadBody(ctx, Encoding.UTF8)) : null;
         JsonObject res = parts[0].ToLowerInvariant() switch
         {
             "bookfilename" => BookFileName(req),

@@ -183,6 +183,23 @@ Public Class ServiziB2BTests
   End Sub
 
   <Fact>
+  Public Sub GetDocumentV3_NomeAccentatoSuUnSistemaNonUtf8_DocumentoTrovato()
+    ' Il corpo JSON va al servizio in UTF-8 anche dove la codifica del sistema non lo e' (qui ASCII).
+    Const NOME As String = "Fattura_Società.xml"
+    File.WriteAllText(Path.Combine(_f.Dati, "hub", "inbox", NOME), "<a/>")
+    Dim r As JObject = _f.Esegui("ListDocumentsV3", "{""Registered"":false}", UTENTE, PASSWORD)
+    Dim strArchivio As String = CStr(r("Data")("file").Single(Function(t) CStr(t("FileName")) = NOME)("ArchiveId"))
+    Dim strLocale As String = Environment.GetEnvironmentVariable("LC_ALL")
+    Environment.SetEnvironmentVariable("LC_ALL", "C")
+    Try
+      r = _f.Esegui("GetDocumentV3", Identificativo(strArchivio, NOME), UTENTE, PASSWORD)
+    Finally
+      Environment.SetEnvironmentVariable("LC_ALL", strLocale)
+    End Try
+    Assert.True(CBool(r("success")), r.ToString())
+  End Sub
+
+  <Fact>
   Public Sub ExportBook_ExportDownload_ListErrors()
     Dim r As JObject = _f.Esegui("ExportBook", "{""Year"":""" & Now.Year & """,""Month"":""" & Now.Month & """}", UTENTE, PASSWORD)
     Assert.True(CBool(r("success")))
